@@ -1,0 +1,344 @@
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using System;
+using System.Drawing;
+using System.Runtime.CompilerServices;
+using System.Windows.Forms;
+
+namespace PTCalc
+{
+    public partial class frmBatchDriveCheck : Form
+    {
+        private void cbDrivenPulley_Click(object sender, EventArgs e)
+        {
+            if (Operators.ConditionalCompareObjectEqual(this.cbDrivenPulley.Tag, 1, false))
+                this.cbDrivenPulley.Tag = (object)0;
+            else
+                this.cbDrivenPulley.Tag = (object)1;
+            if (!Operators.ConditionalCompareObjectEqual(this.cbDrivenPulley.Tag, 0, false))
+                return;
+            this.cbDrivenPulley.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbDrivenPulley.Enabled = false;
+            this.cmbDriven.Enabled = false;
+            this.cbDriverSpeed.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDrivenSpeed.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDriverPulley.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDriverSpeed.Tag = (object)1;
+            this.cbDrivenSpeed.Tag = (object)1;
+            this.cbDriverPulley.Tag = (object)1;
+            this.cbDriverSpeed.Enabled = true;
+            this.cbDrivenSpeed.Enabled = true;
+            this.cbDriverPulley.Enabled = true;
+            this.tbSDriver.Enabled = true;
+            this.tbSDriven.Enabled = true;
+            this.cmbDriver.Enabled = true;
+        }
+
+        private void cbDriverPulley_Click(object sender, EventArgs e)
+        {
+            if (Operators.ConditionalCompareObjectEqual(this.cbDriverPulley.Tag, 1, false))
+                this.cbDriverPulley.Tag = (object)0;
+            else
+                this.cbDriverPulley.Tag = (object)1;
+            if (!Operators.ConditionalCompareObjectEqual(this.cbDriverPulley.Tag, 0, false))
+                return;
+            this.cbDriverPulley.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbDriverPulley.Enabled = false;
+            this.cmbDriver.Enabled = false;
+            this.cbDriverSpeed.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDrivenSpeed.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDrivenPulley.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDriverSpeed.Tag = (object)1;
+            this.cbDrivenSpeed.Tag = (object)1;
+            this.cbDrivenPulley.Tag = (object)1;
+            this.cbDriverSpeed.Enabled = true;
+            this.cbDrivenSpeed.Enabled = true;
+            this.cbDrivenPulley.Enabled = true;
+            this.tbSDriver.Enabled = true;
+            this.tbSDriven.Enabled = true;
+            this.cmbDriven.Enabled = true;
+        }
+
+        private void cbCD_Click(object sender, EventArgs e)
+        {
+            if (Operators.ConditionalCompareObjectEqual(this.cbCD.Tag, 1, false))
+                this.cbCD.Tag = (object)0;
+            else
+                this.cbCD.Tag = (object)1;
+            if (!Operators.ConditionalCompareObjectEqual(this.cbCD.Tag, 0, false))
+                return;
+            this.cbCD.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbCD.Enabled = false;
+            this.tbCD.Enabled = false;
+            this.cbLength.Image = (Image)My.Resources.Resources.item_active;
+            this.cbLength.Tag = (object)1;
+            this.cbLength.Enabled = true;
+            this.cmbLength.Enabled = true;
+            this.cmbLengthIn.Enabled = false;
+            this.lblBL.ForeColor = Color.FromArgb(51, 51, 51);
+            this.lblBLIn.ForeColor = Color.FromArgb(0, 102, 204);
+            this.lblBL.Cursor = Cursors.Default;
+            this.lblBLIn.Cursor = Cursors.Hand;
+            this.vMessages.RowFilter = "id=109";
+        }
+
+        private void cbLength_Click(object sender, EventArgs e)
+        {
+            if (Operators.ConditionalCompareObjectEqual(this.cbLength.Tag, 1, false))
+                this.cbLength.Tag = (object)0;
+            else
+                this.cbLength.Tag = (object)1;
+            if (!Operators.ConditionalCompareObjectEqual(this.cbLength.Tag, 0, false))
+                return;
+            this.cbLength.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbLength.Enabled = false;
+            this.cmbLength.Enabled = false;
+            this.cmbLengthIn.Enabled = false;
+            this.cbCD.Image = (Image)My.Resources.Resources.item_active;
+            this.cbCD.Tag = (object)1;
+            this.cbCD.Enabled = true;
+            this.tbCD.Enabled = true;
+            this.lblBL.ForeColor = Color.FromArgb(51, 51, 51);
+            this.lblBLIn.ForeColor = Color.FromArgb(51, 51, 51);
+            this.lblBL.Cursor = Cursors.Default;
+            this.lblBLIn.Cursor = Cursors.Default;
+        }
+
+        private void cbMotorPower_Click(object sender, EventArgs e)
+        {
+            if (Operators.ConditionalCompareObjectEqual(this.cbMotorPower.Tag, 1, false))
+                this.cbMotorPower.Tag = (object)0;
+            else
+                this.cbMotorPower.Tag = (object)1;
+            if (!Operators.ConditionalCompareObjectEqual(this.cbMotorPower.Tag, 0, false))
+                return;
+            this.cbMotorPower.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbMotorPower.Enabled = false;
+            this.tbRP.Enabled = false;
+            this.cbMotorTorque.Image = (Image)My.Resources.Resources.item_active;
+            this.cbMotorTorque.Tag = (object)1;
+            this.cbMotorTorque.Enabled = true;
+            this.tbT.Enabled = true;
+        }
+
+        private void cbMotorTorque_Click(object sender, EventArgs e)
+        {
+            if (Operators.ConditionalCompareObjectEqual(this.cbMotorTorque.Tag, 1, false))
+                this.cbMotorTorque.Tag = (object)0;
+            else
+                this.cbMotorTorque.Tag = (object)1;
+            if (!Operators.ConditionalCompareObjectEqual(this.cbMotorTorque.Tag, 0, false))
+                return;
+            this.cbMotorTorque.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbMotorTorque.Enabled = false;
+            this.tbT.Enabled = false;
+            this.cbMotorPower.Image = (Image)My.Resources.Resources.item_active;
+            this.cbMotorPower.Tag = (object)1;
+            this.cbMotorPower.Enabled = true;
+            this.tbRP.Enabled = true;
+        }
+
+        private void cbStock_Click(object sender, EventArgs e)
+        {
+            PictureBox pictureBox = (PictureBox)sender;
+            if (Operators.ConditionalCompareObjectEqual(pictureBox.Tag, 1, false))
+            {
+                pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
+                pictureBox.Tag = (object)0;
+            }
+            else
+            {
+                pictureBox.Image = (Image)My.Resources.Resources.item_active;
+                pictureBox.Tag = (object)1;
+            }
+        }
+
+        private void cbTB_Click(object sender, EventArgs e)
+        {
+            PictureBox pictureBox = (PictureBox)sender;
+            if (Operators.ConditionalCompareObjectEqual(pictureBox.Tag, 1, false))
+            {
+                if (Operators.ConditionalCompareObjectEqual(this.cbPB.Tag, 0, false))
+                {
+                    pictureBox.Image = (Image)My.Resources.Resources.item_active;
+                    pictureBox.Tag = (object)1;
+                }
+                else
+                {
+                    pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
+                    pictureBox.Tag = (object)0;
+                }
+            }
+            else if (Operators.ConditionalCompareObjectEqual(this.cbPB.Tag, 1, false))
+            {
+                pictureBox.Image = (Image)My.Resources.Resources.item_active;
+                pictureBox.Tag = (object)1;
+            }
+            else
+            {
+                pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
+                pictureBox.Tag = (object)0;
+            }
+        }
+
+        private void cbPB_Click(object sender, EventArgs e)
+        {
+            PictureBox pictureBox = (PictureBox)sender;
+            if (Operators.ConditionalCompareObjectEqual(pictureBox.Tag, 1, false))
+            {
+                if (Operators.ConditionalCompareObjectEqual(this.cbTB.Tag, 0, false))
+                {
+                    pictureBox.Image = (Image)My.Resources.Resources.item_active;
+                    pictureBox.Tag = (object)1;
+                }
+                else
+                {
+                    pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
+                    pictureBox.Tag = (object)0;
+                }
+            }
+            else if (Operators.ConditionalCompareObjectEqual(this.cbTB.Tag, 1, false))
+            {
+                pictureBox.Image = (Image)My.Resources.Resources.item_active;
+                pictureBox.Tag = (object)1;
+            }
+            else
+            {
+                pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
+                pictureBox.Tag = (object)0;
+            }
+        }
+
+        private bool DoubleErrorProvider(Control c)
+        {
+            if (Operators.CompareString(c.Text, "", false) == 0)
+                return true;
+            if (this.opened)
+                return true;
+            try
+            {
+                double.Parse(Conversions.ToString(Convert.ToDouble(c.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat)));
+                if (Convert.ToDouble(c.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) <= 0.0)
+                {
+                    this.errp.Tag = (object)0;
+                    this.vMessages.RowFilter = "id=7";
+                    this.errp.SetError(c, Conversions.ToString(this.vMessages[0]["txt"]));
+                    return false;
+                }
+                return true;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                ProjectData.ClearProjectError();
+                return false;
+            }
+        }
+
+        private bool IntegerErrorProvider(Control c)
+        {
+            if (Operators.CompareString(c.Text, "", false) == 0)
+                return true;
+            try
+            {
+                int.Parse(c.Text.Replace(" #", ""));
+                return true;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                ProjectData.ClearProjectError();
+                return false;
+            }
+        }
+
+        private void SetNewRatingPower()
+        {
+            if (!this.DoubleErrorProvider((Control)this.tbT) | Operators.CompareString(this.tbT.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0))
+                return;
+            if (My.MySettingsProperty.Settings.Inch)
+                this.tbRP.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbT.Text.Replace(",", "."), (IFormatProvider)this.numFormat) * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), (IFormatProvider)this.numFormat) / 5252.0, 2));
+            else
+                this.tbRP.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbT.Text.Replace(",", "."), (IFormatProvider)this.numFormat) * 3.14159 * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), (IFormatProvider)this.numFormat) / 30000.0, 2));
+            this.errp.Tag = (object)1;
+            this.errp.SetError((Control)this.tbRP, "");
+        }
+
+        private void SetNewTorque()
+        {
+            if (!this.DoubleErrorProvider((Control)this.tbRP) | Operators.CompareString(this.tbRP.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0))
+                return;
+            if (My.MySettingsProperty.Settings.Inch)
+                this.tbT.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbRP.Text.Replace(",", "."), (IFormatProvider)this.numFormat) * 5252.0 / Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), (IFormatProvider)this.numFormat), 2));
+            else
+                this.tbT.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbRP.Text.Replace(",", "."), (IFormatProvider)this.numFormat) * 30000.0 / (3.14159 * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), (IFormatProvider)this.numFormat)), 2));
+        }
+
+        private void SetRecomendedCenterDistance()
+        {
+            if (!this.DoubleErrorProvider((Control)this.cmbDriver) | Operators.CompareString(this.cmbDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.cmbDriven) | Operators.CompareString(this.cmbDriven.Text.Replace(" #", ""), "", false) == 0))
+                return;
+            if (this.isSynchBelt)
+            {
+                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)this._unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)this._unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                if (Operators.CompareString(this.tbCD.Text, "", false) == 0)
+                    this.tbCD.Text = Conversions.ToString(Math.Round(this.SynchDriver + this.SynchDriven, 2));
+                if (Operators.CompareString(this.tbCD.Text, "", false) != 0 && Conversions.ToDouble(this.tbCD.Text) <= this.SynchDriver / 2.0 + this.SynchDriven / 2.0)
+                    this.tbCD.Text = Conversions.ToString(Math.Round(this.SynchDriver + this.SynchDriven, 2));
+                if (Operators.CompareString(this.tbCD.Text, "NaN", false) == 0)
+                    this.tbCD.Text = Conversions.ToString(Math.Round(this.SynchDriver + this.SynchDriven, 2));
+            }
+            else
+            {
+                if (Operators.CompareString(this.tbCD.Text, "", false) == 0)
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+                if (Operators.CompareString(this.tbCD.Text, "", false) != 0 && Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) <= Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) / 2.0 + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) / 2.0)
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+                if (Operators.CompareString(this.tbCD.Text, "NaN", false) == 0)
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+            }
+            this.errp.Tag = (object)0;
+            this.errp.SetError((Control)this.tbCD, "");
+        }
+
+        private void CheckCenterDistance()
+        {
+            if (!this.DoubleErrorProvider((Control)this.cmbDriver) | Operators.CompareString(this.cmbDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.cmbDriven) | Operators.CompareString(this.cmbDriven.Text, "", false) == 0) || Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectEqual(this.cbLength.Tag, 1, false), Operators.CompareObjectEqual(this.cbCD.Tag, 0, false))))
+                return;
+            if (this.isSynchBelt)
+            {
+                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)this._unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)this._unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) <= 0.7 * (this.SynchDriver + this.SynchDriven))
+                    this.SetRecomendedCenterDistance();
+                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) >= 2.0 * (this.SynchDriver + this.SynchDriven))
+                    this.SetRecomendedCenterDistance();
+            }
+            else
+            {
+                if (Operators.CompareString(this.tbCD.Text, "NaN", false) == 0)
+                {
+                    this.SetRecomendedCenterDistance();
+                    this.SetBeltLengthByCenterDistance();
+                    this.SetInchBeltLength();
+                }
+                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) <= 0.7 * (Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat)))
+                    this.SetRecomendedCenterDistance();
+                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) >= 2.0 * (Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat)))
+                    this.SetRecomendedCenterDistance();
+            }
+        }
+
+        private void SetDrivenPulleyBySpeeds()
+        {
+            if (!this.DoubleErrorProvider((Control)this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.tbSDriven) | Operators.CompareString(this.tbSDriven.Text, "", false) == 0))
+                return;
+            if (Operators.ConditionalCompareObjectEqual(this.cbDrivenPulley.Tag, 0, false))
+                this.SetDrivenPulleyByRatio();
+            if (!Operators.ConditionalCompareObjectEqual(this.cbDriverPulley.Tag, 0, false))
+                return;
+            this.SetDriverPulleyByRatio();
+        }
+    }
+}

@@ -1,0 +1,79 @@
+Namespace PTCalc
+Partial Class frmBatchRedesign
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lblG1 As System.Windows.Forms.Label
+    Friend WithEvents lblG2 As System.Windows.Forms.Label
+    Friend WithEvents lblG3 As System.Windows.Forms.Label
+    Friend WithEvents lblG4 As System.Windows.Forms.Label
+    Friend WithEvents lblG5 As System.Windows.Forms.Label
+    Friend WithEvents lblG6 As System.Windows.Forms.Label
+    Friend WithEvents lblG8 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnCharts As System.Windows.Forms.Button
+    Friend WithEvents lblCharts As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblHlp3 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblHlp2 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblHlp1 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnUpdB As System.Windows.Forms.Button
+    Friend WithEvents pbUpdB As System.Windows.Forms.PictureBox
+    Friend WithEvents btnAdditionalSettings As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel9 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnBatch As System.Windows.Forms.Button
+    Friend WithEvents btnMulti As System.Windows.Forms.Button
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents btnSingle As System.Windows.Forms.Button
+    Friend WithEvents lblTitleB As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents TableLayoutPanel26 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnSelChart As System.Windows.Forms.Button
+    Friend WithEvents btnNextB As System.Windows.Forms.Button
+    Friend WithEvents cmsBelts As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanelInput As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents tbDirectory As System.Windows.Forms.TextBox
+    Friend WithEvents btnDirectory As System.Windows.Forms.Button
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel11 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents tbSFmin As System.Windows.Forms.TextBox
+    Friend WithEvents tbSDriveNTol As System.Windows.Forms.TextBox
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents tbCDTolPlus As System.Windows.Forms.TextBox
+    Friend WithEvents tbCDTolMinus As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel13 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnClearAllM As System.Windows.Forms.Button
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanelBelts As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+
+End Class
+End Namespace
