@@ -271,8 +271,8 @@ namespace PTCalc
             return jsonObj;
         }
         /// <summary>
-        /// Keeps only the current language folder under Content\Messages; the comparison is an
-        /// exact string match against BaseDirectory plus the language id.
+        /// Keeps only the current language folder under Content\Messages; both paths are compared
+        /// in full form, so the separators GetDirectories returns do not matter.
         /// </summary>
         private void DeleteFiles()
         {
@@ -280,7 +280,7 @@ namespace PTCalc
             string[] ordners = System.IO.Directory.GetDirectories(AppDomain.CurrentDomain.BaseDirectory + @"Content\Messages");
             for (int i = 0; i <= (ordners.Length - 1); i++)
             {
-                if ((ordners[i] != AppDomain.CurrentDomain.BaseDirectory + @"Content\Messages\" + MySettingsProperty.Settings.lng))
+                if ((Path.GetFullPath(ordners[i]) != Path.GetFullPath(AppDomain.CurrentDomain.BaseDirectory + @"Content\Messages\" + MySettingsProperty.Settings.lng)))
                 {
                     System.IO.Directory.Delete(ordners[i], true);
                 }
@@ -458,14 +458,14 @@ namespace PTCalc
         }
 
         /// <summary>
-        /// True when target is dir itself or anything below it; the trailing backslash stops "C:\a"
+        /// True when target is dir itself or anything below it; the trailing separator stops "C:\a"
         /// from matching "C:\ab". The comparison ignores case, like Windows paths.
         /// </summary>
         private static bool IsInsideFolder(string folder, string target)
         {
-            string root = Path.GetFullPath(folder).TrimEnd('\\') + @"\";
+            string root = Path.GetFullPath(folder).TrimEnd(Path.DirectorySeparatorChar) + Path.DirectorySeparatorChar;
             string full = Path.GetFullPath(target);
-            return full.StartsWith(root, StringComparison.OrdinalIgnoreCase) || string.Equals(full.TrimEnd('\\') + @"\", root, StringComparison.OrdinalIgnoreCase);
+            return full.StartsWith(root, StringComparison.OrdinalIgnoreCase) || string.Equals(full.TrimEnd(Path.DirectorySeparatorChar) + Path.DirectorySeparatorChar, root, StringComparison.OrdinalIgnoreCase);
         }
 
         /// <summary>
