@@ -37,7 +37,9 @@ Public Class [Global]
     ''' </summary>
     Sub Session_Start(ByVal sender As Object, ByVal e As EventArgs)
         ' Fires when the session is started
-        Session("ConnStr") = "server=dbserver.example; database=product_catalog; user=YOUR_USER; pwd=YOUR_PASSWORD;"
+        Session("ConnStr") = System.Web.Configuration.WebConfigurationManager.AppSettings("ConnStr")
+        Session("ConnStrCMS") = System.Web.Configuration.WebConfigurationManager.AppSettings("ConnStrCMS")
+        Session("IDProjekat") = System.Web.Configuration.WebConfigurationManager.AppSettings("IDProjekat")
     End Sub
 
     Sub Application_BeginRequest(ByVal sender As Object, ByVal e As EventArgs)

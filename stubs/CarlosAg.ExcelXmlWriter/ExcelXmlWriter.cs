@@ -1,6 +1,7 @@
 // Stand-in for the CarlosAg.ExcelXmlWriter library: builds an Excel 2003 XML (SpreadsheetML) workbook, saves it and reads it back.
 using System.Collections.Generic;
 using System.Globalization;
+using System.IO;
 using System.Xml;
 
 namespace CarlosAg.ExcelXmlWriter
@@ -41,7 +42,7 @@ namespace CarlosAg.ExcelXmlWriter
         public void Load(string path)
         {
             var doc = new XmlDocument();
-            doc.Load(path);
+            using (var file = File.OpenRead(path)) doc.Load(file);
             var ns = new XmlNamespaceManager(doc.NameTable);
             ns.AddNamespace("ss", Ss);
             foreach (XmlElement ws in doc.SelectNodes("/ss:Workbook/ss:Worksheet", ns))

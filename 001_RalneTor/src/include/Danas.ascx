@@ -1,0 +1,2 @@
+<%@ Control %>
+<div class="text">Today is <%= DateTime.Today.ToString("D") %>.</div>

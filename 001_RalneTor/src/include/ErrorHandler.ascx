@@ -1,0 +1,2 @@
+<%@ Control %>
+<div class="text">This content is not available at the moment.</div>
