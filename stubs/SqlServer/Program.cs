@@ -1,7 +1,6 @@
 // Stand-in for SQL Server: a small TDS 7.4 server on 127.0.0.1 that hands each statement to SQLite (Mono.Data.Sqlite), one database per script <name>.sql.
 using System;
 using System.Collections.Generic;
-using System.Data;
 using System.Globalization;
 using System.IO;
 using System.Linq;
