@@ -583,7 +583,7 @@ namespace PTCalc
 
             while (dr.Read())
             {
-                local_Ids.Add(RuntimeHelpers.GetObjectValue(dr["recordid"]));
+                local_Ids.Add(Conversions.ToString(dr["recordid"]));
             }
 
             dr.Close();
@@ -631,8 +631,8 @@ namespace PTCalc
         private void DoIds(ArrayList localIds, ArrayList serverIds, ArrayList listForServer, ArrayList listForDelete)
         {
 
-            // Contains uses Equals, so database values and server strings match only when their
-            // types agree.
+            // Contains uses Equals: the local ids are read as strings (GetLocal_Ids), like the
+            // server's, so equal ids match whatever the column's type.
             for (int x = 0; x <= (localIds.Count - 1); x++) // Build List if you want to delete the Messages
             {
                 if (!serverIds.Contains(RuntimeHelpers.GetObjectValue(localIds[x])))
