@@ -148,6 +148,8 @@ namespace PTCalc
 			r["driverspeed"] = vBatchCheck[id]["driverspeed"];
 			r["drivenspeed"] = vBatchCheck[id]["drivenspeed"];
 			r["cc"] = vBatchCheck[id]["centerdistance"];
+			// Belt speed in m/s on the small pulley's datum diameter, as SolveSynch works it out.
+			Belt_speed = 3.14159 * (Smax / 30000) * (dVp / 2);
 			r["beltspeed"] = System.Math.Round(Belt_speed, 2);
 			r["Bpr"] = Bpr;
 			r["C3"] = C3;

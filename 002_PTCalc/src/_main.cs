@@ -15,7 +15,7 @@ using PTCalc.shorts;
 
 namespace PTCalc
 {
-    public class _main  : object {
+    public partial class _main  : object {
         public const double pi = 3.14159;
 
         public static bool CalledFromPlantMappingMulti = false;
@@ -1189,11 +1189,11 @@ namespace PTCalc
             // single-drive image.
             if (!CalledFromPlantMappingMulti)
             {
-                drw.Save(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayout.png", ici, ep);
+                drw.Save(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "images", "drivelayout.png"), ici, ep);
             }
             else
             {
-                drw.Save(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayoutM.png", ici, ep);
+                drw.Save(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "images", "drivelayoutM.png"), ici, ep);
             }
 
             p.Image = drw;

@@ -197,12 +197,13 @@ namespace PTCalc
             Table tblFooter;
             Image imLogo;
             PdfWriter writer;
+            System.IO.FileStream pdfFile = null;
             // ...and this writer messages are going to be addressed to the file
             try
             {
                 // FileMode.Create overwrites any earlier list. If the file can't be opened (for
                 // example, still open in a viewer), message 18 is shown and nothing is printed.
-                writer = PdfWriter.GetInstance(doc, new System.IO.FileStream(AppDomain.CurrentDomain.BaseDirectory + "itextsharpList.pdf", System.IO.FileMode.Create));
+                writer = PdfWriter.GetInstance(doc, pdfFile = new System.IO.FileStream(AppDomain.CurrentDomain.BaseDirectory + "itextsharpList.pdf", System.IO.FileMode.Create));
             }
             catch (Exception ex)
             {
@@ -366,8 +367,8 @@ namespace PTCalc
             }
             fontBlank = new Font(bsFont, 5);
             fontBlueBold = new Font(bsFont, 12);
-            fontBoldFrst = new Font(bsFont, 8, Font.BOLD);
-            fontBoldRed = new Font(bsFont, 8, Font.BOLD, Color.RED);
+            fontBoldFrst = new Font(bsFont, 8, iTextSharp.text.Font.BOLD);
+            fontBoldRed = new Font(bsFont, 8, iTextSharp.text.Font.BOLD, iTextSharp.text.Color.RED);
             //page Number
             doc.PageCount = 1;
             //Image
@@ -638,8 +639,11 @@ namespace PTCalc
             }
             // Close Document and show the output
             doc.Close();
+            // iTextSharp.LGPLv2.Core leaves the file open on Close: it is released here for the
+            // viewer and for the next report.
+            pdfFile.Close();
             // The finished file is opened with whatever program the shell associates with .pdf.
-            System.Diagnostics.Process.Start(AppDomain.CurrentDomain.BaseDirectory + "itextsharpList.pdf");
+            DocumentOpener.Open(AppDomain.CurrentDomain.BaseDirectory + "itextsharpList.pdf");
         }
 
 #endregion

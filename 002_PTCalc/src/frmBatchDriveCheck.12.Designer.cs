@@ -53,13 +53,14 @@ namespace PTCalc
 
             // PageSize.A4, marginLeft, marginRight, marginTop, marginBottom
             var document = new iTextSharp.text.Document();
+            FileStream pdfFile = null;
             document.SetPageSize(iTextSharp.text.PageSize.A4);
             document.SetMargins(96.4f, 34.3f, 68.35f, 10);
 
             try
             {
                 // create a PdfWriter that will listen to this doc
-                writer = iTextSharp.text.pdf.PdfWriter.GetInstance(document, new FileStream(AppDomain.CurrentDomain.BaseDirectory + @"itextsharp.pdf", FileMode.Create));
+                writer = iTextSharp.text.pdf.PdfWriter.GetInstance(document, pdfFile = new FileStream(AppDomain.CurrentDomain.BaseDirectory + @"itextsharp.pdf", FileMode.Create));
             }
             catch (Exception err)
             {
@@ -766,9 +767,12 @@ namespace PTCalc
             o.ShowText("2/2");
             o.EndText();
             document.Close();
+            // iTextSharp.LGPLv2.Core leaves the file open on Close: it is released here for the
+            // viewer and for the next report.
+            pdfFile.Close();
 
             // === show in a default viewer ===
-            Process.Start(AppDomain.CurrentDomain.BaseDirectory + @"itextsharp.pdf");
+            DocumentOpener.Open(AppDomain.CurrentDomain.BaseDirectory + @"itextsharp.pdf");
         }
     }
 }

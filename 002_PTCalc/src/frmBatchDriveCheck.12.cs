@@ -47,12 +47,13 @@ namespace PTCalc
 			// at absolute positions inside the bottom area.
 			document.SetMargins(96.4f, 34.3f, 68.35f, 10f);
 			PdfWriter writer;
+			FileStream pdfFile = null;
 			try
 			{
 				// FileMode.Create overwrites any earlier report. If the file cannot be opened, for
 				// example because a viewer still holds it, message 18 is shown and the method
 				// returns before the document is opened, so nothing else is written.
-				writer = PdfWriter.GetInstance(document, new FileStream(AppDomain.CurrentDomain.BaseDirectory + "itextsharp.pdf", FileMode.Create));
+				writer = PdfWriter.GetInstance(document, pdfFile = new FileStream(AppDomain.CurrentDomain.BaseDirectory + "itextsharp.pdf", FileMode.Create));
 			}
 			catch (Exception)
 			{
@@ -1588,7 +1589,10 @@ namespace PTCalc
 			// The document must be closed so that the file is complete before it is handed to the
 			// default PDF viewer.
 			document.Close();
-			Process.Start(AppDomain.CurrentDomain.BaseDirectory + "itextsharp.pdf");
+			// iTextSharp.LGPLv2.Core leaves the file open on Close: it is released here for the
+			// viewer and for the next report.
+			pdfFile.Close();
+			DocumentOpener.Open(AppDomain.CurrentDomain.BaseDirectory + "itextsharp.pdf");
 		}
 	}
 }

@@ -518,7 +518,7 @@ namespace PTCalc
 
             if (done)
             {
-                Process.Start(appName);
+                DocumentOpener.Open(appName);
             }
         }
 

@@ -1111,13 +1111,13 @@ namespace PTCalc
             cb.SetFontAndSize(bfComic, 8f);
             cb.ShowText("2/2");
             cb.EndText();
-            // Close writes the file and releases the stream. Process.Start must come after this,
+            // Close writes the file and releases the stream. DocumentOpener.Open must come after this,
             // or the viewer would see an incomplete file.
             document.Close();
             // The result filter is restored only on this normal path.
             vResults.RowFilter = picture;
             // The file is opened with whatever program the shell associates with .pdf.
-            System.Diagnostics.Process.Start(AppDomain.CurrentDomain.BaseDirectory + "itextsharpSingle.pdf");
+            DocumentOpener.Open(AppDomain.CurrentDomain.BaseDirectory + "itextsharpSingle.pdf");
         }
     }
 }

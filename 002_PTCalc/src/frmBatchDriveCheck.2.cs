@@ -449,12 +449,15 @@ namespace PTCalc
 						// Changing SelectedIndex can raise handlers that overwrite errp.Tag, so
 						// the tag is saved here and put back afterwards.
 						int tg = Conversions.ToInteger(errp.Tag);
-						cmbLength.SelectedIndex = cmbLength.FindStringExact(cmbLength.Text);
+						// The index is kept aside: under Mono, -1 moves the list both boxes share
+						// to its first row.
+						int idx = cmbLength.FindStringExact(cmbLength.Text);
+						cmbLength.SelectedIndex = idx;
 						// Setting -1 first makes sure the inch box raises its change event even
 						// when its index equals the new one, keeping the two lists in step by
 						// index.
 						cmbLengthIn.SelectedIndex = -1;
-						cmbLengthIn.SelectedIndex = cmbLength.SelectedIndex;
+						cmbLengthIn.SelectedIndex = idx;
 						errp.Tag = tg;
 					}
 					// The flag is cleared on every valid, non-empty, changed entry, whichever
@@ -509,11 +512,12 @@ namespace PTCalc
 				}
 				else
 				{
-					cmbLengthIn.SelectedIndex = cmbLengthIn.FindStringExact(cmbLengthIn.Text);
+					int idx = cmbLengthIn.FindStringExact(cmbLengthIn.Text);
+					cmbLengthIn.SelectedIndex = idx;
 					// Setting -1 first forces the millimetre box to raise its change event; the
 					// two lists rely on sharing the same index for the same belt.
 					cmbLength.SelectedIndex = -1;
-					cmbLength.SelectedIndex = cmbLengthIn.SelectedIndex;
+					cmbLength.SelectedIndex = idx;
 				}
 				vMessages.RowFilter = "id=3";
 				try

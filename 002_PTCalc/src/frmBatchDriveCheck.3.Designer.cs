@@ -13,7 +13,6 @@ using System.Runtime.CompilerServices;
 
 namespace PTCalc
 {
-    [global::Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
     public partial class frmBatchDriveCheck : Form
     {
             private Control FillLabels(Control container, string name)

@@ -36,6 +36,9 @@ namespace PTCalc
                 // stored integer match by value.
                 if (Operators.ConditionalCompareObjectEqual(row.Cells["id"].Value, SelectedRowID, false))
                 {
+                    // MultiSelect is off, but under Mono setting Selected does not unselect the
+                    // other rows.
+                    dgvListOfDrives.ClearSelection();
                     row.Selected = true;
                     return;
                 }
@@ -242,6 +245,7 @@ namespace PTCalc
             AddToList();
             FillListOfDrives();
             // The new entry is assumed to end up as the last row after the reload.
+            dgvListOfDrives.ClearSelection();
             dgvListOfDrives.Rows[dgvListOfDrives.RowCount - 1].Selected = true;
         }
 
@@ -301,6 +305,7 @@ namespace PTCalc
             int index = dgvListOfDrives.SelectedRows[0].Index;
             UpdateList(Conversions.ToInteger(dgvListOfDrives.SelectedRows[0].Cells["id"].Value));
             FillListOfDrives();
+            dgvListOfDrives.ClearSelection();
             dgvListOfDrives.Rows[index].Selected = true;
         }
 

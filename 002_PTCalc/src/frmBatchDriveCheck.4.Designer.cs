@@ -280,8 +280,8 @@ namespace PTCalc
                 return;
             if (this.isSynchBelt)
             {
-                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)this._unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
-                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)this._unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
                 if (Operators.CompareString(this.tbCD.Text, "", false) == 0)
                     this.tbCD.Text = Conversions.ToString(Math.Round(this.SynchDriver + this.SynchDriven, 2));
                 if (Operators.CompareString(this.tbCD.Text, "", false) != 0 && Conversions.ToDouble(this.tbCD.Text) <= this.SynchDriver / 2.0 + this.SynchDriven / 2.0)
@@ -308,8 +308,8 @@ namespace PTCalc
                 return;
             if (this.isSynchBelt)
             {
-                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)this._unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
-                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)this._unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
                 if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) <= 0.7 * (this.SynchDriver + this.SynchDriven))
                     this.SetRecomendedCenterDistance();
                 if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) >= 2.0 * (this.SynchDriver + this.SynchDriven))

@@ -186,8 +186,8 @@ namespace PTCalc
                     {
                         if (this.isSynchBelt)
                         {
-                            this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Interaction.IIf(My.MySettingsProperty.Settings.Inch, this._unitConverter.ConvertMMToInch(this.synchpitch), this.synchpitch)), 3.14159));
-                            this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject(Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Interaction.IIf(My.MySettingsProperty.Settings.Inch, this._unitConverter.ConvertMMToInch(this.synchpitch), this.synchpitch)), 3.14159));
+                            this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Interaction.IIf(My.MySettingsProperty.Settings.Inch, _unitConverter.ConvertMMToInch(this.synchpitch), this.synchpitch)), 3.14159));
+                            this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject(Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Interaction.IIf(My.MySettingsProperty.Settings.Inch, _unitConverter.ConvertMMToInch(this.synchpitch), this.synchpitch)), 3.14159));
                             diameterDifference = Math.Max(this.SynchDriver, this.SynchDriven) - Math.Min(this.SynchDriver, this.SynchDriven);
                             diameterSum = Math.Max(this.SynchDriver, this.SynchDriven) + Math.Min(this.SynchDriver, this.SynchDriven);
                         }
@@ -214,11 +214,14 @@ namespace PTCalc
                         }
                         else
                         {
+                            // The index is found first: under Mono, -1 moves the list both boxes share
+                            // to its first row.
+                            int idx = this.cmbLength.FindStringExact(this.cmbLength.Text);
                             if (!My.MySettingsProperty.Settings.Inch)
                             {
                                 this.cmbLengthIn.SelectedIndex = -1;
                             }
-                            this.cmbLength.SelectedIndex = this.cmbLength.FindStringExact(this.cmbLength.Text);
+                            this.cmbLength.SelectedIndex = idx;
                             if (this.cmbLengthIn.Items.Count > 0)
                             {
                                 this.cmbLengthIn.SelectedIndex = this.cmbLength.SelectedIndex;

@@ -7,32 +7,8 @@ using PTCalc.My;
 
 namespace PTCalc
 {
-    [DesignerGenerated()]
     public partial class frmBatchDriveCheck : Form
     {
-        private System.Data.DataView vMessages;
-        private System.Globalization.NumberFormatInfo numFormat;
-        private ArrayList arrL;
-        private double diamcorr;
-        private double SynchDriver;
-        private double SynchDriven;
-        private double RR;
-        private bool isSynchBelt;
-        private double corr;
-        private double synchpitch;
-        private double Belt_speed;
-
-        internal virtual TextBox tbSDriver { get; set; }
-        internal virtual TextBox tbSDriven { get; set; }
-        internal virtual ComboBox cmbDriver { get; set; }
-        internal virtual ComboBox cmbDriven { get; set; }
-        internal virtual PictureBox cbDriverPulley { get; set; }
-        internal virtual TextBox tbCD { get; set; }
-        internal virtual ComboBox cmbLength { get; set; }
-        internal virtual ComboBox cmbLengthIn { get; set; }
-        internal virtual ComboBox cmbBeltType { get; set; }
-        internal virtual DataGridViewTextBoxColumn id { get; set; }
-
         private void SetInchBeltLength()
         {
             var beltType = cmbBeltType.SelectedValue;

@@ -13,69 +13,8 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace PTCalc
 {
-    [DesignerGenerated()]
     public partial class frmBatchDriveCheck : Form
     {
-
-        OleDbConnection conn;
-        OleDbCommand comm;
-        OleDbDataReader dr;
-        string str;
-        DataView vBatchCheck;
-        ArrayList arrP;
-        double SynchDriver;
-        double SynchDriven;
-        double Dmin, Dmax;
-        bool isSynchBelt;
-        double CentreToCentreOfGrooves;
-        double EdgeOfPulley;
-        double OutsideDiameterDifferential;
-        double NAct;
-        string PulleyWidth;
-        string NumberOfGrooves;
-        string[] tlFit;
-        double OverallHeight;
-        double OverallWidth;
-        double OverallLength;
-        string SynchSprocketFaceWidth;
-        string[] cbArr;
-        ArrayList arrBelts;
-        NumberFormatInfo numFormat;
-
-        #region Properties
-
-        internal virtual TextBox tbCD { get; set; }
-        internal virtual ComboBox cmbNG { get; set; }
-        internal virtual DataGridView dgvResults { get; set; }
-        internal virtual TableLayoutPanel TableLayoutPanelBelts { get; set; }
-        internal virtual TextBox tbRPM { get; set; }
-        internal virtual TextBox tbSFV { get; set; }
-        internal virtual TextBox tbSFS { get; set; }
-        internal virtual TextBox tbTM { get; set; }
-        internal virtual TextBox tbSDriveRM { get; set; }
-        internal virtual TextBox tbSDriveNM { get; set; }
-
-        internal virtual TextBox tbMaxDriveR { get; set; }
-        internal virtual TextBox tbMaxDriveN { get; set; }
-
-        internal virtual TextBox tbSDriveNTol { get; set; }
-
-        internal virtual TextBox tbShaftDriveRM { get; set; }
-        internal virtual TextBox tbShaftDriveNM { get; set; }
-
-        internal virtual TextBox tbCDM { get; set; }
-        internal virtual TextBox tbCDTolPlus { get; set; }
-        internal virtual TextBox tbCDTolMinus { get; set; }
-        internal virtual Label lblMN { get; set; }
-
-        internal virtual DataGridViewTextBoxColumn machinenumsingle { get; set; }
-        internal virtual DataGridViewTextBoxColumn dsgn { get; set; }
-        internal virtual DataGridViewTextBoxColumn nogrooves { get; set; }
-        internal virtual DataGridViewTextBoxColumn centerdistance { get; set; }
-        internal virtual DataGridViewTextBoxColumn belttype { get; set; }
-        internal virtual DataGridViewTextBoxColumn id { get; set; }
-        #endregion
-
         /// <summary>
         /// Returns the taper-lock bush fit for a pulley of the given datum diameter, or "" when the
         /// diameter is not in arrP, the catalogue has no matching row, the design contains "RSB"

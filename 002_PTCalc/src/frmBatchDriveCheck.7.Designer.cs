@@ -385,15 +385,15 @@ namespace PTCalc
                     object beltId = dataTable.Rows[index8]["beltid"];
                     if (Conversions.ToBoolean(Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 30, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 31, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 32, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 33, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 34, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 35, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 36, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 37, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 38, false)) ? (object)true : (object)false))
                     {
-                        dataTable.Rows[index8]["NoBelts"] = (object)Math.Round(this._unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["NoBelts"])), 3);
+                        dataTable.Rows[index8]["NoBelts"] = (object)Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["NoBelts"])), 3);
                     }
                     else
                     {
-                        dataTable.Rows[index8]["DriveR"] = (object)Math.Round(this._unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveR"])), 3);
-                        dataTable.Rows[index8]["DriveN"] = (object)Math.Round(this._unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveN"])), 3);
+                        dataTable.Rows[index8]["DriveR"] = (object)Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveR"])), 3);
+                        dataTable.Rows[index8]["DriveN"] = (object)Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveN"])), 3);
                     }
-                    dataTable.Rows[index8]["CD"] = (object)Math.Round(this._unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["CD"])), 3);
-                    dataTable.Rows[index8]["BeltSpeed"] = (object)Math.Round(this._unitConverter.ConvertMdivideSToFootdevideMin(Conversions.ToDouble(dataTable.Rows[index8]["BeltSpeed"])), 3);
+                    dataTable.Rows[index8]["CD"] = (object)Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["CD"])), 3);
+                    dataTable.Rows[index8]["BeltSpeed"] = (object)Math.Round(_unitConverter.ConvertMdivideSToFootdevideMin(Conversions.ToDouble(dataTable.Rows[index8]["BeltSpeed"])), 3);
                 }
             }
             var dataView = dataTable.DefaultView;

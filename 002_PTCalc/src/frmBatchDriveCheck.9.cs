@@ -125,7 +125,7 @@ namespace PTCalc
 
 				// The path is relative to the application base directory. FromFile throws if the
 				// file is missing.
-				img.Image = Bitmap.FromFile(AppDomain.CurrentDomain.BaseDirectory + @"images\Belt tension gauge.jpg");
+				img.Image = Bitmap.FromFile(AppDomain.CurrentDomain.BaseDirectory + "images/Belt tension gauge.jpg");
 				img.SizeMode = PictureBoxSizeMode.AutoSize;
 				tbl.Controls.Add(img, 0, q + 7);
 				tbl.SetColumnSpan(img, 3);
@@ -148,7 +148,7 @@ namespace PTCalc
 				txt.AutoSize = true;
 
 				img = new PictureBox();
-				img.Image = Bitmap.FromFile(AppDomain.CurrentDomain.BaseDirectory + @"images\CALNORA Belt Frequency Meter.jpg");
+				img.Image = Bitmap.FromFile(AppDomain.CurrentDomain.BaseDirectory + "images/CALNORA Belt Frequency Meter.jpg");
 				img.SizeMode = PictureBoxSizeMode.AutoSize;
 				tbl.Controls.Add(img, 0, q + 9);
 				tbl.SetColumnSpan(img, 3);

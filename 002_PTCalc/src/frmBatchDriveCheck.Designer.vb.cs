@@ -120,7 +120,7 @@ namespace PTCalc
             if (!less)
             {
                 p = new PictureBox();
-                p.Image = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory + @"images\Belt tension gauge.jpg");
+                p.Image = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory + "images/Belt tension gauge.jpg");
                 p.SizeMode = PictureBoxSizeMode.AutoSize;
                 p2.Controls.Add(p, 0, r + 7);
                 p2.SetColumnSpan(p, 3);
@@ -145,7 +145,7 @@ namespace PTCalc
 
 
                 p = new PictureBox();
-                p.Image = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory + @"images\CALNORA Belt Frequency Meter.jpg");
+                p.Image = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory + "images/CALNORA Belt Frequency Meter.jpg");
                 p.SizeMode = PictureBoxSizeMode.AutoSize;
                 p2.Controls.Add(p, 0, r + 9);
                 p2.SetColumnSpan(p, 3);
@@ -196,6 +196,7 @@ namespace PTCalc
             // Picks the batch record for the selected grid row; the code takes the first match.
             vBatchCheck.RowFilter = Conversions.ToString(Operators.ConcatenateObject("id = ", dgvResults.SelectedRows[0].Cells["batchid"].Value));
             object refType = vBatchCheck[0]["belttype"];
+            FillListedPulleys(Conversions.ToInteger(refType));
             // Belt types 30 to 38 are treated as synchronous belts; every other type goes through
             // the V-belt force path.
             if (Conversions.ToBoolean(Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 30, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 31, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 32, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 33, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 34, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 35, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 36, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 37, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(refType, 38, false)) ? 1 : 0))
@@ -241,6 +242,20 @@ namespace PTCalc
             }
 
             SendToPdf_iTextSharp();
+        }
+
+        /// <summary>
+        /// arrP for the drive whose details are shown: the listed diameters of its pulley family,
+        /// as FillCmbPulleys lists them for the belt type of the input (frmBatchRedesign fills it
+        /// per drive with its FillCmbPulleys(belttype)).
+        /// </summary>
+        private void FillListedPulleys(int belttype)
+        {
+            var listed = new DataSet();
+            new System.Data.OleDb.OleDbDataAdapter("select iif(status=2, DatumDiam + ' #', DatumDiam) as diam from PulleysDiameters where status in (1,2) and belt_id=" + Conversions.ToString(GetDifferentPulleysId(belttype)), conn).Fill(listed);
+            arrP = new System.Collections.ArrayList();
+            foreach (DataRow p in listed.Tables[0].Rows)
+                arrP.Add(p["diam"]);
         }
     }
 }
