@@ -5,7 +5,6 @@ Namespace PTCalc
 Partial Public Class frmBatchRedesign
     Inherits Form
 
-    Public Property vBatchCheck As DataView
 
     ''' <summary>
     ''' Fills OverallWidth, OverallHeight and OverallLength in mm for a drive with n grooves. When n

@@ -6,7 +6,6 @@ Namespace PTCalc
 Partial Public Class frmBatchRedesign
     Inherits System.Windows.Forms.Form
 
-    Public Property vBatchCheck As DataView
     Public Property vSingleSolutions As DataView
     Public Property vProposedSolutions As DataView
     Public Property VDet As DataView

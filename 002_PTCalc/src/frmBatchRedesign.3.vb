@@ -63,7 +63,6 @@ Partial Public Class frmBatchRedesign
                     b = False
                 Else
                     errp.SetError(tbSFmax, "")
-                    b = True
                 End If
             End If
         End If

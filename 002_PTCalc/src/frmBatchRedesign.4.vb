@@ -2,10 +2,7 @@ Namespace PTCalc
 Partial Public Class frmBatchRedesign
     Inherits System.Windows.Forms.Form
 
-    Public Property vBatchCheck As DataView
 
-    Public Property vSingleSolutions As DataView
-    Public Property vFilters2 As DataView
 
     Private Sub StartRedesign()
         Dim startDateTime As String = Now.ToString
