@@ -1,0 +1,235 @@
+using System;
+using System.Collections;
+using System.Diagnostics;
+using System.Drawing;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Threading;
+using System.Windows.Forms;
+using Xunit;
+
+namespace PTCalc.Tests
+{
+    /// <summary>
+    /// Jobs 5, 6, 7 and 10 of frmBatchDriveCheck as a user runs them on the program's own database:
+    /// check the list, detail a result and report it as PDF, redesign a drive, and the same in
+    /// inches. A timer answers the dialogs a handler opens; the written files are handed to an
+    /// xdg-open of the test's own, which records them instead of starting a viewer.
+    /// </summary>
+    public class JobsSolveTests : IDisposable
+    {
+        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
+        private static readonly string Dir;
+        private static string OpenedLog;
+        private static readonly object Settings = typeof(_main).Assembly.GetType("PTCalc.My.MySettingsProperty").GetProperty("Settings", BindingFlags.Static | BindingFlags.NonPublic | BindingFlags.Public).GetValue(null);
+        private frmBatchDriveCheck F;
+
+        static JobsSolveTests()
+        {
+            // The program appends file names to the base directory, which lacks its separator in
+            // the runner's test domain.
+            Dir = AppDomain.CurrentDomain.BaseDirectory;
+            if (!Dir.EndsWith("/"))
+                ((AppDomainSetup)typeof(AppDomain).GetMethod("getSetup", Any).Invoke(AppDomain.CurrentDomain, null)).ApplicationBase = Dir += "/";
+        }
+
+        /// <summary>
+        /// Before any test of the assembly runs: the files the program opens (DocumentOpener) go to
+        /// an xdg-open of the tests' own, which records them, so no test starts a viewer (a terminal
+        /// browser would keep the run waiting).
+        /// </summary>
+        [System.Runtime.CompilerServices.ModuleInitializer]
+        internal static void RecordOpenedFiles()
+        {
+            string bin = Path.Combine(Path.GetTempPath(), "ptcalc-open-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(bin);
+            OpenedLog = Path.Combine(bin, "opened");
+            File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh\necho \"$1\" >> \"" + OpenedLog + "\"\n");
+            Process.Start("chmod", "+x " + Path.Combine(bin, "xdg-open")).WaitForExit();
+            Environment.SetEnvironmentVariable("PATH", bin + ":" + Environment.GetEnvironmentVariable("PATH"));
+        }
+
+        /// <summary>Opens the form (Form_Load) on a list of the given BatchCheck rows.</summary>
+        private void Start(params string[] drives)
+        {
+            F = new frmBatchDriveCheck();
+            F.Show();
+            var conn = (JetSql.JetConnection)typeof(frmBatchDriveCheck).GetField("conn", Any).GetValue(F);
+            conn.Open();
+            foreach (string sql in new[] { "delete from BatchCheck" }.Concat(drives.Select(d => "insert into BatchCheck (machinenumber, belttype, dsgn, nogrooves, motorpower, servicefactor, driverspeed, drivenspeed, driverdiameter, drivendiameter, centerdistance, beltlength) values (" + d + ")")))
+                ((JetSql.JetCommand)Activator.CreateInstance(typeof(_main).Assembly.GetType("System.Data.OleDb.OleDbCommand"), sql, conn)).ExecuteNonQuery();
+            conn.Close();
+            Call("FillListOfDrives");
+        }
+
+        public void Dispose() => F?.Dispose();
+
+        private object Call(string method, params object[] args) => typeof(frmBatchDriveCheck).GetMethod(method, Any).Invoke(F, args);
+        private T C<T>(string name) where T : Control => (T)F.Controls.Find(name, true)[0];
+        private int Tab => C<TabControl>("TabControl1").SelectedIndex;
+        private ArrayList Belts => (ArrayList)typeof(frmBatchDriveCheck).GetField("arrBelts", Any).GetValue(F);
+
+        /// <summary>Runs a handler as a click; the modal boxes it opens get answer (a message box is closed).</summary>
+        private void Click(string handler, Action<Form> answer = null, object sender = null)
+        {
+            using (var timer = new System.Windows.Forms.Timer { Interval = 100 })
+            {
+                timer.Tick += (s, e) => { foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList()) (answer ?? (m => m.Close()))(f); };
+                timer.Start();
+                Call(handler, sender ?? F, EventArgs.Empty);
+            }
+        }
+
+        /// <summary>The written file was handed to the viewer.</summary>
+        private static void Opened(string name) => Assert.True(SpinWait.SpinUntil(() => File.Exists(OpenedLog) && File.ReadAllText(OpenedLog).Contains(Dir + name), 5000));
+
+        /// <summary>The file was written as a PDF and handed to the viewer.</summary>
+        private static byte[] Pdf(string name)
+        {
+            byte[] pdf = File.ReadAllBytes(Dir + name);
+            Assert.StartsWith("%PDF", System.Text.Encoding.ASCII.GetString(pdf, 0, Math.Min(4, pdf.Length)));
+            Opened(name);
+            return pdf;
+        }
+
+        private const string M1 = "'M1', 7, 'SPA1320', 3, 7.5, 1.2, 1450, 725, 112, 224, 400, 1320";
+        private const string M2 = "'M2', 36, '1200-8M-30', 30, 5.5, 1.4, 1450, 725, 30, 60, 400, 1200";
+        private const string M3 = "'M3', 2, 'A50', 2, 4, 1.2, 1450, 725, 100, 200, 400, 1304";
+
+        [Fact]
+        public void Job5_CheckTheList_ResultsWithColouredWarnings_ColumnsAndExcel()
+        {
+            Start(M1, M2, M3);
+            Click("btnSolve_Click");
+            DataGridView g = C<DataGridView>("dgvResults");
+            Assert.Equal(1, Tab);
+            Assert.Equal(new[] { "1.21", "2.72", "0.92" }, g.Rows.Cast<DataGridViewRow>().Select(r => r.Cells["ActSF"].Value));
+            Assert.Equal(new[] { "8.5", "5.8", "7.59" }, g.Rows.Cast<DataGridViewRow>().Select(r => r.Cells["beltspeedsingle"].Value));
+            Assert.Equal(new[] { Color.Green, Color.Orange, Color.Red }, g.Rows.Cast<DataGridViewRow>().Select(r => r.Cells["WarningTxt"].Style.ForeColor));
+            Assert.Equal("OK", g.Rows[0].Cells["WarningTxt"].Value);
+
+            Click("lblSelectColumnsSingle_Click", f => { ((CheckBox)f.Controls.Find("cb_ccsingle", true)[0]).Checked = false; ((Button)f.AcceptButton).PerformClick(); });
+            Assert.False(g.Columns["ccsingle"].Visible);
+            Assert.True(g.Columns["ActSF"].Visible);
+
+            Click("pbExportToExcelSingle_Click");
+            string xls = File.ReadAllText(Dir + "BatchDriveCheck.xls");
+            Assert.Contains("Service factor below the required range", xls);
+            Assert.Contains("Actual service factor", xls);
+            Assert.DoesNotContain("Center distance (mm)", xls);
+            Opened("BatchDriveCheck.xls");
+        }
+
+        [Fact]
+        public void Job6_DetailsOfASelectedResult_DrawnAndEachReportedAsPdf()
+        {
+            Start(M1, M2);
+            Click("btnSolve_Click");
+            DataGridView g = C<DataGridView>("dgvResults");
+            g.Rows[0].Selected = true;
+            Click("tlpDetails_Click");
+            Assert.Equal(2, Tab);
+            Assert.NotNull(C<PictureBox>("pbDrw").Image);
+            Assert.Contains(C<TableLayoutPanel>("TableLayoutPanelDetails").Controls.Cast<Control>(), c => c.Text == "3SPA112"); // catalogue pulley
+            Click("btnPdf_Click");
+            byte[] first = Pdf("itextsharp.pdf");
+
+            g.Rows[1].Selected = true;
+            Click("tlpDetails_Click");
+            Click("btnPdf_Click");
+            Assert.NotEqual(first, Pdf("itextsharp.pdf")); // the second report replaces the first
+        }
+
+        [Fact]
+        public void Job7_RedesignOfASelectedDrive_SolutionsDetailsAndPdfs()
+        {
+            Start(M1, M2);
+            Click("btnSolve_Click");
+            C<DataGridView>("dgvResults").Rows[0].Selected = true;
+            Click("tlpDetails_Click");
+            Click("btnNext3_Click");
+            Assert.Equal(3, Tab);
+            Assert.Equal(new[] { "7.5", "49.39", "1.2", "1450", "725", "400" }, new[] { "tbRPM", "tbTM", "tbSFV", "tbSDriveRM", "tbSDriveNM", "tbCDM" }.Select(n => C<TextBox>(n).Text));
+
+            // Service factors for a medium-duty machine, up to 10 h a day, soft start.
+            Click("btnSF_Click", f => { f.Controls.OfType<GroupBox>().SelectMany(b => b.Controls.OfType<RadioButton>()).First(r => r.Text == "medium duty").Checked = true; ((Button)f.AcceptButton).PerformClick(); });
+            Assert.Equal("1.1", C<TextBox>("tbSFV").Text);
+            Assert.Equal("1.3", C<TextBox>("tbSFS").Text);
+            Assert.Equal(new[] { 2, 7, 36 }, Belts.Cast<int>().OrderBy(b => b)); // the belts able to carry 7.5 kW
+            Click("SelectAllSynch_Click");
+            Assert.Equal(Enumerable.Range(30, 9), Belts.Cast<int>().OrderBy(b => b));
+            Click("ChkDblClick", null, C<PictureBox>("cb8M"));  // its category: the HTD belts
+            Assert.Equal(Enumerable.Range(35, 4), Belts.Cast<int>().OrderBy(b => b));
+            Click("ChkChanged", null, C<PictureBox>("cbSPA"));
+            Click("btnNext4_Click");
+            Assert.Equal(4, Tab);
+
+            Click("btnSolveMulti_Click");
+            DataGridView g = C<DataGridView>("dgvResults2");
+            Assert.Equal(14, g.Rows.Count);
+            Assert.Equal(new object[] { "VALNEMEX SPA1400", 2.0, 132.0, 250.0, "100.000" }, new[] { "Belt2", "NB2", "DriveR", "DriveN", "PriceIndex" }.Select(c => g.Rows[0].Cells[c].Value));
+            Assert.Contains(g.Rows.Cast<DataGridViewRow>(), r => ((string)r.Cells["Belt2"].Value).Contains("-8M-"));
+            // The checked drive itself, at the centre distance its belt length gives (392 mm for 400).
+            DataGridViewRow own = g.Rows.Cast<DataGridViewRow>().Single(r => (string)r.Cells["Belt2"].Value == "VALNEMEX SPA1320" && (double)r.Cells["DriveR"].Value == 112);
+            Assert.Equal(1.204, (double)own.Cells["ActualSF"].Value, 3);
+            Click("cbTB_Click", null, C<PictureBox>("cbTB"));  // pulleys for a taper bush off: the catalogue has no others
+            Click("btnSolveMulti_Click");
+            Assert.Equal(0, g.Rows.Count);
+            Click("cbTB_Click", null, C<PictureBox>("cbTB"));
+            Click("cbStock_Click", null, C<PictureBox>("cbStock"));  // nothing of these drives is in stock
+            Click("btnSolveMulti_Click");
+            Assert.Equal(0, g.Rows.Count);
+            Click("cbStock_Click", null, C<PictureBox>("cbStock"));
+            Click("btnSolveMulti_Click");
+            Click("btnListPDF_Click");
+            Pdf("itextsharpList.pdf");
+
+            g.Rows[0].Selected = true;
+            Click("tlpDetails2_Click");
+            Assert.Equal(5, Tab);
+            Assert.NotNull(C<PictureBox>("pbDrwD").Image);
+            File.Delete(Dir + "itextsharp.pdf");
+            Click("btnPdf2_Click");
+            Pdf("itextsharp.pdf");
+        }
+
+        [Fact]
+        public void Job10_InchMode_CheckAndRedesignInInches()
+        {
+            PropertyInfo inch = Settings.GetType().GetProperty("Inch");
+            inch.SetValue(Settings, true);
+            try
+            {
+                // 10 HP, pulleys 4.409 and 8.819 in., 15.75 in. apart, belt 51.97 in.: M1 in inches.
+                Start("'M1', 7, 'SPA1320', 3, 10, 1.2, 1450, 725, 4.409, 8.819, 15.75, 51.97");
+                Click("btnSolve_Click");
+                DataGridView g = C<DataGridView>("dgvResults");
+                Assert.Equal("1.21", g.Rows[0].Cells["ActSF"].Value);
+                g.Rows[0].Selected = true;
+                Click("btnNext3_Click");
+                C<TextBox>("tbSFS").Text = "1.4";
+                Click("DeselectAll_Click");
+                Click("ChkChanged", null, C<PictureBox>("cbSPA"));
+                Click("btnNext4_Click");
+                Click("btnSolveMulti_Click");
+                DataGridViewRow same = C<DataGridView>("dgvResults2").Rows.Cast<DataGridViewRow>().First(r => (double)r.Cells["DriveR"].Value == 4.409);
+                Assert.Equal(new object[] { 3.0, 8.819, 15.443, 725.0 }, new[] { "NB2", "DriveN", "CD", "DrivenS" }.Select(c => same.Cells[c].Value));
+                Assert.Equal(1673.9, (double)same.Cells["BeltSpeed"].Value, 1);  // ft/min
+            }
+            finally
+            {
+                inch.SetValue(Settings, false);
+            }
+        }
+    }
+}
+
+namespace System.Runtime.CompilerServices
+{
+    /// <summary>Marks a module initializer (C# 9), an attribute .NET Framework 4.8 does not have.</summary>
+    [AttributeUsage(AttributeTargets.Method)]
+    internal sealed class ModuleInitializerAttribute : Attribute
+    {
+    }
+}
