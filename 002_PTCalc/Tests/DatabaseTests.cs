@@ -4,6 +4,7 @@ using System.IO;
 using System.Reflection;
 using System.Windows.Forms;
 using Xunit;
+using static PTCalc.Tests.TestSupport;
 
 namespace PTCalc.Tests
 {
@@ -13,20 +14,9 @@ namespace PTCalc.Tests
     /// </summary>
     public class DatabaseTests
     {
-        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
-        private static readonly object Settings = typeof(_main).Assembly.GetType("PTCalc.My.MySettingsProperty").GetProperty("Settings", BindingFlags.Static | BindingFlags.NonPublic | BindingFlags.Public).GetValue(null);
-        private static readonly PropertyInfo Inch = Settings.GetType().GetProperty("Inch");
-
         static DatabaseTests()
         {
-            // The program appends "PTCalc.mdb" to the base directory, which ends with a separator
-            // for a program but not for the test domain the xunit runner makes (Mono keeps the
-            // domain's live setup behind getSetup).
-            string dir = AppDomain.CurrentDomain.BaseDirectory;
-            if (!dir.EndsWith("/"))
-                ((AppDomainSetup)typeof(AppDomain).GetMethod("getSetup", Any).Invoke(AppDomain.CurrentDomain, null)).ApplicationBase = dir + "/";
-            // The database is made again from the script built with the tests.
-            File.Delete(AppDomain.CurrentDomain.BaseDirectory + "PTCalc.mdb");
+            FreshDatabase();
         }
 
         [Fact]

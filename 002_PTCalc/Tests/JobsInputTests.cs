@@ -4,6 +4,7 @@ using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using Xunit;
+using static PTCalc.Tests.TestSupport;
 
 namespace PTCalc.Tests
 {
@@ -15,16 +16,11 @@ namespace PTCalc.Tests
     /// </summary>
     public class JobsInputTests : IDisposable
     {
-        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
         private readonly frmBatchDriveCheck F;
 
         public JobsInputTests()
         {
-            // xunit gives the test domain its folder without the closing separator the program's
-            // paths (BaseDirectory + "PTCalc.mdb") expect.
-            if (!AppDomain.CurrentDomain.BaseDirectory.EndsWith("/"))
-                ((AppDomainSetup)typeof(AppDomain).GetMethod("getSetup", Any).Invoke(AppDomain.CurrentDomain, null)).ApplicationBase += "/";
-            File.Delete(AppDomain.CurrentDomain.BaseDirectory + "PTCalc.mdb");
+            FreshDatabase();
             F = Open();
         }
 
@@ -60,33 +56,6 @@ namespace PTCalc.Tests
             Type("tbSDriven", "725");
             Type("cmbDriver", "100");
             Type("tbCD", "500");
-        }
-
-        /// <summary>Runs a handler; every modal form it opens is given to answer.</summary>
-        private static void Answering(Action<Form> answer, Action handler)
-        {
-            Exception failed = null;
-            using (var t = new Timer { Interval = 50 })
-            {
-                t.Tick += (s, e) =>
-                {
-                    Form modal = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Modal);
-                    try
-                    {
-                        if (modal != null)
-                            answer(modal);
-                    }
-                    catch (Exception ex)
-                    {
-                        failed = ex;
-                        modal.Close();
-                    }
-                };
-                t.Start();
-                handler();
-            }
-            if (failed != null)
-                throw failed;
         }
 
         private static void Press(Form box, string button) => box.Controls.OfType<Button>().First(b => b.Text == button).PerformClick();
@@ -186,7 +155,7 @@ namespace PTCalc.Tests
 
             // The exported drive comes back as M-2 without its torque.
             var book = new CarlosAg.ExcelXmlWriter.Workbook();
-            book.Load(AppDomain.CurrentDomain.BaseDirectory + "BatchDriveCheck.xls");
+            book.Load(Dir + "BatchDriveCheck.xls");
             book.Worksheets[0].Table.Rows[1].Cells[0].Data.Text = "M-2";
             book.Worksheets[0].Table.Rows[1].Cells[4].Data.Text = "";
             string edited = Path.Combine(Path.GetTempPath(), "ptcalc-" + Guid.NewGuid().ToString("N") + ".xls");
@@ -211,11 +180,7 @@ namespace PTCalc.Tests
         public void Job9_Language_FormLoadFillsTheFormForTheSetLanguage()
         {
             // A text of the form for language 1, on the form's connection to the database.
-            var conn = (JetSql.JetConnection)typeof(frmBatchDriveCheck).GetField("conn", Any).GetValue(F);
-            conn.Open();
-            ((JetSql.JetCommand)Activator.CreateInstance(typeof(frmBatchDriveCheck).Assembly.GetType("System.Data.OleDb.OleDbCommand"),
-                "insert into Labels (pgid, controlid, lng_id, txt, fontsize, fontbold) values ('plantmapping', 'lblBelt', 1, 'Belt<br>type', 12, 1)", conn)).ExecuteNonQuery();
-            conn.Close();
+            Execute(F, "insert into Labels (pgid, controlid, lng_id, txt, fontsize, fontbold) values ('plantmapping', 'lblBelt', 1, 'Belt<br>type', 12, 1)");
             F.Close();
             using (var f = Open())
             {

@@ -1,13 +1,12 @@
 using System;
 using System.Collections;
-using System.Diagnostics;
 using System.Drawing;
 using System.IO;
 using System.Linq;
 using System.Reflection;
-using System.Threading;
 using System.Windows.Forms;
 using Xunit;
+using static PTCalc.Tests.TestSupport;
 
 namespace PTCalc.Tests
 {
@@ -19,47 +18,15 @@ namespace PTCalc.Tests
     /// </summary>
     public class JobsSolveTests : IDisposable
     {
-        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
-        private static readonly string Dir;
-        private static string OpenedLog;
-        private static readonly object Settings = typeof(_main).Assembly.GetType("PTCalc.My.MySettingsProperty").GetProperty("Settings", BindingFlags.Static | BindingFlags.NonPublic | BindingFlags.Public).GetValue(null);
         private frmBatchDriveCheck F;
-
-        static JobsSolveTests()
-        {
-            // The program appends file names to the base directory, which lacks its separator in
-            // the runner's test domain.
-            Dir = AppDomain.CurrentDomain.BaseDirectory;
-            if (!Dir.EndsWith("/"))
-                ((AppDomainSetup)typeof(AppDomain).GetMethod("getSetup", Any).Invoke(AppDomain.CurrentDomain, null)).ApplicationBase = Dir += "/";
-        }
-
-        /// <summary>
-        /// Before any test of the assembly runs: the files the program opens (DocumentOpener) go to
-        /// an xdg-open of the tests' own, which records them, so no test starts a viewer (a terminal
-        /// browser would keep the run waiting).
-        /// </summary>
-        [System.Runtime.CompilerServices.ModuleInitializer]
-        internal static void RecordOpenedFiles()
-        {
-            string bin = Path.Combine(Path.GetTempPath(), "ptcalc-open-" + Guid.NewGuid().ToString("N"));
-            Directory.CreateDirectory(bin);
-            OpenedLog = Path.Combine(bin, "opened");
-            File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh\necho \"$1\" >> \"" + OpenedLog + "\"\n");
-            Process.Start("chmod", "+x " + Path.Combine(bin, "xdg-open")).WaitForExit();
-            Environment.SetEnvironmentVariable("PATH", bin + ":" + Environment.GetEnvironmentVariable("PATH"));
-        }
 
         /// <summary>Opens the form (Form_Load) on a list of the given BatchCheck rows.</summary>
         private void Start(params string[] drives)
         {
+            FreshDatabase();
             F = new frmBatchDriveCheck();
             F.Show();
-            var conn = (JetSql.JetConnection)typeof(frmBatchDriveCheck).GetField("conn", Any).GetValue(F);
-            conn.Open();
-            foreach (string sql in new[] { "delete from BatchCheck" }.Concat(drives.Select(d => "insert into BatchCheck (machinenumber, belttype, dsgn, nogrooves, motorpower, servicefactor, driverspeed, drivenspeed, driverdiameter, drivendiameter, centerdistance, beltlength) values (" + d + ")")))
-                ((JetSql.JetCommand)Activator.CreateInstance(typeof(_main).Assembly.GetType("System.Data.OleDb.OleDbCommand"), sql, conn)).ExecuteNonQuery();
-            conn.Close();
+            Execute(F, drives.Select(d => "insert into BatchCheck (machinenumber, belttype, dsgn, nogrooves, motorpower, servicefactor, driverspeed, drivenspeed, driverdiameter, drivendiameter, centerdistance, beltlength) values (" + d + ")").ToArray());
             Call("FillListOfDrives");
         }
 
@@ -71,18 +38,8 @@ namespace PTCalc.Tests
         private ArrayList Belts => (ArrayList)typeof(frmBatchDriveCheck).GetField("arrBelts", Any).GetValue(F);
 
         /// <summary>Runs a handler as a click; the modal boxes it opens get answer (a message box is closed).</summary>
-        private void Click(string handler, Action<Form> answer = null, object sender = null)
-        {
-            using (var timer = new System.Windows.Forms.Timer { Interval = 100 })
-            {
-                timer.Tick += (s, e) => { foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList()) (answer ?? (m => m.Close()))(f); };
-                timer.Start();
-                Call(handler, sender ?? F, EventArgs.Empty);
-            }
-        }
-
-        /// <summary>The written file was handed to the viewer.</summary>
-        private static void Opened(string name) => Assert.True(SpinWait.SpinUntil(() => File.Exists(OpenedLog) && File.ReadAllText(OpenedLog).Contains(Dir + name), 5000));
+        private void Click(string handler, Action<Form> answer = null, object sender = null) =>
+            Answering(answer ?? (m => m.Close()), () => Call(handler, sender ?? F, EventArgs.Empty));
 
         /// <summary>The file was written as a PDF and handed to the viewer.</summary>
         private static byte[] Pdf(string name)
@@ -197,8 +154,7 @@ namespace PTCalc.Tests
         [Fact]
         public void Job10_InchMode_CheckAndRedesignInInches()
         {
-            PropertyInfo inch = Settings.GetType().GetProperty("Inch");
-            inch.SetValue(Settings, true);
+            Inch.SetValue(Settings, true);
             try
             {
                 // 10 HP, pulleys 4.409 and 8.819 in., 15.75 in. apart, belt 51.97 in.: M1 in inches.
@@ -219,17 +175,8 @@ namespace PTCalc.Tests
             }
             finally
             {
-                inch.SetValue(Settings, false);
+                Inch.SetValue(Settings, false);
             }
         }
-    }
-}
-
-namespace System.Runtime.CompilerServices
-{
-    /// <summary>Marks a module initializer (C# 9), an attribute .NET Framework 4.8 does not have.</summary>
-    [AttributeUsage(AttributeTargets.Method)]
-    internal sealed class ModuleInitializerAttribute : Attribute
-    {
     }
 }

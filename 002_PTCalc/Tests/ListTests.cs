@@ -4,6 +4,7 @@ using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using Xunit;
+using static PTCalc.Tests.TestSupport;
 
 namespace PTCalc.Tests
 {
@@ -12,14 +13,10 @@ namespace PTCalc.Tests
     /// </summary>
     public class ListTests
     {
-        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
         private readonly frmBatchDriveCheck f = new frmBatchDriveCheck();
 
         public ListTests()
         {
-            // As in DatabaseTests: the program's base directory ends with a separator.
-            if (!AppDomain.CurrentDomain.BaseDirectory.EndsWith("/"))
-                ((AppDomainSetup)typeof(AppDomain).GetMethod("getSetup", Any).Invoke(AppDomain.CurrentDomain, null)).ApplicationBase += "/";
             f.CreateControl();
             Call("Form_Load", f, EventArgs.Empty);
             ((ComboBox)Find("cmbBeltType")).SelectedValue = 7;   // SPA
@@ -30,15 +27,7 @@ namespace PTCalc.Tests
         private Control Find(string name) => f.Controls.Find(name, true)[0];
 
         /// <summary>Clicks "Add to list", closing the message box it may show.</summary>
-        private void AddToList()
-        {
-            using (var timer = new Timer { Interval = 200 })
-            {
-                timer.Tick += (s, e) => Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.Modal)?.Close();
-                timer.Start();
-                Call("btnAddToList_Click", f, EventArgs.Empty);
-            }
-        }
+        private void AddToList() => Answering(x => x.Close(), () => Call("btnAddToList_Click", f, EventArgs.Empty));
 
         private DataRowView[] Rows(string machine)
         {
