@@ -171,11 +171,8 @@ Public Class BatchRedesignTests
                     End Sub, Sub() Click(C(Of Label)(frm, "lblSelectColumnsSingle")))
         Dim path = AppDomain.CurrentDomain.BaseDirectory & "MultipleSolutionList.xls"
         IO.File.Delete(path)
-        Try
-            WithDialogs(Sub(f) f.Close(), Sub() Click(C(Of PictureBox)(frm, "pbExportToExcelMulti")))
-        Catch ex As ComponentModel.Win32Exception
-            ' No program here opens .xls files: the export starts one on the workbook it has written.
-        End Try
+        WithDialogs(Sub(f) f.Close(), Sub() Click(C(Of PictureBox)(frm, "pbExportToExcelMulti")))
+        Assert.True(Opened(path))
         Dim book As New Workbook
         book.Load(path)
         Dim rows = book.Worksheets(0).Table.Rows
@@ -223,6 +220,7 @@ Public Class BatchRedesignTests
     <Fact>
     Public Sub Redesign_TooManyBeltsMakeTheMachineAnException()
         Dim frm = Loaded()
+        Click(C(Of PictureBox)(frm, "cbSPC"))                       ' a large section: its limit reads the belt's width
         Redesign(frm, maxBelts:="1")
         Assert.Equal(0, C(Of DataGridView)(frm, "dgvResults").RowCount)
         Assert.Equal("M-100: More than Max. number of belts; / M-200: No matching pulley, belt length or number of belts;", Exceptions(frm))

@@ -8,6 +8,25 @@ Imports PTCalc
 Friend Module Caller
 
     Friend ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "batchredesign-tests")
+    Private ReadOnly OpenedLog As String
+
+    ''' <summary>
+    ''' Before the first test: the files the program opens (DocumentOpener) go to an xdg-open of the
+    ''' tests' own, which records them, so no viewer is started (a terminal browser would keep the run waiting).
+    ''' </summary>
+    Sub New()
+        Dim bin = IO.Path.Combine(IO.Path.GetTempPath(), "batchredesign-open-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(bin)
+        OpenedLog = IO.Path.Combine(bin, "opened")
+        IO.File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & OpenedLog & """" & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(bin, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
+    ''' <summary>The file was handed to the viewer.</summary>
+    Friend Function Opened(ByVal path As String) As Boolean
+        Return Threading.SpinWait.SpinUntil(Function() IO.File.Exists(OpenedLog) AndAlso IO.File.ReadAllText(OpenedLog).Contains(path), 5000)
+    End Function
 
     ''' <summary>Like the README: vBatchCheck from the BatchCheck table, vSingleSolutions from the batch check's results.</summary>
     Friend Function NewBatchRedesign(ByVal results As DataTable) As frmBatchRedesign

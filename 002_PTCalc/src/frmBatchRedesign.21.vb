@@ -206,11 +206,11 @@ Partial Public Class frmBatchRedesign
         Next columnIdx
 
         ' The file has a fixed name in the application folder, so each export overwrites the last
-        ' one. Process.Start opens it with the program associated with .xls.
+        ' one. DocumentOpener opens it with the program associated with .xls.
         Dim path As String = System.AppDomain.CurrentDomain.BaseDirectory + "MultipleSolutionList.xls"
         oBook.Save(path)
         oBook = Nothing
-        System.Diagnostics.Process.Start(path)
+        PTCalc.DocumentOpener.Open(path)
 
     End Sub
 
