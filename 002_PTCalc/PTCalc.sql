@@ -105,6 +105,8 @@ insert into Belts (id, name, diagramname, subtype, diagram, diagramorder, Visibl
   (2, 'A', 'A', 1, '0.1;100;0.5;700;0.8;1450;1.5;2900;2.5;5000;25;5000;20;2900;12;1450;7;700;1.2;100;0.1;100;0.1;100', 2, 1, 14, 0, 1, 0.038244, 1.2319, 7.0397e-09, 0.0062416, 13, '0.11', 1, null, 6.6, 10, 15, 27),
   (7, 'SPA', 'SPA', 2, '0.3;100;2;700;3;1450;5;2900;8;5000;60;5000;50;2900;35;1450;20;700;3;100;0.3;100;0.3;100', 7, 1, 8, 0, 1, 0.056575, 2.09203, 1.38561e-08, 0.00786826, 12.7, '0.12', 1, null, 5.5, 10, 15, 36),
   (36, '8M', '8M', 7, '0.1;100;0.3;700;0.5;1450;1;2900;1.5;5000;45;5000;40;2900;30;1450;18;700;3;100;0.1;100;0.1;100', 36, 1, 10, 0, 1, null, null, null, null, null, '20;0.116;30;0.174;50;0.29;85;0.493', 8, '20;1;30;1.588;50;2.842;85;5.204', 1.372, null, null, 20);
+-- Top widths [mm] of the large sections, which the redesign reads for its belt count limit.
+update Belts set width = case id when 5 then 32 when 9 then 22 when 12 then 25.4 when 20 then 22 when 25 then 22 when 42 then 25.4 end where id in (5, 9, 12, 20, 25, 42);
 
 insert into BeltsCategory (belt_id, category) values
   (1, 1),
