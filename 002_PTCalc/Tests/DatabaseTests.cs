@@ -1,7 +1,5 @@
 using System;
 using System.Data;
-using System.IO;
-using System.Reflection;
 using System.Windows.Forms;
 using Xunit;
 using static PTCalc.Tests.TestSupport;
