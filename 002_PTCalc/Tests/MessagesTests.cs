@@ -3,8 +3,8 @@ using System.Collections.Generic;
 using System.Data.OleDb;
 using System.IO;
 using System.Net;
-using System.Net.Sockets;
 using System.Reflection;
+using System.Net.Sockets;
 using System.Threading;
 using Newtonsoft.Json.Linq;
 using Xunit;
@@ -17,17 +17,7 @@ namespace PTCalc.Tests
     /// </summary>
     public class MessagesTests
     {
-        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
-        private static readonly string Base;
-
-        static MessagesTests()
-        {
-            // As in DatabaseTests: the program's base directory ends with a separator.
-            string dir = AppDomain.CurrentDomain.BaseDirectory;
-            if (!dir.EndsWith("/"))
-                ((AppDomainSetup)typeof(AppDomain).GetMethod("getSetup", Any).Invoke(AppDomain.CurrentDomain, null)).ApplicationBase = dir + "/";
-            Base = AppDomain.CurrentDomain.BaseDirectory;
-        }
+        private static readonly string Base = TestSupport.Dir;
 
         [Fact]
         public void Update_StoresTheListedMessagesTheVersionAndTheUnpackedPackages()
