@@ -95,6 +95,8 @@ namespace PTCalc.Tests
             Click("tlpDetails_Click");
             Click("btnPdf_Click");
             Assert.NotEqual(first, Pdf("itextsharp.pdf")); // the second report replaces the first
+            Click("tlpBelt_Click");
+            Assert.Equal(2, C<DataGridView>("dgvListOfDrives").RowCount); // back at the list: all drives again
         }
 
         [Fact]
@@ -151,13 +153,32 @@ namespace PTCalc.Tests
         }
 
         [Fact]
-        public void Job10_InchMode_CheckAndRedesignInInches()
+        public void Job10_InchMode_TypingCheckAndRedesignInInches()
         {
+            void Type(string box, string text)
+            {
+                C<Control>(box).Text = text;
+                Call(box + "_Leave", C<Control>(box), EventArgs.Empty);
+            }
+            string[] Texts(params string[] boxes) => boxes.Select(b => C<Control>(b).Text).ToArray();
             Inch.SetValue(Settings, true);
             try
             {
                 // 10 HP, pulleys 4.409 and 8.819 in., 15.75 in. apart, belt 51.97 in.: M1 in inches.
                 Start("'M1', 7, 'SPA1320', 3, 10, 1.2, 1450, 725, 4.409, 8.819, 15.75, 51.97");
+
+                // Typing a drive: pulleys keep three decimals, also before a centre distance is typed.
+                Type("tbSDriver", "1450");
+                Call("cbDriverPulley_Click", C<PictureBox>("cbDriverPulley"), EventArgs.Empty);
+                Type("tbSDriven", "725");
+                Assert.Equal(new[] { "1.398", "2.795" }, Texts("cmbDriver", "cmbDriven"));
+                Call("cbDrivenPulley_Click", C<PictureBox>("cbDrivenPulley"), EventArgs.Empty);
+                Type("cmbDriver", "3.937");
+                Type("tbCD", "16.279");
+                Assert.Equal(new[] { "7.874", "51.339", "" }, Texts("cmbDriven", "cmbLength", "lblNonStandLength")); // A50, 1304 mm
+                Call("cbCD_Click", C<PictureBox>("cbCD"), EventArgs.Empty);
+                Type("cmbLength", "49.331");
+                Assert.Equal(new[] { "15.27", "" }, Texts("tbCD", "lblNonStandLength"));
                 Click("btnSolve_Click");
                 DataGridView g = C<DataGridView>("dgvResults");
                 Assert.Equal("1.21", g.Rows[0].Cells["ActSF"].Value);

@@ -68,10 +68,11 @@ namespace PTCalc
         }
 
         /// <summary>
-        /// Goes to the first step, the batch input list.
+        /// Goes to the first step, the batch input list, with all its drives (the details filter it to one).
         /// </summary>
         private void tlpBelt_Click(object sender, EventArgs e)
         {
+            vBatchCheck.RowFilter = "";
             TabControl1.SelectedTab = TabPage1;
             tlpBelt.Enabled = true;
         }

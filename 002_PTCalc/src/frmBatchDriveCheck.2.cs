@@ -455,9 +455,10 @@ namespace PTCalc
 						cmbLength.SelectedIndex = idx;
 						// Setting -1 first makes sure the inch box raises its change event even
 						// when its index equals the new one, keeping the two lists in step by
-						// index.
+						// index. In inch mode the inch box has no list.
 						cmbLengthIn.SelectedIndex = -1;
-						cmbLengthIn.SelectedIndex = idx;
+						if (cmbLengthIn.Items.Count > 0)
+							cmbLengthIn.SelectedIndex = idx;
 						errp.Tag = tg;
 					}
 					// The flag is cleared on every valid, non-empty, changed entry, whichever

@@ -261,6 +261,9 @@ namespace PTCalc
 
         private bool IsNonStandardBeltLength(double val)
         {
+            // arrL holds the catalogue lengths in mm, also in inch mode.
+            if (My.MySettingsProperty.Settings.Inch)
+                val = Math.Round(_unitConverter.ConvertInchToMM(val), 0);
             return (!Information.IsNothing(this.arrL) ? !this.arrL.Contains(val) : false);
         }
 

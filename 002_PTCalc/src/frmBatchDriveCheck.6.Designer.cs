@@ -271,10 +271,12 @@ namespace PTCalc
                     var prevVal = Convert.ToDouble(cmbDriven.Text.Replace(",", "."), numFormat);
                     cmbDriven.Text =
                         Conversions.ToString(
-                            Math.Round(Convert.ToDouble(cmbDriven.Text.Replace(",", "."), numFormat), 1));
-                    tbCD.Text = Conversions.ToString(Math.Round(
-                        Convert.ToDouble(tbCD.Text.Replace(",", "."), numFormat) *
-                        Convert.ToDouble(cmbDriven.Text.Replace(",", "."), numFormat) / prevVal, 2));
+                            Math.Round(Convert.ToDouble(cmbDriven.Text.Replace(",", "."), numFormat), Conversions.ToInteger(Interaction.IIf(MySettingsProperty.Settings.Inch, 3, 1))));
+                    // The centre distance follows the rounding once it has been typed.
+                    if (tbCD.Text != "")
+                        tbCD.Text = Conversions.ToString(Math.Round(
+                            Convert.ToDouble(tbCD.Text.Replace(",", "."), numFormat) *
+                            Convert.ToDouble(cmbDriven.Text.Replace(",", "."), numFormat) / prevVal, Conversions.ToInteger(Interaction.IIf(MySettingsProperty.Settings.Inch, 3, 2))));
                 }
 
                 try
@@ -318,11 +320,13 @@ namespace PTCalc
                         Conversions.ToString(Math.Round(
                             Convert.ToDouble(cmbDriver.Text.Replace(" #", "").Replace(",", "."), numFormat),
                             Conversions.ToInteger(Interaction.IIf(MySettingsProperty.Settings.Inch, 3, 1))));
-                    tbCD.Text =
-                        Conversions.ToString(Math.Round(Convert.ToDouble(tbCD.Text.Replace(",", "."), numFormat) *
-                                                        Convert.ToDouble(cmbDriver.Text.Replace(",", "."), numFormat) /
-                                                        prevVal,
-                            Conversions.ToInteger(Interaction.IIf(MySettingsProperty.Settings.Inch, 3, 2))));
+                    // The centre distance follows the rounding once it has been typed.
+                    if (tbCD.Text != "")
+                        tbCD.Text =
+                            Conversions.ToString(Math.Round(Convert.ToDouble(tbCD.Text.Replace(",", "."), numFormat) *
+                                                            Convert.ToDouble(cmbDriver.Text.Replace(",", "."), numFormat) /
+                                                            prevVal,
+                                Conversions.ToInteger(Interaction.IIf(MySettingsProperty.Settings.Inch, 3, 2))));
                 }
             }
         }
