@@ -174,7 +174,14 @@ namespace PTCalc
         /// </summary>
         private void AddToList()
         {
-            Dictionary<string, object> values = GetInputValues();
+            InsertDrive(GetInputValues());
+        }
+
+        /// <summary>
+        /// Inserts one drive (values by BatchCheck column) into BatchCheck.
+        /// </summary>
+        private void InsertDrive(Dictionary<string, object> values)
+        {
             string marks = "?" + new string(',', dataColumns.Split(',').Length - 1).Replace(",", ", ?");
             str = "insert into BatchCheck (" + dataColumns + ") values (" + marks + ")";
             if (conn.State == ConnectionState.Closed)
@@ -333,13 +340,7 @@ namespace PTCalc
                 values["cbdrivenpulley"] = dndChck ? 1 : 0;
                 values["cbcd"] = cdChck ? 1 : 0;
                 values["cblength"] = blChck ? 1 : 0;
-                str = "insert into BatchCheck (" + dataColumns + ") values (?" + new string(',', dataCols.Length - 1).Replace(",", ", ?") + ")";
-                if (conn.State == ConnectionState.Closed)
-                    conn.Open();
-                comm = new OleDbCommand(str, conn);
-                AddDataParameters(comm, values);
-                comm.ExecuteNonQuery();
-                conn.Close();
+                InsertDrive(values);
             }
             vBelts.RowFilter = "";
 
