@@ -299,8 +299,16 @@ namespace PTCalc
 
         private void pbExportToExcelSingle_Click(object sender, EventArgs e)
         {
+            ExportGridToExcel(dgvResults, "Batch drive check");
+        }
+
+        /// <summary>
+        /// Writes the visible columns of a results grid to BatchDriveCheck.xls and opens it.
+        /// </summary>
+        private void ExportGridToExcel(DataGridView grid, string sheetName)
+        {
             int colcount, i, j;
-            if (dgvResults.RowCount == 0)
+            if (grid.RowCount == 0)
                 return;
             vMessages.RowFilter = "id=174";
             MessageBox.Show(Conversions.ToString(vMessages[0]["txt"]), Text, MessageBoxButtons.OK, MessageBoxIcon.Warning);
@@ -334,38 +342,38 @@ namespace PTCalc
             var eDbl = CarlosAg.ExcelXmlWriter.DataType.NotSet;
             var eStr = CarlosAg.ExcelXmlWriter.DataType.String;
             var eNumber = CarlosAg.ExcelXmlWriter.DataType.Number;
-            var sheet = book.Worksheets.Add("Batch drive check");
+            var sheet = book.Worksheets.Add(sheetName);
 
             // Columns
             colcount = 1;
             CarlosAg.ExcelXmlWriter.WorksheetRow headerRow = sheet.Table.Rows.Add();
-            var loopTo = checked(dgvResults.ColumnCount - 1);
+            var loopTo = checked(grid.ColumnCount - 1);
             for (i = 0; i <= loopTo; i++)
             {
-                if (dgvResults.Columns[i].Visible)
+                if (grid.Columns[i].Visible)
                 {
-                    headerRow.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(dgvResults.Columns[i].HeaderText.Replace("-\r\n", ""), "sHead"));
+                    headerRow.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(grid.Columns[i].HeaderText.Replace("-\r\n", ""), "sHead"));
                     colcount += 1;
                 }
             }
 
             // Data 
-            var loopTo1 = checked(dgvResults.RowCount - 1);
+            var loopTo1 = checked(grid.RowCount - 1);
             for (j = 0; j <= loopTo1; j++)
             {
                 CarlosAg.ExcelXmlWriter.WorksheetRow row = sheet.Table.Rows.Add();
-                var loopTo2 = checked(dgvResults.ColumnCount - 1);
+                var loopTo2 = checked(grid.ColumnCount - 1);
                 for (i = 0; i <= loopTo2; i++)
                 {
-                    if (dgvResults.Columns[i].Visible)
+                    if (grid.Columns[i].Visible)
                     {
-                        if (Versioned.IsNumeric(dgvResults.Rows[j].Cells[i].Value))
+                        if (Versioned.IsNumeric(grid.Rows[j].Cells[i].Value))
                         {
-                            row.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(dgvResults.Rows[j].Cells[i].Value.ToString().Replace(",", "."), eNumber, "sText"));
+                            row.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(grid.Rows[j].Cells[i].Value.ToString().Replace(",", "."), eNumber, "sText"));
                         }
                         else
                         {
-                            row.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(Conversions.ToString(dgvResults.Rows[j].Cells[i].Value), eStr, "sText"));
+                            row.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(Conversions.ToString(grid.Rows[j].Cells[i].Value), eStr, "sText"));
                         }
                     }
                 }

@@ -304,58 +304,7 @@ namespace PTCalc
         /// </summary>
         private void pbExportToExcelMulti_Click(object sender, EventArgs e)
         {
-            if (dgvResults2.RowCount == 0)
-                return;
-            vMessages.RowFilter = "id=174";
-            MessageBox.Show(Conversions.ToString(vMessages[0]["txt"]), Text, MessageBoxButtons.OK, MessageBoxIcon.Warning);
-
-            var book = new CarlosAg.ExcelXmlWriter.Workbook();
-            var style = new CarlosAg.ExcelXmlWriter.WorksheetStyle("sHead");
-            style.Font.Bold = true;
-            style.Alignment.WrapText = true;
-            style.Alignment.Vertical = CarlosAg.ExcelXmlWriter.StyleVerticalAlignment.Top;
-            style.Font.FontName = "CALNORA Chevin Light";
-            style.Interior.Color = "#c0c0c0";
-            book.Styles.Add(style);
-            style = new CarlosAg.ExcelXmlWriter.WorksheetStyle("sText");
-            style.Font.FontName = "CALNORA Chevin Light";
-            style.Font.Size = 10;
-            book.Styles.Add(style);
-            var sheet = book.Worksheets.Add("ListOfResults");
-
-            CarlosAg.ExcelXmlWriter.WorksheetRow headerRow = sheet.Table.Rows.Add();
-            int colcount = 0;
-            for (int i = 0; i < dgvResults2.ColumnCount; i++)
-            {
-                if (dgvResults2.Columns[i].Visible)
-                {
-                    headerRow.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(dgvResults2.Columns[i].HeaderText, "sHead"));
-                    colcount += 1;
-                }
-            }
-            for (int j = 0; j < dgvResults2.RowCount; j++)
-            {
-                CarlosAg.ExcelXmlWriter.WorksheetRow row = sheet.Table.Rows.Add();
-                for (int i = 0; i < dgvResults2.ColumnCount; i++)
-                {
-                    if (!dgvResults2.Columns[i].Visible)
-                        continue;
-                    object value = dgvResults2.Rows[j].Cells[i].Value;
-                    if (Versioned.IsNumeric(value))
-                        row.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(value.ToString().Replace(",", "."), CarlosAg.ExcelXmlWriter.DataType.Number, "sText"));
-                    else
-                        row.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(Conversions.ToString(value), CarlosAg.ExcelXmlWriter.DataType.String, "sText"));
-                }
-            }
-            for (int i = 1; i <= colcount; i++)
-            {
-                var c = new CarlosAg.ExcelXmlWriter.WorksheetColumn();
-                c.Index = i;
-                c.Width = 120;
-                sheet.Table.Columns.Add(c);
-            }
-
-            SaveBook(book);
+            ExportGridToExcel(dgvResults2, "ListOfResults");
         }
     }
 }
