@@ -93,7 +93,7 @@ Public Class SiteTests
         Assert.Matches(New Regex("kolona1"" width=""50%"".*News.*kolona2"" width=""25%"".*Products.*kolona3"" width=""25%"".*Service", RegexOptions.Singleline), html)
         Assert.Contains("The 2024 catalogue is out. <a HREF=Galvador.aspx?ID=PROIZVODI>See the products</a> Prices are in the price list.", html)
         Assert.Contains("winOpen('OpenCMSDoc.aspx?id_proj=1&id_sab=1&id_str=1&id_kol=1&id_cel=2')>Price list 2024</a>", html)
-        Assert.Contains("<a HREF=Galvador.aspx?ID=REMENJE><img border=0 src='cms_images/remen.jpg' alt='V-belt'><div align=center class=picture>V-belts</div>", html)
+        Assert.Contains("<a HREF=Galvador.aspx?ID=REMENJE><img border=0 src='cms_images/remen.jpg' alt='V-belt'></a><div align=center class=picture>V-belts</div>", html)
         Assert.Contains("<a href='cms_docs/katalog.pdf' target=_blank>Dokumentacija</a>", html)
         Assert.Contains("<a HREF=http://www.example.com/ target = _blank>our partner</a>", html)
         Assert.Contains("<div class=""text"">Today is ", html)
@@ -110,10 +110,12 @@ Public Class SiteTests
                         "<span class=HSnavi><a href='Galvador.aspx?id=PROIZVODI'>Products</a></span> -> <span class=HSnavi_>V-belts</span></span>", html)
         Assert.Contains("src=""cms_images/img1.jpg""", html)
         Assert.Contains("winOpen(&#39;Print.aspx?id=REMENJE&#39;)", html)
-        ' One column; its dynamic cell names a control that is not there, so ErrorHandler.ascx stands in.
+        Assert.Contains("<a href='cms_docs/katalog.pdf'><img src='images/m_black.gif' border=0>Catalogue 2024</a>", NavBar(html, "side3_navbar"))
+        ' One column; its dynamic cell loads include/Danas.ascx.
         Assert.Contains("kolona1"" width=""100%""", html)
         Assert.Contains("<span class=ltitle valign=top>Stock</span>", html)
-        Assert.Contains("This content is not available at the moment.", html)
+        Assert.Contains("<div class=""text"">Today is ", html)
+        Assert.DoesNotContain("This content is not available at the moment.", html)
         Assert.Contains("Ask us for a quote.</div>", html)
         Assert.Contains("<hr size='2' width='100%'>", html)
         ' Page codes match without regard to case, as on SQL Server.

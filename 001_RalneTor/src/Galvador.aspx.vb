@@ -600,7 +600,7 @@ Public Class Galvador
                             _SlikaUrl = _SlikaUrl & "'>"
                         End If
                         If Not IsDBNull(DataSrc.Item("SlikaLinkID")) Then
-                            _Slika = "<div align=center valign=top class=text><a " & FindLink(IDProjekat, DataSrc.Item("SlikaLinkID"), UzornaStrana, True) & ">" & _SlikaUrl
+                            _Slika = "<div align=center valign=top class=text><a " & FindLink(IDProjekat, DataSrc.Item("SlikaLinkID"), UzornaStrana, True) & ">" & _SlikaUrl & "</a>"
                         Else
                             _Slika = "<div align=center valign=top class=text>" & _SlikaUrl
                         End If

@@ -47,7 +47,7 @@ INSERT INTO Strana VALUES
 
 INSERT INTO Link VALUES
   (1, 1, '0', '1', 'POCETNA'), (1, 2, '0', '1', 'PROIZVODI'), (1, 3, '0', '1', 'REMENJE'), (1, 4, '0', '1', 'KONTAKT'),
-  (1, 5, '1', '0', 'http://www.example.com/');
+  (1, 5, '1', '0', 'http://www.example.com/'), (1, 6, '0', '0', 'cms_docs/katalog.pdf');
 
 INSERT INTO Navigacija VALUES
   (1, 1, NULL, 'HEADER1_NAVBAR', 1, 'Home', 1), (1, 1, NULL, 'HEADER1_NAVBAR', 2, 'Contact', 4),
@@ -56,7 +56,7 @@ INSERT INTO Navigacija VALUES
   (1, 1, NULL, 'TOP_NAVBAR', 3, 'V-belts', 3), (1, 1, NULL, 'TOP_NAVBAR', 4, 'Contact', 4),
   (1, 1, NULL, 'SIDE1_NAVBAR', 1, 'Products', 2), (1, 1, NULL, 'SIDE1_NAVBAR', 2, 'V-belts', 3),
   (1, 1, NULL, 'SIDE2_NAVBAR', 1, 'Partner site', 5),
-  (1, 1, 3, 'SIDE3_NAVBAR', 1, 'Catalogue 2024', NULL), (1, 1, 3, 'SIDE3_NAVBAR', 2, 'All products', 2),
+  (1, 1, 3, 'SIDE3_NAVBAR', 1, 'Catalogue 2024', 6), (1, 1, 3, 'SIDE3_NAVBAR', 2, 'All products', 2),
   (1, 1, NULL, 'BOTTOM_NAVBAR', 1, 'Contact', 4),
   (1, 1, NULL, 'FOOTER_NAVBAR', 1, 'Home', 1), (1, 1, NULL, 'FOOTER_NAVBAR', 2, 'Partner site', 5);
 
@@ -81,7 +81,7 @@ INSERT INTO p_Celija (ID_proj, id_sab, id_str, id_kol, id_cel, Redosled, Naslov,
     'Classic, narrow and banded V-belts. ', NULL, 'More', 3, NULL, NULL, NULL, NULL, NULL, 't,s,d', '0', NULL, NULL),
   (1, 1, 2, 2, 1, 1, NULL, 0, NULL, NULL, NULL, NULL,
     NULL, NULL, NULL, NULL, 1, 'remen.jpg', NULL, NULL, NULL, 's,t,d', '0', NULL, NULL),
-  (1, 1, 3, 1, 1, 1, 'Stock', 1, 'Zalihe.ascx', NULL, NULL, NULL,
+  (1, 1, 3, 1, 1, 1, 'Stock', 1, 'Danas.ascx', NULL, NULL, NULL,
     NULL, NULL, NULL, NULL, NULL, NULL, NULL, NULL, NULL, 't,s,d', '0', NULL, NULL),
   (1, 1, 3, 1, 2, 2, NULL, 0, NULL, NULL, NULL, NULL,
     'Ask us for a quote.', NULL, NULL, NULL, NULL, NULL, NULL, NULL, NULL, 't,s,d', '1', NULL, NULL);
