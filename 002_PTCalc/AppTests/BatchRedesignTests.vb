@@ -146,6 +146,19 @@ Public Class BatchRedesignTests
     End Sub
 
     <Fact>
+    Public Sub Redesign_TimingBeltDriveGetsItsProposal()
+        Dim frm = NewBatchRedesign(TwoMachines(timingBelt:=True))
+        frm.Show()
+        Click(C(Of PictureBox)(frm, "cb8M"))
+        Redesign(frm)
+        Dim grid = C(Of DataGridView)(frm, "dgvResults")
+        Assert.Equal({"M-100", "M-300"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("machnumber").Value)))
+        Assert.Contains("-8M-", CStr(grid.Rows(1).Cells("Belt").Value))
+        Assert.True(IO.File.Exists(IO.Path.Combine(Folder, "Proposal machine M-300.pdf")))
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub StepNavigation_SwitchesTheTabs()
         Dim frm = Loaded()
         Dim tabs = C(Of TabControl)(frm, "TabControl1")
@@ -195,24 +208,26 @@ Public Class BatchRedesignTests
                     End Sub, Sub() result = frm.ShowDialog())
         Assert.Equal(DialogResult.Cancel, result)
         frm = NewBatchRedesign(TwoMachines())
-        Dim stayed As DialogResult
+        Dim stayed As DialogResult, excluded As String() = Nothing
         WithDialogs(Sub(f)
-                        Click(C(Of Label)(f, "lblExceptions"))
-                        C(Of Button)(f, "btnRedesignManualy").PerformClick()    ' no exceptions yet: the dialog stays
-                        stayed = f.DialogResult
-                        Click(C(Of Label)(f, "lblBatchRedesign"))
-                        Redesign(frm)
-                        C(Of Button)(f, "btnRedesignManualy").PerformClick()
-                    End Sub, Sub() result = frm.ShowDialog())
+                        If TypeOf f Is frmBatchRedesignExcluded Then             ' the caller's list of the exceptions
+                            excluded = {CStr(C(Of DataGridView)(f, "dgvDet").Rows(0).Cells("machinenumber").Value), C(Of Label)(f, "lblStartTime").Text, C(Of Label)(f, "lblFinishedTime").Text}
+                            f.Close()
+                        Else
+                            Click(C(Of Label)(f, "lblExceptions"))
+                            C(Of Button)(f, "btnRedesignManualy").PerformClick()    ' no exceptions yet: the dialog stays
+                            stayed = f.DialogResult
+                            Click(C(Of Label)(f, "lblBatchRedesign"))
+                            Redesign(frm)
+                            C(Of Button)(f, "btnRedesignManualy").PerformClick()
+                        End If
+                    End Sub, Sub() result = ShowRedesign(frm))
         Assert.Equal({DialogResult.None, DialogResult.OK}, {stayed, result})
         Assert.Equal("2", frm.ExceptionIds)
         Assert.Equal("M-100", frm.vProposedSolutions(0)("machinenumber"))
         Assert.Equal(Folder, frm.OutputDir)
-        Dim excluded As New frmBatchRedesignExcluded With {.VDet = frm.vFilters2, .St = "start", .Ft = "finish"}
-        excluded.Show()
-        Assert.Equal("M-200", C(Of DataGridView)(excluded, "dgvDet").Rows(0).Cells("machinenumber").Value)
-        Assert.Equal("finish", C(Of Label)(excluded, "lblFinishedTime").Text)
-        excluded.Close()
+        Assert.Equal("M-200", excluded(0))
+        Assert.InRange(CDate(excluded(2)), CDate(excluded(1)), Now)
     End Sub
 
     ' Rules of the redesign run.

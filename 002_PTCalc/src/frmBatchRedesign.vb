@@ -226,7 +226,7 @@ Partial Public Class frmBatchRedesign
     Private FDused As Double
     Private FDnew As Double
     Private Belt_speed As Double
-    Private MassPerMeter As Double
+    Private MassPerMeter As String
     Private Tpu As Double
     Private T1 As Double
     Private T2 As Double

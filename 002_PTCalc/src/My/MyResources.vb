@@ -2,7 +2,9 @@ Namespace PTCalc.My.Resources
 
     ''' <summary>
     ''' My.Resources of the Visual Basic part: the form's images. The artwork is not in the code
-    ''' base, so each image is a blank (transparent) placeholder of the size it is shown at.
+    ''' base, so each image is a blank (transparent) placeholder of the size it is shown at. The images behind
+    ''' white captions (button_large_next, button_large_back) and the Excel icon are filled with the forms' blue, so
+    ''' that they show; a choice's on image is a filled square, its off image an empty one.
     ''' </summary>
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
     Friend Module Resources
@@ -27,13 +29,13 @@ Namespace PTCalc.My.Resources
 
         Friend ReadOnly Property button_large_back() As System.Drawing.Bitmap
             Get
-                Return New System.Drawing.Bitmap(128, 35)
+                Return Filled(128, 35)
             End Get
         End Property
 
         Friend ReadOnly Property button_large_next() As System.Drawing.Bitmap
             Get
-                Return New System.Drawing.Bitmap(128, 35)
+                Return Filled(128, 35)
             End Get
         End Property
 
@@ -45,7 +47,7 @@ Namespace PTCalc.My.Resources
 
         Friend ReadOnly Property excel_export() As System.Drawing.Bitmap
             Get
-                Return New System.Drawing.Bitmap(32, 32)
+                Return Filled(32, 32)
             End Get
         End Property
 
@@ -57,13 +59,13 @@ Namespace PTCalc.My.Resources
 
         Friend ReadOnly Property item_active() As System.Drawing.Bitmap
             Get
-                Return New System.Drawing.Bitmap(26, 26)
+                Return Filled(26, 26)
             End Get
         End Property
 
         Friend ReadOnly Property item_inactive() As System.Drawing.Bitmap
             Get
-                Return New System.Drawing.Bitmap(26, 26)
+                Return Outlined(26, 26)
             End Get
         End Property
 
@@ -126,6 +128,22 @@ Namespace PTCalc.My.Resources
                 Return New System.Drawing.Bitmap(10, 40)
             End Get
         End Property
+
+        Private Function Filled(ByVal width As Integer, ByVal height As Integer) As System.Drawing.Bitmap
+            Dim bmp As New System.Drawing.Bitmap(width, height)
+            Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
+                g.Clear(System.Drawing.Color.FromArgb(0, 102, 204))
+            End Using
+            Return bmp
+        End Function
+
+        Private Function Outlined(ByVal width As Integer, ByVal height As Integer) As System.Drawing.Bitmap
+            Dim bmp As New System.Drawing.Bitmap(width, height)
+            Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp), pen As New System.Drawing.Pen(System.Drawing.Color.FromArgb(0, 102, 204), 2)
+                g.DrawRectangle(pen, 1, 1, width - 2, height - 2)
+            End Using
+            Return bmp
+        End Function
     End Module
 
 End Namespace
