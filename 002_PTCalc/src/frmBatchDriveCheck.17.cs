@@ -516,8 +516,9 @@ namespace PTCalc
                 dr.Close();
             }
 
-            str = "select belts.name from v_Belt where belts.id=" + Conversions.ToString(id);
+            str = "select belts.name from v_Belt where belts.id=?";
             comm = new OleDbCommand(str, conn);
+            comm.Parameters.AddWithValue("@id", id);
             dr = comm.ExecuteReader();
             if (dr.HasRows)
             {
@@ -597,9 +598,10 @@ namespace PTCalc
 
             if (arrP.Contains(diameter))
             {
-                str = "select dsgn, nogrooves, widths, TaperLockBushFit from PulleysDiameters where DatumDiam=? and belt_id=" + Conversions.ToString(id);
+                str = "select dsgn, nogrooves, widths, TaperLockBushFit from PulleysDiameters where DatumDiam=? and belt_id=?";
                 comm = new OleDbCommand(str, conn);
                 comm.Parameters.AddWithValue("@DatumDiam", diameter);
+                comm.Parameters.AddWithValue("@belt_id", id);
                 dr = comm.ExecuteReader();
                 if (dr.HasRows)
                 {
@@ -665,9 +667,10 @@ namespace PTCalc
 
             PulleyWidth = "";
             NumberOfGrooves = "";
-            str = "select top 1 TaperLockBushFit, nogrooves, widths from PulleysDiameters where DatumDiam = ? and belt_id=" + Conversions.ToString(id);
+            str = "select top 1 TaperLockBushFit, nogrooves, widths from PulleysDiameters where DatumDiam = ? and belt_id=?";
             comm = new OleDbCommand(str, conn);
             comm.Parameters.AddWithValue("@DatumDiam", diameter);
+            comm.Parameters.AddWithValue("@belt_id", id);
             dr = comm.ExecuteReader();
             if (dr.HasRows)
             {
@@ -679,8 +682,9 @@ namespace PTCalc
             dr.Close();
             ArrayList groovesL = GroovesList(NumberOfGrooves);
 
-            str = "select belts.name from v_Belt where belts.id=" + Conversions.ToString(GetMetricPulleysId(belttype));
+            str = "select belts.name from v_Belt where belts.id=?";
             comm = new OleDbCommand(str, conn);
+            comm.Parameters.AddWithValue("@id", GetMetricPulleysId(belttype));
             dr = comm.ExecuteReader();
             if (dr.HasRows)
             {

@@ -252,7 +252,9 @@ namespace PTCalc
         private void FillListedPulleys(int belttype)
         {
             var listed = new DataSet();
-            new System.Data.OleDb.OleDbDataAdapter("select iif(status=2, DatumDiam + ' #', DatumDiam) as diam from PulleysDiameters where status in (1,2) and belt_id=" + Conversions.ToString(GetDifferentPulleysId(belttype)), conn).Fill(listed);
+            var adapter = new System.Data.OleDb.OleDbDataAdapter("select iif(status=2, DatumDiam + ' #', DatumDiam) as diam from PulleysDiameters where status in (1,2) and belt_id=?", conn);
+            adapter.SelectCommand.Parameters.AddWithValue("@belt_id", GetDifferentPulleysId(belttype));
+            adapter.Fill(listed);
             arrP = new System.Collections.ArrayList();
             foreach (DataRow p in listed.Tables[0].Rows)
                 arrP.Add(p["diam"]);

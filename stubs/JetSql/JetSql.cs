@@ -317,6 +317,12 @@ namespace JetSql
             command = new JetCommand(selectCommandText, selectConnection);
         }
 
+        /// <summary>The select statement, whose "?" parameters take their values from it.</summary>
+        public JetCommand SelectCommand
+        {
+            get { return command; }
+        }
+
         /// <summary>Loads the result into the table "Table" of the data set; a closed connection is opened for it and closed again.</summary>
         public int Fill(DataSet dataSet)
         {
