@@ -87,14 +87,42 @@ namespace PTCalc.Tests
             Assert.Equal("1253", C("cmbLength").Text);
             Assert.Equal("48", C("cmbLengthIn").Text);
             Assert.Equal("", C("lblNonStandLength").Text);
-            Type("cmbLengthIn", "50");                   // the same from the inch list
-            Assert.Equal("1304", C("cmbLength").Text);
-            Assert.Equal("413.48", C("tbCD").Text);
 
             // Free the power: it follows the torque.
             Call("cbMotorPower_Click", C("cbMotorPower"));
             Type("tbT", "60");
             Assert.Equal("9.11", C("tbRP").Text);
+        }
+
+        [Fact]
+        public void Job1_SpeedLock_AFreedDrivenSpeedFollowsThePulleys()
+        {
+            TypeDrive("M-1");
+            ClickOn(C("cbDrivenSpeed"));
+            Assert.False(C("tbSDriven").Enabled);
+            Assert.True(C("cmbDriven").Enabled);
+            Type("cmbDriven", "250");
+            Assert.Equal("580", C("tbSDriven").Text);    // 1450 rpm over the ratio 250/100
+            ClickOn(C("cbDriverSpeed"));                 // now the driver speed follows: the driven one is fixed again
+            Assert.Equal(new[] { false, true }, new[] { C("tbSDriver").Enabled, C("tbSDriven").Enabled });
+            Type("tbSDriven", "500");                    // a typed driven speed: the driver speed follows it
+            Assert.Equal("1250", C("tbSDriver").Text);
+        }
+
+        [Fact]
+        public void Job1_LengthByInchDesignation_ReachesTheLength()
+        {
+            TypeDrive("M-1");
+            ClickOn(C("cbCD"));                          // the length is fixed: lblBLIn becomes a link
+            ClickOn(C("lblBLIn"));
+            Assert.Equal(new[] { true, false }, new[] { C("cmbLengthIn").Enabled, C("cmbLength").Enabled });
+            Assert.Equal(Cursors.Hand, C("lblBL").Cursor);
+            Type("cmbLengthIn", "50");
+            Assert.Equal("1304", C("cmbLength").Text);
+            Assert.Equal("413.48", C("tbCD").Text);
+            ClickOn(C("lblBL"));                         // back to the length in mm
+            Assert.Equal(new[] { false, true }, new[] { C("cmbLengthIn").Enabled, C("cmbLength").Enabled });
+            Assert.Equal(Cursors.Hand, C("lblBLIn").Cursor);
         }
 
         [Fact]

@@ -100,6 +100,25 @@ namespace PTCalc.Tests
         }
 
         [Fact]
+        public void Job6_LessAndMore_ShortAndFullDetails()
+        {
+            Start(M1);
+            Click("btnSolve_Click");
+            C<DataGridView>("dgvResults").Rows[0].Selected = true;
+            Click("tlpDetails_Click");
+            TableLayoutPanel details = C<TableLayoutPanel>("TableLayoutPanelDetails");
+            int full = details.Controls.Count;
+            ClickOn(C<Button>("btnLess"));
+            Assert.InRange(details.Controls.Count, 1, full - 1);
+            Click("btnPdf_Click");                       // the report of the short view
+            int shortReport = Pdf("itextsharp.pdf").Length;
+            ClickOn(C<Button>("btnMore"));
+            Assert.Equal(full, details.Controls.Count);
+            Click("btnPdf_Click");
+            Assert.True(Pdf("itextsharp.pdf").Length > shortReport);
+        }
+
+        [Fact]
         public void Job7_RedesignOfASelectedDrive_SolutionsDetailsAndPdfs()
         {
             Start(M1, M2);
@@ -147,9 +166,45 @@ namespace PTCalc.Tests
             Click("tlpDetails2_Click");
             Assert.Equal(5, Tab);
             Assert.NotNull(C<PictureBox>("pbDrwD").Image);
+            TableLayoutPanel details = C<TableLayoutPanel>("TableLayoutPanelDetails2");
+            int full = details.Controls.Count;
+            ClickOn(C<Button>("btnLess2"));
+            Assert.InRange(details.Controls.Count, 1, full - 1);
+            Click("btnPdf2_Click");
+            Pdf("itextsharp.pdf");
+            ClickOn(C<Button>("btnMore2"));
+            Assert.Equal(full, details.Controls.Count);
             File.Delete(Dir + "itextsharp.pdf");
             Click("btnPdf2_Click");
             Pdf("itextsharp.pdf");
+        }
+
+        [Fact]
+        public void Job10_InchMode_InchUnitsAndTheStockedDesignation()
+        {
+            Inch.SetValue(Settings, true);
+            try
+            {
+                Start();
+                Assert.Equal(new[] { "Motor power (HP)", "Motor torque (lb.ft)", "Belt length (in.)", "Static hub loads (lb)" },
+                    new[] { "lblRP", "Label92", "lblBL", "Label77" }.Select(l => C<Label>(l).Text));
+                // An A belt of a catalogue length, 49.331 in. (A48, 1253 mm), is listed as the stocked belt.
+                C<TextBox>("tbMachineNumber").Text = "M1";
+                foreach (var (box, text) in new[] { ("tbRP", "10"), ("tbSDriver", "1450"), ("tbSDriven", "725"), ("cmbDriver", "3.937"), ("tbCD", "16") })
+                {
+                    C<Control>(box).Text = text;
+                    Call(box + "_Leave", C<Control>(box), EventArgs.Empty);
+                }
+                ClickOn(C<PictureBox>("cbCD"));
+                C<ComboBox>("cmbLength").Text = "49.331";
+                Call("cmbLength_Leave", C<ComboBox>("cmbLength"), EventArgs.Empty);
+                Click("btnAddToList_Click");
+                Assert.Equal("VALNEMEX A48", C<DataGridView>("dgvListOfDrives").Rows[0].Cells["dsgn"].Value);
+            }
+            finally
+            {
+                Inch.SetValue(Settings, false);
+            }
         }
 
         [Fact]

@@ -61,6 +61,9 @@ namespace PTCalc.Tests
             conn.Close();
         }
 
+        /// <summary>Clicks a control as a user would: its Click event runs the handlers the form joined to it.</summary>
+        internal static void ClickOn(Control c) => typeof(Control).GetMethod("OnClick", Any).Invoke(c, new object[] { EventArgs.Empty });
+
         /// <summary>The file of the program's folder was handed to the viewer.</summary>
         internal static void Opened(string name) =>
             Assert.True(System.Threading.SpinWait.SpinUntil(() => File.Exists(openedLog) && File.ReadAllText(openedLog).Contains(Dir + name), 5000));

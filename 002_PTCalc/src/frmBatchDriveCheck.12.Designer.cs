@@ -443,47 +443,51 @@ namespace PTCalc
                 vrows = new[] { 33, 34, 35, 36, 39, 40, 42, 43, 45, 46 };
             }
 
-            row = iTbL.GetRow(vrows[0]);
-            vCells = row.GetCells();
-            vMessages.RowFilter = "id=209";
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["statichubloads"]), vMessages[0]["txt"], vBatchCheck[0]["statichubloads"])), fnt);
-            row = iTbL.GetRow(vrows[1]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["statichubloadsrun"]), vMessages[0]["txt"], vBatchCheck[0]["statichubloadsrun"])), fnt);
-            row = iTbL.GetRow(vrows[2]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["dynamichubloads"]), vMessages[0]["txt"], vBatchCheck[0]["dynamichubloads"])), fnt);
-            row = iTbL.GetRow(vrows[3]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["dynamichubloadsrun"]), vMessages[0]["txt"], vBatchCheck[0]["dynamichubloadsrun"])), fnt);
-            row = iTbL.GetRow(vrows[4]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["inststrandtension"]), vMessages[0]["txt"], vBatchCheck[0]["inststrandtension"])), fnt);
-            row = iTbL.GetRow(vrows[5]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["inststrandtensionrun"]), vMessages[0]["txt"], vBatchCheck[0]["inststrandtensionrun"])), fnt);
-            row = iTbL.GetRow(vrows[6]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["deflectionforces"]), vMessages[0]["txt"], vBatchCheck[0]["deflectionforces"])), fnt);
-            row = iTbL.GetRow(vrows[7]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["deflectionforcesrun"]), vMessages[0]["txt"], vBatchCheck[0]["deflectionforcesrun"])), fnt);
-            row = iTbL.GetRow(vrows[8]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["vibratingfreq"]), vMessages[0]["txt"], vBatchCheck[0]["vibratingfreq"])), fnt);
-            row = iTbL.GetRow(vrows[9]);
-            vCells = row.GetCells();
-            vCells[2].Phrase = vCells[1].Phrase;
-            vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["vibratingfreqrun"]), vMessages[0]["txt"], vBatchCheck[0]["vibratingfreqrun"])), fnt);
+            // The short view (less) holds none of these rows.
+            if (!less)
+            {
+                row = iTbL.GetRow(vrows[0]);
+                vCells = row.GetCells();
+                vMessages.RowFilter = "id=209";
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["statichubloads"]), vMessages[0]["txt"], vBatchCheck[0]["statichubloads"])), fnt);
+                row = iTbL.GetRow(vrows[1]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["statichubloadsrun"]), vMessages[0]["txt"], vBatchCheck[0]["statichubloadsrun"])), fnt);
+                row = iTbL.GetRow(vrows[2]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["dynamichubloads"]), vMessages[0]["txt"], vBatchCheck[0]["dynamichubloads"])), fnt);
+                row = iTbL.GetRow(vrows[3]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["dynamichubloadsrun"]), vMessages[0]["txt"], vBatchCheck[0]["dynamichubloadsrun"])), fnt);
+                row = iTbL.GetRow(vrows[4]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["inststrandtension"]), vMessages[0]["txt"], vBatchCheck[0]["inststrandtension"])), fnt);
+                row = iTbL.GetRow(vrows[5]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["inststrandtensionrun"]), vMessages[0]["txt"], vBatchCheck[0]["inststrandtensionrun"])), fnt);
+                row = iTbL.GetRow(vrows[6]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["deflectionforces"]), vMessages[0]["txt"], vBatchCheck[0]["deflectionforces"])), fnt);
+                row = iTbL.GetRow(vrows[7]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["deflectionforcesrun"]), vMessages[0]["txt"], vBatchCheck[0]["deflectionforcesrun"])), fnt);
+                row = iTbL.GetRow(vrows[8]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["vibratingfreq"]), vMessages[0]["txt"], vBatchCheck[0]["vibratingfreq"])), fnt);
+                row = iTbL.GetRow(vrows[9]);
+                vCells = row.GetCells();
+                vCells[2].Phrase = vCells[1].Phrase;
+                vCells[1].Phrase = new iTextSharp.text.Phrase(Conversions.ToString(Interaction.IIf(Information.IsDBNull(vBatchCheck[0]["vibratingfreqrun"]), vMessages[0]["txt"], vBatchCheck[0]["vibratingfreqrun"])), fnt);
+            }
             document.Add(iTbL);
 
             // push to document above

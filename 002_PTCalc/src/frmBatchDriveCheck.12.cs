@@ -456,9 +456,9 @@ namespace PTCalc
 				"vibratingfreqrun"
 			};
 			// The filter is set once outside the loop. Message 209 is the text printed when a
-			// batch column is DBNull.
+			// batch column is DBNull. The short view (less) holds none of these rows.
 			this.vMessages.RowFilter = "id=209";
-			for (int i = 0; i < forceRows.Length; i++)
+			for (int i = 0; !less && i < forceRows.Length; i++)
 			{
 				// The calculated value is shifted to the third column, and the batch-check value
 				// is placed in the second column. The result is that the batch figure and the

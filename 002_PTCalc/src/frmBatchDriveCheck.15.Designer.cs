@@ -4542,6 +4542,14 @@ namespace PTCalc
             this.cbDrivenPulley.Click += this.cbDrivenPulley_Click;
             this.cbDriverPulley.Click += this.cbDriverPulley_Click;
             this.cbCD.Click += this.cbCD_Click;
+            this.cbDriverSpeed.Click += this.cbDriverSpeed_Click;
+            this.cbDrivenSpeed.Click += this.cbDrivenSpeed_Click;
+            this.lblBL.Click += this.lblBL_Click;
+            this.lblBLIn.Click += this.lblBLIn_Click;
+            this.btnMore.Click += this.btnMore_Click;
+            this.btnLess.Click += this.btnLess_Click;
+            this.btnMore2.Click += this.btnMore2_Click;
+            this.btnLess2.Click += this.btnLess2_Click;
             this.cbLength.Click += this.cbLength_Click;
             this.cbMotorPower.Click += this.cbMotorPower_Click;
             this.cbMotorTorque.Click += this.cbMotorTorque_Click;

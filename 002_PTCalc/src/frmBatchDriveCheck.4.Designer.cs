@@ -59,6 +59,56 @@ namespace PTCalc
             this.cmbDriven.Enabled = true;
         }
 
+        private void cbDriverSpeed_Click(object sender, EventArgs e)
+        {
+            if (Operators.ConditionalCompareObjectEqual(this.cbDriverSpeed.Tag, 1, false))
+                this.cbDriverSpeed.Tag = (object)0;
+            else
+                this.cbDriverSpeed.Tag = (object)1;
+            if (!Operators.ConditionalCompareObjectEqual(this.cbDriverSpeed.Tag, 0, false))
+                return;
+            this.cbDriverSpeed.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbDriverSpeed.Enabled = false;
+            this.tbSDriver.Enabled = false;
+            this.cbDrivenSpeed.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDriverPulley.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDrivenPulley.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDrivenSpeed.Tag = (object)1;
+            this.cbDriverPulley.Tag = (object)1;
+            this.cbDrivenPulley.Tag = (object)1;
+            this.cbDrivenSpeed.Enabled = true;
+            this.cbDriverPulley.Enabled = true;
+            this.cbDrivenPulley.Enabled = true;
+            this.tbSDriven.Enabled = true;
+            this.cmbDriver.Enabled = true;
+            this.cmbDriven.Enabled = true;
+        }
+
+        private void cbDrivenSpeed_Click(object sender, EventArgs e)
+        {
+            if (Operators.ConditionalCompareObjectEqual(this.cbDrivenSpeed.Tag, 1, false))
+                this.cbDrivenSpeed.Tag = (object)0;
+            else
+                this.cbDrivenSpeed.Tag = (object)1;
+            if (!Operators.ConditionalCompareObjectEqual(this.cbDrivenSpeed.Tag, 0, false))
+                return;
+            this.cbDrivenSpeed.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbDrivenSpeed.Enabled = false;
+            this.tbSDriven.Enabled = false;
+            this.cbDriverSpeed.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDriverPulley.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDrivenPulley.Image = (Image)My.Resources.Resources.item_active;
+            this.cbDriverSpeed.Tag = (object)1;
+            this.cbDriverPulley.Tag = (object)1;
+            this.cbDrivenPulley.Tag = (object)1;
+            this.cbDriverSpeed.Enabled = true;
+            this.cbDriverPulley.Enabled = true;
+            this.cbDrivenPulley.Enabled = true;
+            this.tbSDriver.Enabled = true;
+            this.cmbDriver.Enabled = true;
+            this.cmbDriven.Enabled = true;
+        }
+
         private void cbCD_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbCD.Tag, 1, false))
@@ -102,6 +152,58 @@ namespace PTCalc
             this.lblBLIn.ForeColor = Color.FromArgb(51, 51, 51);
             this.lblBL.Cursor = Cursors.Default;
             this.lblBLIn.Cursor = Cursors.Default;
+        }
+
+        // With the length locked (cbCD_Click), lblBLIn is a link: the length is then chosen by its
+        // inch designation in cmbLengthIn, and lblBL is the link back to cmbLength.
+        private void lblBLIn_Click(object sender, EventArgs e)
+        {
+            if (this.lblBLIn.Cursor != Cursors.Hand)
+                return;
+            this.cmbLengthIn.Enabled = true;
+            this.cmbLength.Enabled = false;
+            this.lblBL.ForeColor = Color.FromArgb(0, 102, 204);
+            this.lblBLIn.ForeColor = Color.FromArgb(51, 51, 51);
+            this.lblBL.Cursor = Cursors.Hand;
+            this.lblBLIn.Cursor = Cursors.Default;
+        }
+
+        private void lblBL_Click(object sender, EventArgs e)
+        {
+            if (this.lblBL.Cursor != Cursors.Hand)
+                return;
+            this.cmbLength.Enabled = true;
+            this.cmbLengthIn.Enabled = false;
+            this.lblBL.ForeColor = Color.FromArgb(51, 51, 51);
+            this.lblBLIn.ForeColor = Color.FromArgb(0, 102, 204);
+            this.lblBL.Cursor = Cursors.Default;
+            this.lblBLIn.Cursor = Cursors.Hand;
+        }
+
+        // Less shows the short list of the details, More the full one, for the drive (step 3) and
+        // for the solution (step 6); the PDFs follow the view chosen.
+        private void btnLess_Click(object sender, EventArgs e)
+        {
+            this.less = true;
+            this.Details();
+        }
+
+        private void btnMore_Click(object sender, EventArgs e)
+        {
+            this.less = false;
+            this.Details();
+        }
+
+        private void btnLess2_Click(object sender, EventArgs e)
+        {
+            this.less = true;
+            this.DetailsMulti();
+        }
+
+        private void btnMore2_Click(object sender, EventArgs e)
+        {
+            this.less = false;
+            this.DetailsMulti();
         }
 
         private void cbMotorPower_Click(object sender, EventArgs e)

@@ -140,7 +140,7 @@ namespace PTCalc
                 {
                     slip = 1.0;
                 }
-                double speed = this.DrivenSpeedReal * this.RR;
+                double speed = Convert.ToDouble(this.tbSDriven.Text.Replace(",", "."), this.numFormat) * this.RR;
                 speed /= slip;
                 this.tbSDriver.Text = Conversions.ToString(Math.Round(speed, 2));
             }

@@ -24,27 +24,29 @@ namespace PTCalc
                 conn.Open();
             }
 
+            // In inch mode cmbLength holds inches: the stock lookup and the rules take whole millimetres.
+            string length = MySettingsProperty.Settings.Inch ? Conversions.ToString(Math.Round(_unitConverter.ConvertInchToMM(Conversions.ToDouble(cmbLength.Text)), 0)) : cmbLength.Text;
             object c = cmbBeltType.SelectedValue;
             object plen;
             if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (30), false), Operators.CompareObjectEqual(c, (31), false)), Operators.CompareObjectEqual(c, (32), false)), Operators.CompareObjectEqual(c, (33), false)), Operators.CompareObjectEqual(c, (34), false)), Operators.CompareObjectEqual(c, (35), false)), Operators.CompareObjectEqual(c, (36), false)), Operators.CompareObjectEqual(c, (37), false)), Operators.CompareObjectEqual(c, (38), false))))
             {
-                plen = Conversions.ToDouble(cmbLength.Text);
+                plen = Conversions.ToDouble(length);
             }
             else
             {
                 try
                 {
-                    plen = Convert.ToDouble(cmbLength.Text);
+                    plen = Convert.ToDouble(length);
                 }
                 catch (Exception ex)
                 {
                     try
                     {
-                        plen = Conversions.ToInteger(cmbLength.Text);
+                        plen = Conversions.ToInteger(length);
                     }
                     catch (Exception ex1)
                     {
-                        plen = Conversions.ToDouble(cmbLength.Text);
+                        plen = Conversions.ToDouble(length);
                     }
                 }
             }
@@ -138,13 +140,13 @@ namespace PTCalc
                 // Generic path. The designation is assembled from the v_Belt name and the length,
                 // and the format depends on the belt type id.
                 if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (26), false), Operators.CompareObjectEqual(c, (27), false)), Operators.CompareObjectEqual(c, (28), false)), Operators.CompareObjectEqual(c, (29), false)))) // ls_contiflex
-                    result = "PHG " + cmbNG.Text + dr["name"] + Math.Round(Conversions.ToDouble(cmbLength.Text), 0);
+                    result = "PHG " + cmbNG.Text + dr["name"] + Math.Round(Conversions.ToDouble(length), 0);
 
                 else if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (6), false), Operators.CompareObjectEqual(c, (7), false)), Operators.CompareObjectEqual(c, (8), false)), Operators.CompareObjectEqual(c, (9), false)), Operators.CompareObjectEqual(c, (17), false)), Operators.CompareObjectEqual(c, (18), false)), Operators.CompareObjectEqual(c, (19), false)), Operators.CompareObjectEqual(c, (20), false)))) // ls_tvaflex, ls_tvaflexgk,ls_tvaflexhiper,ls_tvaflexpro 
-                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Round(Conversions.ToDouble(cmbLength.Text), 0);
+                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Round(Conversions.ToDouble(length), 0);
 
                 else if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (23), false), Operators.CompareObjectEqual(c, (24), false)), Operators.CompareObjectEqual(c, (25), false)), Operators.CompareObjectEqual(c, (39), false))))
-                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Round(Conversions.ToDouble(cmbLength.Text), 0) + "XP";
+                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Round(Conversions.ToDouble(length), 0) + "XP";
 
                 else if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (1), false), Operators.CompareObjectEqual(c, (2), false)), Operators.CompareObjectEqual(c, (3), false)), Operators.CompareObjectEqual(c, (4), false)), Operators.CompareObjectEqual(c, (5), false))))
                 {
@@ -163,7 +165,7 @@ namespace PTCalc
                     // The length is converted to inches and a per-type offset is subtracted. For
                     // example, type 1 with 1000 mm gives 39.370 - 0.677 = 38.69 after rounding to
                     // 2 places.
-                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Round(Conversions.ToDouble(cmbLength.Text) / 25.4 - addheight, 2);
+                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Round(Conversions.ToDouble(length) / 25.4 - addheight, 2);
                 }
                 else if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (13), false), Operators.CompareObjectEqual(c, (14), false)), Operators.CompareObjectEqual(c, (15), false)), Operators.CompareObjectEqual(c, (16), false))))
                 {
@@ -179,12 +181,12 @@ namespace PTCalc
 
 
                     // Only the last two characters of the name are used here.
-                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + Strings.Right(Conversions.ToString(dr["name"]), 2) + Math.Round(Conversions.ToDouble(cmbLength.Text) / 25.4 - addheight, 2);
+                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + Strings.Right(Conversions.ToString(dr["name"]), 2) + Math.Round(Conversions.ToDouble(length) / 25.4 - addheight, 2);
                 }
                 else if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (10), false), Operators.CompareObjectEqual(c, (11), false)), Operators.CompareObjectEqual(c, (12), false)), Operators.CompareObjectEqual(c, (21), false)), Operators.CompareObjectEqual(c, (22), false)))) //ls_metaflex, ls_tvaflexz, ls_tvaflexkz
-                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Floor(Conversions.ToDouble(cmbLength.Text) / 25.4 * 10d);
+                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Floor(Conversions.ToDouble(length) / 25.4 * 10d);
                 else if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (40), false), Operators.CompareObjectEqual(c, (41), false)), Operators.CompareObjectEqual(c, (42), false))))
-                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Floor(Conversions.ToDouble(cmbLength.Text) / 25.4 * 10d) + "XP";
+                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + Math.Floor(Conversions.ToDouble(length) / 25.4 * 10d) + "XP";
                 else if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (30), false), Operators.CompareObjectEqual(c, (31), false)), Operators.CompareObjectEqual(c, (32), false)), Operators.CompareObjectEqual(c, (33), false)), Operators.CompareObjectEqual(c, (34), false))))  // ls_text, ls_text_ec, ls_text_cef, ls_text_efp, ls_text_kombi
                 {
                     // Same pitch code as the stock path. For example, 12.7 gives 50, written
@@ -196,16 +198,16 @@ namespace PTCalc
 
                     // The length is written first, in tenths of an inch, rounded. For example,
                     // 1000 mm gives "394", so the result is "PHG 394-<name>-050".
-                    result = "PHG " + Conversions.ToString(Math.Round(Conversions.ToDouble(cmbLength.Text) * 10d / 25.4, 0)) + "-" + dr["name"] + "-" + str;
+                    result = "PHG " + Conversions.ToString(Math.Round(Conversions.ToDouble(length) * 10d / 25.4, 0)) + "-" + dr["name"] + "-" + str;
                 }
                 else if (Conversions.ToBoolean(Operators.OrObject(Operators.OrObject(Operators.OrObject(Operators.CompareObjectEqual(c, (35), false), Operators.CompareObjectEqual(c, (36), false)), Operators.CompareObjectEqual(c, (37), false)), Operators.CompareObjectEqual(c, (38), false)))) // ls_epg, ls_epg_sw, ls_tvaflexkr, ls_tvaflexkrz
                 {
                     // The length appears twice: once as the parsed number and once rounded to a
                     // whole number.
-                    result = "PHG " + Conversions.ToString(Conversions.ToDouble(cmbLength.Text)) + "-" + dr["name"] + "-" + Conversions.ToString(Math.Round(Conversions.ToDouble(cmbLength.Text), 0));
+                    result = "PHG " + Conversions.ToString(Conversions.ToDouble(length)) + "-" + dr["name"] + "-" + Conversions.ToString(Math.Round(Conversions.ToDouble(length), 0));
                 }
                 else
-                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + cmbLength.Text;
+                    result = Interaction.IIf(nb, cmbNG.Text + " ", "") + "PHG " + dr["name"] + length;
             }
             // If the query returned no row, result stays "" and that empty string is what the
             // caller receives.
