@@ -34,6 +34,14 @@ namespace PTCalc.Tests
         private object Call(string method, params object[] args) => typeof(frmBatchDriveCheck).GetMethod(method, Any).Invoke(F, args);
         private T C<T>(string name) where T : Control => (T)F.Controls.Find(name, true)[0];
         private int Tab => C<TabControl>("TabControl1").SelectedIndex;
+        private string[] Texts(params string[] controls) => controls.Select(c => C<Control>(c).Text).ToArray();
+
+        /// <summary>Types text into a box and leaves it.</summary>
+        private void Type(string box, string text)
+        {
+            C<Control>(box).Text = text;
+            Call(box + "_Leave", C<Control>(box), EventArgs.Empty);
+        }
         private ArrayList Belts => (ArrayList)typeof(frmBatchDriveCheck).GetField("arrBelts", Any).GetValue(F);
 
         /// <summary>Runs a handler as a click; the modal boxes it opens get answer (a message box is closed).</summary>
@@ -187,17 +195,13 @@ namespace PTCalc.Tests
             {
                 Start();
                 Assert.Equal(new[] { "Motor power (HP)", "Motor torque (lb.ft)", "Belt length (in.)", "Static hub loads (lb)" },
-                    new[] { "lblRP", "Label92", "lblBL", "Label77" }.Select(l => C<Label>(l).Text));
+                    Texts("lblRP", "Label92", "lblBL", "Label77"));
                 // An A belt of a catalogue length, 49.331 in. (A48, 1253 mm), is listed as the stocked belt.
                 C<TextBox>("tbMachineNumber").Text = "M1";
                 foreach (var (box, text) in new[] { ("tbRP", "10"), ("tbSDriver", "1450"), ("tbSDriven", "725"), ("cmbDriver", "3.937"), ("tbCD", "16") })
-                {
-                    C<Control>(box).Text = text;
-                    Call(box + "_Leave", C<Control>(box), EventArgs.Empty);
-                }
+                    Type(box, text);
                 ClickOn(C<PictureBox>("cbCD"));
-                C<ComboBox>("cmbLength").Text = "49.331";
-                Call("cmbLength_Leave", C<ComboBox>("cmbLength"), EventArgs.Empty);
+                Type("cmbLength", "49.331");
                 Click("btnAddToList_Click");
                 Assert.Equal("VALNEMEX A48", C<DataGridView>("dgvListOfDrives").Rows[0].Cells["dsgn"].Value);
             }
@@ -210,12 +214,6 @@ namespace PTCalc.Tests
         [Fact]
         public void Job10_InchMode_TypingCheckAndRedesignInInches()
         {
-            void Type(string box, string text)
-            {
-                C<Control>(box).Text = text;
-                Call(box + "_Leave", C<Control>(box), EventArgs.Empty);
-            }
-            string[] Texts(params string[] boxes) => boxes.Select(b => C<Control>(b).Text).ToArray();
             Inch.SetValue(Settings, true);
             try
             {
