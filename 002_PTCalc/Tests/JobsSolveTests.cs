@@ -92,8 +92,10 @@ namespace PTCalc.Tests
             Click("btnSolve_Click");
             DataGridView g = C<DataGridView>("dgvResults");
             g.Rows[0].Selected = true;
+            C<TextBox>("tbCD").Text = "900";             // left in the step-1 box by another drive
             Click("tlpDetails_Click");
             Assert.Equal(2, Tab);
+            Assert.Contains(C<TableLayoutPanel>("TableLayoutPanelDetails").Controls.Cast<Control>(), c => c.Text == "573.5"); // overall length: 56 + 112 + M1's 400 + the allowance
             Assert.NotNull(C<PictureBox>("pbDrw").Image);
             Assert.Contains(C<TableLayoutPanel>("TableLayoutPanelDetails").Controls.Cast<Control>(), c => c.Text == "3SPA112"); // catalogue pulley
             Click("btnPdf_Click");
