@@ -154,7 +154,9 @@ Public Class BatchRedesignTests
         Dim grid = C(Of DataGridView)(frm, "dgvResults")
         Assert.Equal({"M-100", "M-300"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("machnumber").Value)))
         Assert.Contains("-8M-", CStr(grid.Rows(1).Cells("Belt").Value))
-        Assert.True(IO.File.Exists(IO.Path.Combine(Folder, "Proposal machine M-300.pdf")))
+        Dim report As New iTextSharp.text.pdf.PdfReader(IO.Path.Combine(Folder, "Proposal machine M-300.pdf"))
+        Assert.Contains("(76.39)", Text.Encoding.ASCII.GetString(report.GetPageContent(1)))                  ' 30 teeth of its own 8 mm pitch
+        Assert.Contains("(VALNEMEX 1200-8M-30)", Text.Encoding.ASCII.GetString(report.GetPageContent(2)))    ' its own belt, not M-100's
         frm.Close()
     End Sub
 

@@ -113,7 +113,7 @@ Partial Public Class frmBatchRedesign
         dr("id") = Id
         vMessages.RowFilter = "id=35"
         dr("Name") = vMessages(0)("txt")
-        If IsDBNull(vBatchCheck(0)("servicefactor")) Then
+        If IsDBNull(vBC("servicefactor")) Then
             dr("valLeft") = ""
         Else
             dr("valLeft") = CStr(Math.Round(CDbl(vBC("servicefactor")), 2))
@@ -377,7 +377,7 @@ Partial Public Class frmBatchRedesign
         dr("id") = Id
         ' The label text for the belt mass depends on the batch check id. Ids 34 and 38 take
         ' message 207, all others take 206.
-        Select Case vBatchCheck(0)("id")
+        Select Case vBC("id")
             Case 34, 38
                 vMessages.RowFilter = "id=207"
                 dr("Name") = vMessages(0)("txt")

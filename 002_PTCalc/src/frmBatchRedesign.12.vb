@@ -7,7 +7,7 @@ Partial Public Class frmBatchRedesign
     ''' <summary>
     ''' Returns the designation either by filling the "#", "@" and "^" placeholders of the stored
     ''' dsgn pattern, or by building a "PHP" string from the belt name. It also sets PulleyWidth and
-    ''' NumberOfGrooves as a side effect. Only the first row of vBatchCheck is read.
+    ''' NumberOfGrooves as a side effect. It reads the drive being printed, vBatchCheck(bcIndex).
     ''' </summary>
     Private Function GetPulleyDsgn(ByVal id As Integer, ByVal driver As Boolean, ByVal nb As Double)
         Dim strDiameters As String = ""
@@ -18,22 +18,22 @@ Partial Public Class frmBatchRedesign
         ' In inch mode, belt types 30 to 38 keep the entered diameter. All other types are
         ' converted and rounded to a whole number before the database lookup.
         If My.Settings.Inch Then
-            Select Case vBatchCheck(0)("belttype")
+            Select Case vBatchCheck(bcIndex)("belttype")
                 Case 30, 31, 32, 33, 34, 35, 36, 37, 38
-                    DriverDiameter = vBatchCheck(0)("driverdiameter")
-                    DrivenDiameter = vBatchCheck(0)("drivendiameter")
+                    DriverDiameter = vBatchCheck(bcIndex)("driverdiameter")
+                    DrivenDiameter = vBatchCheck(bcIndex)("drivendiameter")
                 Case Else
-                    DriverDiameter = Math.Round(_unitConverter.ConvertInchToMM(vBatchCheck(0)("driverdiameter")), 0)
-                    DrivenDiameter = Math.Round(_unitConverter.ConvertInchToMM(vBatchCheck(0)("drivendiameter")), 0)
+                    DriverDiameter = Math.Round(_unitConverter.ConvertInchToMM(vBatchCheck(bcIndex)("driverdiameter")), 0)
+                    DrivenDiameter = Math.Round(_unitConverter.ConvertInchToMM(vBatchCheck(bcIndex)("drivendiameter")), 0)
             End Select
         Else
-            DriverDiameter = vBatchCheck(0)("driverdiameter")
-            DrivenDiameter = vBatchCheck(0)("drivendiameter")
+            DriverDiameter = vBatchCheck(bcIndex)("driverdiameter")
+            DrivenDiameter = vBatchCheck(bcIndex)("drivendiameter")
         End If
         ' ArrayList.Contains compares with Equals, so the diameter string matches only a string
         ' entry formatted the same way, such as "100" and not "100.0".
         If arrP.Contains(IIf(driver, DriverDiameter, DrivenDiameter)) Then
-            str = "select dsgn, nogrooves, widths, TaperLockBushFit from PulleysDiameters where DatumDiam=? and belt_id=" & GetDifferentPulleysId(vBatchCheck(0)("belttype"))
+            str = "select dsgn, nogrooves, widths, TaperLockBushFit from PulleysDiameters where DatumDiam=? and belt_id=" & GetDifferentPulleysId(vBatchCheck(bcIndex)("belttype"))
             comm = New OleDbCommand(str, conn)
             ' OleDb binds "?" placeholders by position and ignores the parameter name, so this
             ' must remain the only "?" in the query.
@@ -60,7 +60,7 @@ Partial Public Class frmBatchRedesign
                     Next
                 End If
                 Dim strNumber As String = ""
-                Select Case GetDifferentPulleysId(vBatchCheck(0)("belttype"))
+                Select Case GetDifferentPulleysId(vBatchCheck(bcIndex)("belttype"))
                     Case 1, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 17, 18, 19, 20, 23, 24, 25, 26, 27, 28, 29, 39
                         strDiameters = strDiameters.Replace("#", nb)
                     Case 2
@@ -103,11 +103,11 @@ Partial Public Class frmBatchRedesign
                         End Select
                         ' "#" takes the diameter exactly as entered, not the converted value used
                         ' for the lookup.
-                        strDiameters = strDiameters.Replace("#", IIf(driver, vBatchCheck(0)("driverdiameter"), vBatchCheck(0)("drivendiameter"))).Replace("@", strNumber)
+                        strDiameters = strDiameters.Replace("#", IIf(driver, vBatchCheck(bcIndex)("driverdiameter"), vBatchCheck(bcIndex)("drivendiameter"))).Replace("@", strNumber)
                     Case 35, 36, 37, 38
                         ' Groove counts below 10 are padded to two digits. For example, 8 gives
                         ' "08".
-                        strDiameters = strDiameters.Replace("#", IIf(driver, vBatchCheck(0)("driverdiameter"), vBatchCheck(0)("drivendiameter"))).Replace("@", IIf(nb < 10, "0" & nb, nb))
+                        strDiameters = strDiameters.Replace("#", IIf(driver, vBatchCheck(bcIndex)("driverdiameter"), vBatchCheck(bcIndex)("drivendiameter"))).Replace("@", IIf(nb < 10, "0" & nb, nb))
                     Case 102, 103, 104, 105, 110, 111, 112, 114, 115, 116, 121, 122, 140, 141, 142
                         If Not IsDBNull(dr("TaperLockBushFit")) Then
                             TaperLockBushFit = Split(dr("TaperLockBushFit"), ",")
@@ -141,7 +141,7 @@ Partial Public Class frmBatchRedesign
         ' values from the previous pulley.
         PulleyWidth = ""
         NumberOfGrooves = ""
-        str = "select top 1 TaperLockBushFit, nogrooves, widths from PulleysDiameters where DatumDiam = ? and belt_id=" & GetDifferentPulleysId(vBatchCheck(0)("belttype"))
+        str = "select top 1 TaperLockBushFit, nogrooves, widths from PulleysDiameters where DatumDiam = ? and belt_id=" & GetDifferentPulleysId(vBatchCheck(bcIndex)("belttype"))
         comm = New OleDbCommand(str, conn)
         comm.Parameters.AddWithValue("@DatumDiam", IIf(driver, DriverDiameter, DrivenDiameter))
         dr = comm.ExecuteReader
@@ -176,14 +176,14 @@ Partial Public Class frmBatchRedesign
         End If
         ' The belt name is looked up by GetMetricPulleysId, while the cases below are selected by
         ' GetDifferentPulleysId.
-        str = "select belts.name from v_Belt where belts.id=" & GetMetricPulleysId(vBatchCheck(0)("belttype"))
+        str = "select belts.name from v_Belt where belts.id=" & GetMetricPulleysId(vBatchCheck(bcIndex)("belttype"))
         comm = New OleDbCommand(str, conn)
         dr = comm.ExecuteReader
         ' With no matching belt row, strDiameters stays "" and an empty designation is returned.
         If dr.HasRows Then
             dr.Read()
             Dim strWidth As String = ""
-            Select Case GetDifferentPulleysId(vBatchCheck(0)("belttype"))
+            Select Case GetDifferentPulleysId(vBatchCheck(bcIndex)("belttype"))
                 Case 26, 27, 28, 29
                     strDiameters = "PHP " & nb & dr("name") & IIf(driver, DriverDiameter, DrivenDiameter) & "TB"
                 Case 1, 3, 4, 5

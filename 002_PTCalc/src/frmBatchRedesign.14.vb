@@ -8,8 +8,8 @@ Partial Public Class frmBatchRedesign
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Builds the catalogue code for the first row of vBatchCheck. The stocked-length table is
-    ''' checked first, then the family rules. id is used only by the rules query. The belt type
+    ''' Builds the catalogue code for the drive being printed, vBatchCheck(bcIndex). The
+    ''' stocked-length table is checked first, then the family rules. id is used only by the rules query. The belt type
     ''' comes from the row. Returns an empty string if neither query finds a row.
     ''' </summary>
     Private Function GetBeltDsgnDetails(ByVal id As Integer, ByVal nb As Boolean)
@@ -20,17 +20,17 @@ Partial Public Class frmBatchRedesign
         Dim dsgn As String = ""
 
         If isSynchBelt Then
-            cLength = CDbl(vBatchCheck(0)("beltlength"))
+            cLength = CDbl(vBatchCheck(bcIndex)("beltlength"))
         Else
             ' Each fallback runs only if the conversion before it throws. If the last one throws
             ' too, the exception reaches the caller.
             Try
-                cLength = Convert.ToDouble(vBatchCheck(0)("beltlength"))
+                cLength = Convert.ToDouble(vBatchCheck(bcIndex)("beltlength"))
             Catch ex As Exception
                 Try
-                    cLength = CInt(vBatchCheck(0)("beltlength"))
+                    cLength = CInt(vBatchCheck(bcIndex)("beltlength"))
                 Catch ex2 As Exception
-                    cLength = CDbl(vBatchCheck(0)("beltlength"))
+                    cLength = CDbl(vBatchCheck(bcIndex)("beltlength"))
                 End Try
             End Try
         End If
@@ -44,7 +44,7 @@ Partial Public Class frmBatchRedesign
             str = "select dsgn from BeltsLengths where BeltLength=? and belt_id=?"
             comm = New OleDb.OleDbCommand(str, conn)
             comm.Parameters.AddWithValue("@BeltLength", cLength)
-            comm.Parameters.AddWithValue("@belt_id", CInt(vBatchCheck(0)("belttype")))
+            comm.Parameters.AddWithValue("@belt_id", CInt(vBatchCheck(bcIndex)("belttype")))
             dr = comm.ExecuteReader()
             ' With no stocked row, control falls through to the family rules below.
             If dr.HasRows Then
@@ -52,12 +52,12 @@ Partial Public Class frmBatchRedesign
                 dsgn = dr("dsgn")
                 dr.Close()
                 Dim no As String = ""
-                Select Case vBatchCheck(0)("belttype")
+                Select Case vBatchCheck(bcIndex)("belttype")
                     Case 26, 27, 28, 29
                         ' "#" in the stored code is replaced by the groove count.
-                        dsgn = dsgn.Replace("#", vBatchCheck(0)("nogrooves"))
+                        dsgn = dsgn.Replace("#", vBatchCheck(bcIndex)("nogrooves"))
                     Case 30, 31, 32, 33, 34
-                        Dim c As String = vBatchCheck(0)("nogrooves")
+                        Dim c As String = vBatchCheck(bcIndex)("nogrooves")
                         ' The width arrives as text, so both decimal separators are accepted.
                         If c = "6.35" OrElse c = "6,35" Then
                             no = "025"
@@ -84,11 +84,11 @@ Partial Public Class frmBatchRedesign
                         Else
                             ' Other widths become hundredths of an inch, padded to three digits
                             ' below 100. For example, 15 mm gives 59, written as "059".
-                            no = IIf(Math.Round(vBatchCheck(0)("nogrooves") / 25.4 * 100, 0) < 100, "0" & Math.Round(vBatchCheck(0)("nogrooves") / 25.4 * 100, 0), CStr(Math.Round(vBatchCheck(0)("nogrooves") / 25.4 * 100, 0)))
+                            no = IIf(Math.Round(vBatchCheck(bcIndex)("nogrooves") / 25.4 * 100, 0) < 100, "0" & Math.Round(vBatchCheck(bcIndex)("nogrooves") / 25.4 * 100, 0), CStr(Math.Round(vBatchCheck(bcIndex)("nogrooves") / 25.4 * 100, 0)))
                         End If
                         dsgn = dsgn.Replace("#", no)
                     Case 35, 36, 37, 38
-                        dsgn = dsgn.Replace("#", Math.Round(vBatchCheck(0)("nogrooves"), 0))
+                        dsgn = dsgn.Replace("#", Math.Round(vBatchCheck(bcIndex)("nogrooves"), 0))
                 End Select
                 conn.Close()
                 Return dsgn
@@ -102,16 +102,16 @@ Partial Public Class frmBatchRedesign
         If dr.HasRows Then
             dr.Read()
             ' The rule is chosen by the row's belt type, not by id.
-            Select Case vBatchCheck(0)("belttype")
+            Select Case vBatchCheck(bcIndex)("belttype")
                 Case 26, 27, 28, 29
-                    dsgn = "VALNEMEX " & CStr(vBatchCheck(0)("nogrooves")) & dr("name") & Math.Round(CDbl(cLength), 0)
+                    dsgn = "VALNEMEX " & CStr(vBatchCheck(bcIndex)("nogrooves")) & dr("name") & Math.Round(CDbl(cLength), 0)
                 Case 6, 7, 8, 9, 17, 18, 19, 20
                     ' nb puts the groove count and a space in front of the code.
-                    dsgn = IIf(nb, CStr(vBatchCheck(0)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Round(CDbl(cLength), 0)
+                    dsgn = IIf(nb, CStr(vBatchCheck(bcIndex)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Round(CDbl(cLength), 0)
                 Case 23, 24, 25, 39
-                    dsgn = IIf(nb, CStr(vBatchCheck(0)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Round(CDbl(cLength), 0) & "XP"
+                    dsgn = IIf(nb, CStr(vBatchCheck(bcIndex)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Round(CDbl(cLength), 0) & "XP"
                 Case 1, 2, 3, 4, 5
-                    Select Case vBatchCheck(0)("belttype")
+                    Select Case vBatchCheck(bcIndex)("belttype")
                         Case 1
                             coeff = 0.677316778
                         Case 2
@@ -125,9 +125,9 @@ Partial Public Class frmBatchRedesign
                     End Select
                     ' This is inches less a per-type coeff, to two decimals. For example, 1000 mm
                     ' gives 39.37 − 0.6773, which is 38.69.
-                    dsgn = IIf(nb, CStr(vBatchCheck(0)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Round(CDbl(cLength) / 25.4 - coeff, 2)
+                    dsgn = IIf(nb, CStr(vBatchCheck(bcIndex)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Round(CDbl(cLength) / 25.4 - coeff, 2)
                 Case 13, 14, 15, 16
-                    Select Case vBatchCheck(0)("belttype")
+                    Select Case vBatchCheck(bcIndex)("belttype")
                         Case 13
                             coeff = 0.678995231
                         Case 14
@@ -138,24 +138,24 @@ Partial Public Class frmBatchRedesign
                             coeff = 2.194444444
                     End Select
                     ' Only the last two characters of the name are used.
-                    dsgn = IIf(nb, CStr(vBatchCheck(0)("nogrooves")) & " ", "") & "VALNEMEX " & Strings.Right(dr("name"), 2) & Math.Round(CDbl(cLength) / 25.4 - coeff, 2)
+                    dsgn = IIf(nb, CStr(vBatchCheck(bcIndex)("nogrooves")) & " ", "") & "VALNEMEX " & Strings.Right(dr("name"), 2) & Math.Round(CDbl(cLength) / 25.4 - coeff, 2)
                 Case 10, 11, 12, 21, 22
                     ' Floor, not round: 1000 mm gives 393.7 tenths of an inch, written as 393.
-                    dsgn = IIf(nb, CStr(vBatchCheck(0)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Floor((CDbl(cLength) / 25.4 * 10))
+                    dsgn = IIf(nb, CStr(vBatchCheck(bcIndex)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Floor((CDbl(cLength) / 25.4 * 10))
                 Case 40, 41, 42
-                    dsgn = IIf(nb, CStr(vBatchCheck(0)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Floor((CDbl(cLength) / 25.4 * 10)) & "XP"
+                    dsgn = IIf(nb, CStr(vBatchCheck(bcIndex)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & Math.Floor((CDbl(cLength) / 25.4 * 10)) & "XP"
                 Case 30, 31, 32, 33, 34
-                    If CStr(Math.Round(vBatchCheck(0)("nogrooves") / 25.4 * 100, 0)) >= 100 Then
-                        str = Math.Round(vBatchCheck(0)("nogrooves") / 25.4 * 100, 0)
+                    If CStr(Math.Round(vBatchCheck(bcIndex)("nogrooves") / 25.4 * 100, 0)) >= 100 Then
+                        str = Math.Round(vBatchCheck(bcIndex)("nogrooves") / 25.4 * 100, 0)
                     Else
-                        str = "0" & Math.Round(vBatchCheck(0)("nogrooves") / 25.4 * 100, 0)
+                        str = "0" & Math.Round(vBatchCheck(bcIndex)("nogrooves") / 25.4 * 100, 0)
                     End If
                     ' For example, 1000 mm gives 394. The width is padded as in the stocked case.
                     dsgn = "VALNEMEX " & Math.Round(CDbl(cLength) * 10 / 25.4, 0) & "-" & dr("name") & "-" & str
                 Case 35, 36, 37, 38
-                    dsgn = "VALNEMEX " & CDbl(cLength) & "-" & dr("name") & "-" & CStr(Math.Round(vBatchCheck(0)("nogrooves"), 0))
+                    dsgn = "VALNEMEX " & CDbl(cLength) & "-" & dr("name") & "-" & CStr(Math.Round(vBatchCheck(bcIndex)("nogrooves"), 0))
                 Case Else
-                    dsgn = IIf(nb, CStr(vBatchCheck(0)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & cLength
+                    dsgn = IIf(nb, CStr(vBatchCheck(bcIndex)("nogrooves")) & " ", "") & "VALNEMEX " & dr("name") & cLength
             End Select
         End If
         dr.Close()

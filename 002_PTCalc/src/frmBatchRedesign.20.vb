@@ -13,14 +13,14 @@ Partial Public Class frmBatchRedesign
 
     Private Sub PrintSingleSolution(ByVal vBC As System.Data.DataRowView, ByVal vRes As System.Data.DataRowView, ByVal loopindex As Integer)
         Dim vVbeltstring As String
-        ' Saves the row filter so it can be restored after the details fill. The pitch at 23 is
-        ' read from the first row under whatever filter is in effect at that moment.
+        ' Saves the row filter so it can be restored after the details fill. The pitch is the
+        ' drive's own belt's: vBelts is narrowed to it for the print.
         vVbeltstring = vSelectedBeltsData.RowFilter
         ' Belt type codes 31 to 38 take the synchronous path. Any other code takes the V-belt
         ' path.
         Select Case vBC.Item("belttype")
             Case 31, 32, 33, 34, 35, 36, 37, 38
-                synchpitch = vSelectedBeltsData(0).Item("SynchPitch")
+                synchpitch = vBelts(0).Item("SynchPitch")
                 FillDetailsTableSynch(vBC, loopindex)
             Case Else
                 FillDetailsTableV(vBC, loopindex)
@@ -294,44 +294,43 @@ Partial Public Class frmBatchRedesign
         Dim cells1() As PdfPCell = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
         vMessages.RowFilter = "id=209"
-        ' Reads batch-check row 0, while the warning text at 328 uses the row at loopindex.
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("statichubloads")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("statichubloads")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("statichubloads")), vMessages.Item(0).Item("txt"), vBC.Item("statichubloads")), font8)
         row1 = detailslegend.GetRow(vIndex(1))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("statichubloadsrun")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("statichubloadsrun")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("statichubloadsrun")), vMessages.Item(0).Item("txt"), vBC.Item("statichubloadsrun")), font8)
         row1 = detailslegend.GetRow(vIndex(2))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("dynamichubloads")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("dynamichubloads")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("dynamichubloads")), vMessages.Item(0).Item("txt"), vBC.Item("dynamichubloads")), font8)
         row1 = detailslegend.GetRow(vIndex(3))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("dynamichubloadsrun")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("dynamichubloadsrun")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("dynamichubloadsrun")), vMessages.Item(0).Item("txt"), vBC.Item("dynamichubloadsrun")), font8)
         row1 = detailslegend.GetRow(vIndex(4))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("inststrandtension")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("inststrandtension")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("inststrandtension")), vMessages.Item(0).Item("txt"), vBC.Item("inststrandtension")), font8)
         row1 = detailslegend.GetRow(vIndex(5))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("inststrandtensionrun")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("inststrandtensionrun")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("inststrandtensionrun")), vMessages.Item(0).Item("txt"), vBC.Item("inststrandtensionrun")), font8)
         row1 = detailslegend.GetRow(vIndex(6))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("deflectionforces")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("deflectionforces")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("deflectionforces")), vMessages.Item(0).Item("txt"), vBC.Item("deflectionforces")), font8)
         row1 = detailslegend.GetRow(vIndex(7))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("deflectionforcesrun")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("deflectionforcesrun")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("deflectionforcesrun")), vMessages.Item(0).Item("txt"), vBC.Item("deflectionforcesrun")), font8)
         row1 = detailslegend.GetRow(vIndex(8))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("vibratingfreq")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("vibratingfreq")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("vibratingfreq")), vMessages.Item(0).Item("txt"), vBC.Item("vibratingfreq")), font8)
         row1 = detailslegend.GetRow(vIndex(9))
         cells1 = row1.GetCells
         cells1(2).Phrase = cells1(1).Phrase
-        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBatchCheck.Item(0).Item("vibratingfreqrun")), vMessages.Item(0).Item("txt"), vBatchCheck.Item(0).Item("vibratingfreqrun")), font8)
+        cells1(1).Phrase = New Phrase(IIf(IsDBNull(vBC.Item("vibratingfreqrun")), vMessages.Item(0).Item("txt"), vBC.Item("vibratingfreqrun")), font8)
         document.Add(detailslegend)
         ' Direct-content text is placed in points from the bottom-left corner, independent of the
         ' table flow. The date always uses dd/MM/yyyy, whatever the culture.
@@ -491,11 +490,11 @@ Partial Public Class frmBatchRedesign
         detailsCell.Colspan = 2
         ' The belt designation is shown with its "PHG " prefix removed. The unmodified designation
         ' is what the lookups at 440, 453 and 474 receive.
-        phrase5 = New Phrase(GetBeltDsgnDetails(vBatchCheck.Item(0).Item("belttype"), False).ToString.Replace("PHG ", ""), font10)
+        phrase5 = New Phrase(GetBeltDsgnDetails(vBC.Item("belttype"), False).ToString.Replace("PHG ", ""), font10)
         detailsCell.Phrase = phrase5
         details.AddCell(detailsCell)
 
-        Dim descr As String = GetDescr(GetBeltDsgnDetails(vBatchCheck.Item(0).Item("belttype"), False))
+        Dim descr As String = GetDescr(GetBeltDsgnDetails(vBC.Item("belttype"), False))
         ' An empty description means no dimension data. That branch adds a table with the heading,
         ' the designation and message 59 in place of the dimension table and drawing.
         If descr <> "" Then
@@ -511,7 +510,7 @@ Partial Public Class frmBatchRedesign
             typeDrwTable.AddCell(typeDrwTableCell)
 
             Dim dt As New System.Data.DataTable
-            dt = GetDataTable(GetBeltDsgnDetails(vBatchCheck.Item(0).Item("belttype"), False))
+            dt = GetDataTable(GetBeltDsgnDetails(vBC.Item("belttype"), False))
             Dim i3 As Integer
             For i3 = 0 To dt.Rows.Count - 1
                 typeDrwTableCell = New PdfPCell
@@ -532,7 +531,7 @@ Partial Public Class frmBatchRedesign
             Next
             details.AddCell(typeDrwTable)
 
-            Dim imgDrwCell As Image = GetDrw(GetBeltDsgnDetails(vBatchCheck.Item(0).Item("belttype"), False))
+            Dim imgDrwCell As Image = GetDrw(GetBeltDsgnDetails(vBC.Item("belttype"), False))
             ' Without a drawing, an empty cell still fills the second column of the details table.
             If Not IsNothing(imgDrwCell) Then
                 imgDrwCell.ScalePercent(40)
@@ -561,7 +560,7 @@ Partial Public Class frmBatchRedesign
             detailsCell = New PdfPCell
             detailsCell.BorderWidth = 0
             detailsCell.Colspan = 2
-            phrase5 = New Phrase(GetBeltDsgnDetails(vBatchCheck.Item(0).Item("belttype"), False).ToString.Replace("PHG ", ""), font10)
+            phrase5 = New Phrase(GetBeltDsgnDetails(vBC.Item("belttype"), False).ToString.Replace("PHG ", ""), font10)
             detailsCell.Phrase = phrase5
             typeTable.AddCell(detailsCell)
 

@@ -263,11 +263,7 @@ Partial Public Class frmBatchRedesign
         td.Rows.Add(dr_result)
         dr_result = td.NewRow
         dr_result("id") = id
-        ' At this point vBatchCheck still carries the caller's filter, so row 0 is the first row
-        ' of that view and not necessarily the row passed in as vBC. The filter is narrowed to
-        ' vBC's id only further down, so moving this lookup below that point changes which belt
-        ' type is read.
-        Select Case vBatchCheck(0).Item("belttype")
+        Select Case vBC.Item("belttype")
             ' Belt types 26 to 29 take message 47 for the count label, and all others take message
             ' 48. The same type split decides the width formula further down, so both lists must
             ' change together.
@@ -318,7 +314,7 @@ Partial Public Class frmBatchRedesign
         td.Rows.Add(dr_result)
         dr_result = td.NewRow
         dr_result("id") = id
-        Select Case vBatchCheck(0).Item("belttype")
+        Select Case vBC.Item("belttype")
             ' Belt types 22, 23, 24 and 39 take message 207 for the weight label, and all others
             ' take message 206. This list is separate from the 26 to 29 list used for the count
             ' and width rows.
@@ -353,7 +349,7 @@ Partial Public Class frmBatchRedesign
         vMessages.RowFilter = "id=53"
         dr_result("Name") = vMessages.Item(0)("txt")
         If My.Settings.Inch = True Then dr_result("Name") = dr_result("Name").ToString.Replace("[mm]", "[in.]")
-        Select Case vBatchCheck(0).Item("belttype")
+        Select Case vBC.Item("belttype")
             Case 26, 27, 28, 29
                 ' For belt types 26 to 29 the width is the groove count times width1, rounded to 1
                 ' place. Example: 4 times 22.5 gives 90.0. All other types show width1 as it
@@ -394,12 +390,6 @@ Partial Public Class frmBatchRedesign
         dr_result("id") = id
         vMessages.RowFilter = "id=46"
         dr_result("Name") = vMessages.Item(0)("txt")
-        ' Save the caller's filter on vBatchCheck. The narrowed filter stays in force through both
-        ' GetPulleyDsgn calls and is put back after the last row is added. No Try/Finally wraps
-        ' this, so an exception in between leaves vBatchCheck filtered on this id.
-        Dim old As String
-        old = vBatchCheck.RowFilter
-        vBatchCheck.RowFilter = "id = " & vBC.Item("id")
         ' The True call fills the block that also shows driverdiameter, and the False call below
         ' fills the drivendiameter block. Replace is case-sensitive and removes every occurrence
         ' of "PHP ", "TB" and "RSB", wherever it appears in the string.
@@ -707,8 +697,6 @@ Partial Public Class frmBatchRedesign
         dr_result("FontStyle") = FontStyle.Regular
         dr_result("Span") = 3
         td.Rows.Add(dr_result)
-        ' Puts back the vBatchCheck filter saved before the pulley rows.
-        vBatchCheck.RowFilter = old
         ' Set only after the last row is added, so VDet shows the complete table.
         VDet = td.DefaultView
     End Sub
