@@ -915,9 +915,15 @@ namespace PTCalc
                 //driver
                 g.DrawEllipse(p3, 1, mh - (driven / 2 + driver / 2f) * scalee,
                         driver * scalee, driver * scalee);
-                g.DrawArc(p2, 1, mh - (driven / 2 + driver / 2f) * scalee,
-                        driver * scalee, driver * scalee,
-                        (360 - faimax) / 2f, faimax);
+                try
+                {
+                    g.DrawArc(p2, 1, mh - (driven / 2 + driver / 2f) * scalee,
+                            driver * scalee, driver * scalee,
+                            (360 - faimax) / 2f, faimax);
+                }
+                catch (Exception ex)
+                {
+                }
 
                 g.FillEllipse(brs, 2, mh - (driven / 2 + driver / 2f) * scalee + 1,
                         driver * scalee - 2, driver * scalee - 2);
@@ -935,9 +941,15 @@ namespace PTCalc
                 //driven
                 g.DrawEllipse(p3, mw - driven * scalee, mh - driven * scalee,
                         driven * scalee, driven * scalee);
-                g.DrawArc(p2, mw - driven * scalee,
-                        mh - driven * scalee, driven * scalee,
-                        driven * scalee, 360 - faimin / 2f, faimin);
+                try
+                {
+                    g.DrawArc(p2, mw - driven * scalee,
+                            mh - driven * scalee, driven * scalee,
+                            driven * scalee, 360 - faimin / 2f, faimin);
+                }
+                catch (Exception ex)
+                {
+                }
 
                 g.FillEllipse(brs, mw - driven * scalee + 1,
                        mh - driven * scalee + 1, driven * scalee - 2,
@@ -1052,9 +1064,15 @@ namespace PTCalc
                 //driver
                 g.DrawEllipse(p3, 1, mh - (driver * scalee),
                         driver * scalee, driver * scalee);
-                g.DrawArc(p2, 1, mh - (driver * scalee),
-                        driver * scalee, driver * scalee,
-                        (360 - faimax) / 2f, faimax);
+                try
+                {
+                    g.DrawArc(p2, 1, mh - (driver * scalee),
+                            driver * scalee, driver * scalee,
+                            (360 - faimax) / 2f, faimax);
+                }
+                catch (Exception ex)
+                {
+                }
 
                 g.FillEllipse(brs, 2, mh - (driver * scalee) + 1,
                         driver * scalee - 2, driver * scalee - 2);
@@ -1072,9 +1090,15 @@ namespace PTCalc
                 g.DrawEllipse(p3, mw - driven * scalee,
                         mh - ((driven / 2 + driver / 2f) * scalee), driven * scalee,
                         driven * scalee);
-                g.DrawArc(p2, mw - driven * scalee,
-                        mh - ((driven / 2 + driver / 2f) * scalee), driven * scalee,
-                        driven * scalee, 360 - faimin / 2f, faimin);
+                try
+                {
+                    g.DrawArc(p2, mw - driven * scalee,
+                            mh - ((driven / 2 + driver / 2f) * scalee), driven * scalee,
+                            driven * scalee, 360 - faimin / 2f, faimin);
+                }
+                catch (Exception ex)
+                {
+                }
 
                 g.FillEllipse(brs, mw - driven * scalee + 1,
                         mh - ((driven / 2 + driver / 2f) * scalee) + 1,
@@ -1409,15 +1433,18 @@ namespace PTCalc
             double pow = 1;
             double randecm = 10;
 
-            string str = d.ToString();
+            string str = d.ToString(CultureInfo.InvariantCulture);
+            if (str.IndexOf('.') < 0)
+            {
+                return str;
+            }
 
             int nod;
             // Denominator is a power of ten set by how many digits follow the decimal point in d's
-            // default string form; example d = 2.375 gives den = 1000 and b = 375. The split on
-            // '.' assumes a point separator and a fractional part: a whole number, or a culture
-            // that writes a comma, leaves no second element and the index throws.
+            // invariant string form; example d = 2.375 gives den = 1000 and b = 375. A whole
+            // number has no fractional part and is returned as it is.
             int den = (int)Math.Round(pow * Math.Pow(randecm, str.Split('.')[1].Length));
-            int b = Conversions.ToInteger(d.ToString().Split('.')[1]);
+            int b = Conversions.ToInteger(str.Split('.')[1]);
             int a = b;
 
             int dum;
