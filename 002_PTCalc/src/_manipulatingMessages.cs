@@ -114,7 +114,16 @@ namespace PTCalc
             if (is_new | corr)
             {
                 localIDs = GetLocal_Ids();                   // local exist recordids
-                serverIDs = GetAppLngMessageIdList();        // server messages list
+                try
+                {
+                    serverIDs = GetAppLngMessageIdList();        // server messages list
+                }
+                catch (Exception)
+                {
+                    updateStarted = false;
+                    wc.Dispose();
+                    return;
+                }
 
                 // An empty server list counts as "no messages at all", so every local row is
                 // cleared and the files are removed only if that delete committed.
@@ -178,12 +187,15 @@ namespace PTCalc
 
                                 try
                                 {
-                                    // Download or unzip failures are swallowed, so SaveData still
-                                    // records these rows even if their files are incomplete.
+                                    // Download or unzip failures end the update before SaveData
+                                    // records these rows.
                                     DownloadMessages(dataList);
                                 }
                                 catch (Exception)
                                 {
+                                    updateStarted = false;
+                                    wc.Dispose();
+                                    return;
                                 }
                             }
                             else
@@ -288,15 +300,14 @@ namespace PTCalc
         }
 
         /// <summary>
-        /// Deletes the whole Content tree, not just Messages, and only when listForDelete is
-        /// non-empty; the loop repeats the same delete once per entry.
+        /// Deletes the whole Content tree, not just Messages, when it exists.
         /// </summary>
         private void DeleteAllFiles()
         {
 
             string ordners = AppDomain.CurrentDomain.BaseDirectory + "Content";
 
-            for (int i = 0; i <= (listForDelete.Count - 1); i++)
+            if (System.IO.Directory.Exists(ordners))
             {
                 System.IO.Directory.Delete(ordners, true);
             }
@@ -530,6 +541,7 @@ namespace PTCalc
                     My.MyProject.Computer.FileSystem.CreateDirectory(astring);
                 }
 
+                path = astring;
                 subdirs = subdirs.Remove(0, (subdirs.IndexOf(@"\") + 1));
             }
         }
@@ -610,8 +622,8 @@ namespace PTCalc
             {
             }
 
-            // If the download failed, buffer is empty and the parse throws into the caller's
-            // thread, outside any catch in StartUpdate.
+            // If the download failed, buffer is empty and the parse throws to StartUpdate, which
+            // ends the update.
             jMessageList = JObject.Parse(buffer);
             string strList;
             // The JSON array is flattened by stripping brackets and splitting on commas, so server
@@ -623,7 +635,10 @@ namespace PTCalc
 
             for (int i = 0; i <= (server_Ids.Length - 1); i++)
             {
-                App_Ids.Add(server_Ids[i].Trim());
+                if (server_Ids[i].Trim() != "")
+                {
+                    App_Ids.Add(server_Ids[i].Trim());
+                }
             }
             return App_Ids;
         }
