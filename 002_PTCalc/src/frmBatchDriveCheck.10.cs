@@ -378,10 +378,10 @@ namespace PTCalc
 
             cb = writer.DirectContent;
 
-            // Page-count estimate for the "n/N" footer uses 48 rows per page, while the multi-page
-            // loop below places 47 rows per page. Example: 95 results gives ceil(95/48) = 2 pages,
-            // and the last page then holds rows 47..94.
-            intFooterPage = Convert.ToInt32(Math.Round(Math.Ceiling(vResults.Count / (double)48)));
+            // Page-count estimate for the "n/N" footer uses 47 rows per page, the same as the
+            // multi-page loop below. Example: 95 results gives ceil(95/47) = 3 pages,
+            // and the last page then holds row 94.
+            intFooterPage = Convert.ToInt32(Math.Round(Math.Ceiling(vResults.Count / (double)47)));
             prPhrase = new Phrase("", fontBlank);
             doc.Add(new Paragraph(prPhrase));
             vMessages.RowFilter = "id=210";
@@ -634,7 +634,7 @@ namespace PTCalc
                 cb.ShowText((latest_foot + 1).ToString() + "/" + intFooterPage.ToString());
                 cb.EndText();
                 // The final page takes every remaining row from latest_foot*47 to the end. It may
-                // hold more than 47 rows if the 48-per-page estimate gave too few pages.
+                // hold at most 47 rows, since the page estimate uses the same 47 rows per page.
                 doc.Add(ListTableData(latest_foot * 47, vResults.Count - 1, tblDt, fontBlank));
             }
             // Close Document and show the output
