@@ -628,7 +628,7 @@ namespace PTCalc
             // arrangement drawing
             cell = new iTextSharp.text.pdf.PdfPCell();
             cell.BorderWidth = Convert.ToSingle(0);
-            pbDrw.Image.Save(AppDomain.CurrentDomain.BaseDirectory + @"images\drivelayout.bmp");
+            pbDrw.Image.Save(AppDomain.CurrentDomain.BaseDirectory + @"images\drivelayout.png", System.Drawing.Imaging.ImageFormat.Png);
             image = iTextSharp.text.Image.GetInstance(AppDomain.CurrentDomain.BaseDirectory + @"images\drivelayout.png");
             image.ScalePercent(30);
             cell.Image = image;
