@@ -598,7 +598,7 @@ namespace PTCalc
 			pdfPCell2 = new PdfPCell();
 			pdfPCell2.BorderWidth = 0f;
 			pdfPCell2.Colspan = 2;
-			this.pbDrw.Image.Save(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayout.bmp");
+			this.pbDrw.Image.Save(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayout.png", System.Drawing.Imaging.ImageFormat.Png);
 			iTextSharp.text.Image instance = iTextSharp.text.Image.GetInstance(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayout.png");
 			instance.ScalePercent(30f);
 			pdfPCell2.Image = instance;
@@ -879,7 +879,7 @@ namespace PTCalc
 			pdfPTable2.AddCell(pdfPCell2);
 			pdfPCell2 = new PdfPCell();
 			pdfPCell2.BorderWidth = 0f;
-			this.pbDrwD.Image.Save(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayout.bmp");
+			this.pbDrwD.Image.Save(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayoutM.png", System.Drawing.Imaging.ImageFormat.Png);
 			instance = iTextSharp.text.Image.GetInstance(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayoutM.png");
 			instance.ScalePercent(30f);
 			pdfPCell2.Image = instance;
@@ -1017,8 +1017,11 @@ namespace PTCalc
 				}
 				pdfPTable2.AddCell(pdfPTable3);
 				drawing = GetDrw(descr);
-				drawing.ScalePercent(55f);
-				pdfPCell3 = new PdfPCell(drawing);
+				if (!Information.IsNothing(drawing))
+				{
+					drawing.ScalePercent(55f);
+				}
+				pdfPCell3 = Information.IsNothing(drawing) ? new PdfPCell() : new PdfPCell(drawing);
 				pdfPCell3.BorderWidth = 0f;
 				pdfPCell3.HorizontalAlignment = 1;
 				if (Information.IsNothing(drawing))
@@ -1125,9 +1128,12 @@ namespace PTCalc
 				}
 				pdfPTable2.AddCell(pdfPTable3);
 				drawing = GetDrw(descr);
-				drawing.ScalePercent(35f);
-				drawing.RotationDegrees = 90f;
-				pdfPCell3 = new PdfPCell(drawing);
+				if (!Information.IsNothing(drawing))
+				{
+					drawing.ScalePercent(35f);
+					drawing.RotationDegrees = 90f;
+				}
+				pdfPCell3 = Information.IsNothing(drawing) ? new PdfPCell() : new PdfPCell(drawing);
 				pdfPCell3.BorderWidth = 0f;
 				pdfPCell3.HorizontalAlignment = 1;
 				if (Information.IsNothing(drawing))
@@ -1212,8 +1218,11 @@ namespace PTCalc
 				}
 				pdfPTable2.AddCell(pdfPTable3);
 				drawing = GetDrw(descr);
-				drawing.ScalePercent(55f);
-				pdfPCell3 = new PdfPCell(drawing);
+				if (!Information.IsNothing(drawing))
+				{
+					drawing.ScalePercent(55f);
+				}
+				pdfPCell3 = Information.IsNothing(drawing) ? new PdfPCell() : new PdfPCell(drawing);
 				pdfPCell3.BorderWidth = 0f;
 				pdfPCell3.HorizontalAlignment = 1;
 				if (Information.IsNothing(drawing))
@@ -1314,9 +1323,12 @@ namespace PTCalc
 				}
 				pdfPTable2.AddCell(pdfPTable3);
 				drawing = GetDrw(descr);
-				drawing.ScalePercent(35f);
-				drawing.RotationDegrees = 90f;
-				pdfPCell3 = new PdfPCell(drawing);
+				if (!Information.IsNothing(drawing))
+				{
+					drawing.ScalePercent(35f);
+					drawing.RotationDegrees = 90f;
+				}
+				pdfPCell3 = Information.IsNothing(drawing) ? new PdfPCell() : new PdfPCell(drawing);
 				pdfPCell3.BorderWidth = 0f;
 				pdfPCell3.HorizontalAlignment = 1;
 				if (Information.IsNothing(drawing))
