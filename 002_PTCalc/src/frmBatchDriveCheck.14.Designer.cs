@@ -55,12 +55,12 @@ namespace PTCalc
 
                 if (isMotorPowerValid & isMotorTorqueValid == false)
                 {
-                    drv[(string)Interaction.IIf(My.MySettingsProperty.Settings.Inch, "MotorTorque_lbft", "MotorTorque_kN")] = Math.Round(Convert.ToDouble(drv[(string)Interaction.IIf(My.MySettingsProperty.Settings.Inch, "MotorPower_HP", "MotorPower_kW")].ToString().Replace(",", "."), numFormat) * 30000d / (3.14159d * Convert.ToDouble(drv["DriveRSpeed_rpm"].ToString().Replace(",", "."), numFormat)), 2);
+                    drv[(string)Interaction.IIf(My.MySettingsProperty.Settings.Inch, "MotorTorque_lbft", "MotorTorque_kN")] = Math.Round(Convert.ToDouble(drv[(string)Interaction.IIf(My.MySettingsProperty.Settings.Inch, "MotorPower_HP", "MotorPower_kW")].ToString().Replace(",", "."), numFormat) * (My.MySettingsProperty.Settings.Inch ? 16500d : 30000d) / (3.14159d * Convert.ToDouble(drv["DriveRSpeed_rpm"].ToString().Replace(",", "."), numFormat)), 2);
                 }
 
                 if (isMotorPowerValid == false & isMotorTorqueValid)
                 {
-                    drv[(string)Interaction.IIf(My.MySettingsProperty.Settings.Inch, "MotorPower_HP", "MotorPower_kW")] = Math.Round(Convert.ToDouble(drv[(string)Interaction.IIf(My.MySettingsProperty.Settings.Inch, "MotorTorque_lbft", "MotorTorque_kN")].ToString().Replace(",", "."), numFormat) * 3.14159d * Convert.ToDouble(drv["DriveRSpeed_rpm"].ToString().Replace(",", "."), numFormat) / 30000d, 2);
+                    drv[(string)Interaction.IIf(My.MySettingsProperty.Settings.Inch, "MotorPower_HP", "MotorPower_kW")] = Math.Round(Convert.ToDouble(drv[(string)Interaction.IIf(My.MySettingsProperty.Settings.Inch, "MotorTorque_lbft", "MotorTorque_kN")].ToString().Replace(",", "."), numFormat) * 3.14159d * Convert.ToDouble(drv["DriveRSpeed_rpm"].ToString().Replace(",", "."), numFormat) / (My.MySettingsProperty.Settings.Inch ? 16500d : 30000d), 2);
                 }
 
                 if (isMotorPowerValid & isMotorTorqueValid)
