@@ -531,7 +531,7 @@ namespace PTCalc
             c11.BorderWidth = 0;
             // The drive layout picture from pbDrwD is written into the images folder, overwriting
             // the previous one.
-            pbDrwD.Image.Save(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayout.bmp");
+            pbDrwD.Image.Save(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayout.png", System.Drawing.Imaging.ImageFormat.Png);
             pic = iTextSharp.text.Image.GetInstance(AppDomain.CurrentDomain.BaseDirectory + "images\\drivelayout.png");
             pic.ScalePercent(30);
             c11.Image = pic;
