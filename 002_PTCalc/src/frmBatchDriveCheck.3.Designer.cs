@@ -482,12 +482,12 @@ namespace PTCalc
                 {
                     ng = "1";
                     dr.Close();
-                    str = "select top 1 id, DatumDiam, nogrooves from PulleysDiameters where val(DatumDiam)<=val(iif(right(?,1)='#', left(?,len(?) - 2), ?)) and belt_id=" + cmbBeltType.SelectedValue + " order by val(DatumDiam)";
+                    str = "select top 1 id, DatumDiam, nogrooves from PulleysDiameters where val(DatumDiam)<=val(iif(right(?,1)='#', left(?,len(?) - 2), ?)) and belt_id=" + Conversions.ToString(GetDifferentPulleysId(Conversions.ToInteger(cmbBeltType.SelectedValue))) + " order by val(DatumDiam) desc";
                     comm = new OleDbCommand(str, conn);
-                    comm.Parameters.AddWithValue("@p1", cmbDriver.Text);
-                    comm.Parameters.AddWithValue("@p2", cmbDriver.Text);
-                    comm.Parameters.AddWithValue("@p3", cmbDriver.Text);
-                    comm.Parameters.AddWithValue("@p4", cmbDriver.Text);
+                    comm.Parameters.AddWithValue("@p1", driver ?? "");
+                    comm.Parameters.AddWithValue("@p2", driver ?? "");
+                    comm.Parameters.AddWithValue("@p3", driver ?? "");
+                    comm.Parameters.AddWithValue("@p4", driver ?? "");
                     dr = comm.ExecuteReader();
                     if (dr.HasRows == true)
                     {
