@@ -17,7 +17,7 @@ namespace PTCalc
         // Обработчики событий
         private void dgvListOfDrives_CellMouseDown(System.Object sender, DataGridViewCellMouseEventArgs e)
         {
-            if (e.RowIndex == -1 && e.Button == MouseButtons.Left)
+            if (e.RowIndex == -1 && e.Button == MouseButtons.Left && dgvListOfDrives.SelectedRows.Count > 0)
             {
                 // A header click starts a sort. The current selection's id is remembered first so
                 // that the Sorted handler can reselect the same record after the rows are
@@ -537,14 +537,15 @@ namespace PTCalc
 
             try
             {
-                // The whole batch is written as one text file. Any write error is swallowed
-                // without a message.
+                // The whole batch is written as one text file. Any write error is shown to the
+                // user.
                 System.IO.File.WriteAllText(filename2, WriteFile());
             }
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
                 Exception ex2 = ex;
+                MessageBox.Show(ex2.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error);
                 ProjectData.ClearProjectError();
             }
 
