@@ -72,7 +72,7 @@ namespace PTCalc
             OutsideDiameterDifferential = (Conversions.ToDouble(Interaction.IIf(Information.IsDBNull(vBelts[0]["OutsideDiameterDifferential"]), 0, vBelts[0]["OutsideDiameterDifferential"])));
             width1 = (Conversions.ToDouble(Interaction.IIf(Information.IsDBNull(vBelts[0]["width"]), 0, vBelts[0]["width"])));
             Kn = (Conversions.ToDouble(Interaction.IIf(Information.IsDBNull(vBelts[0]["normModulusFactor"]), 0, vBelts[0]["normModulusFactor"])));
-            if (isSynchBelt)
+            if (isSynchBelt && !(Information.IsDBNull(vBatchCheck[id]["driverdiameter"]) | Information.IsDBNull(vBatchCheck[id]["drivendiameter"])))
             {
                 // For toothed belts the stored diameters are treated as tooth counts: pitch
                 // diameter = teeth * pitch / pi, e.g. 20 teeth at 8 mm pitch gives 160/3.14159,
