@@ -82,7 +82,7 @@ namespace PTCalc
                         {
                             this.RR = 1.0 / this.RR;
                         }
-                        double diameter = ((this.RR * (Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + this.corr)) / slip) - this.corr;
+                        double diameter = ((this.RR * (Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + this.corr)) * slip) - this.corr;
                         object roundedDiameter = Math.Round(diameter, 0);
                         double preciseDiameter = Math.Round(diameter, (int)Math.Round(Conversions.ToDouble(Interaction.IIf(My.MySettingsProperty.Settings.Inch, 3, 2))));
                         this.cmbDriven.Text = Conversions.ToString(Interaction.IIf(this.isSynchBelt, roundedDiameter, preciseDiameter));
