@@ -28,6 +28,8 @@ namespace PTCalc
             if (((Operators.CompareString(strWhere, "", false) == 0) 
                         | (Operators.CompareString(strBelts, "", false) == 0)))
             {
+                this.m_ProdThread.Abort();
+                this.m_ProdThread = null;
                 return;
             }
             // Each loop pass adds a trailing comma, so the last one is removed here. For belts 3
@@ -95,7 +97,7 @@ namespace PTCalc
             }
             this.dr.Close();
             this.conn.Close();
-            // The progress thread is ended only after every view and the stock list are filled.
+            // On this path, the progress thread is ended after every view and the stock list are filled.
             this.m_ProdThread.Abort();
             this.m_ProdThread = null;
         }
