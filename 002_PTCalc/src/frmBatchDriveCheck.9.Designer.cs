@@ -55,7 +55,7 @@ namespace PTCalc
             HLDusedM = HLSusedM - 2.0d * TcM;
             a = maxdiam - mindiam;
             b = maxdiam + mindiam;
-            c = Conversions.ToDouble(Operators.MultiplyObject(2, vResults[0]["CD"]));
+            c = Conversions.ToDouble(Operators.MultiplyObject(2, vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["CD"]));
             f = Math.Asin(a / c) * 180.0d / 3.14159d;
             BeltLength2 = Math.Round(c + 1.57d * b + Math.Pow(a, 2.0d) / (2.0d * c), 0);
             BeltLength2 = GetClosestValueFromDatabase(Conversions.ToInteger(vSelectedBeltsData[0]["id"]), vSelectedBeltsLengths, BeltLength2, "BeltLength");
@@ -74,7 +74,7 @@ namespace PTCalc
             }
             else
             {
-                OverallWidth2 = GetOverallWidthMulti(Conversions.ToDouble(vResults[0]["NoBelts"]), Conversions.ToInteger(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["beltid"]));
+                OverallWidth2 = GetOverallWidthMulti(Conversions.ToDouble(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["NoBelts"]), Conversions.ToInteger(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["beltid"]));
             }
 
             OverallHeight2 = Conversions.ToDouble(Operators.AddObject(maxdiam, vSelectedBeltsData[0]["OutsideDiameterDifferential"]));
@@ -94,7 +94,7 @@ namespace PTCalc
             }
 
             OverallLength2 = Conversions.ToDouble(Operators.AddObject(Operators.AddObject(Operators.DivideObject(Operators.DivideObject(Operators.MultiplyObject(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["DriveR"], vSelectedBeltsData[0]["SynchPitch"]), 3.14159), 2), Operators.DivideObject(Operators.DivideObject(Operators.MultiplyObject(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["DriveN"], vSelectedBeltsData[0]["SynchPitch"]), 3.14159), 2)), Convert.ToDouble(Conversions.ToString(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["CD"]).Replace(",", "."), numFormat)));
-            if (Operators.ConditionalCompareObjectGreater(Operators.DivideObject(Operators.MultiplyObject(vResults[0]["DriveR"], vSelectedBeltsData[0]["SynchPitch"]), 3.14159), Operators.DivideObject(Operators.MultiplyObject(vResults[0]["DriveN"], vSelectedBeltsData[0]["SynchPitch"]), 3.14159), false))
+            if (Operators.ConditionalCompareObjectGreater(Operators.DivideObject(Operators.MultiplyObject(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["DriveR"], vSelectedBeltsData[0]["SynchPitch"]), 3.14159), Operators.DivideObject(Operators.MultiplyObject(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["DriveN"], vSelectedBeltsData[0]["SynchPitch"]), 3.14159), false))
             {
                 OverallHeight2 = Conversions.ToDouble(Operators.AddObject(Operators.DivideObject(Operators.MultiplyObject(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["DriveR"], vSelectedBeltsData[0]["SynchPitch"]), 3.14159), vSelectedBeltsData[0]["OutsideDiameterDifferential"]));
             }
