@@ -54,7 +54,7 @@ namespace PTCalc
             try
             {
                 double.Parse(Conversions.ToString(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null)));
-                this.tbTM.Text = Conversions.ToString(Math.Round(Convert.ToDouble(RuntimeHelpers.GetObjectValue(NewLateBinding.LateGet(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null), null, "Replace", new object[2] { ",", "." }, null, null, null)), this.numFormat) * 30000d / (3.14159 * Convert.ToDouble(this.tbSDriveRM.Text.Replace(",", "."), this.numFormat)), 2));
+                this.tbTM.Text = Conversions.ToString(Math.Round(Convert.ToDouble(RuntimeHelpers.GetObjectValue(NewLateBinding.LateGet(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null), null, "Replace", new object[2] { ",", "." }, null, null, null)), this.numFormat) * (My.MySettingsProperty.Settings.Inch ? 16500d : 30000d) / (3.14159 * Convert.ToDouble(this.tbSDriveRM.Text.Replace(",", "."), this.numFormat)), 2));
             }
             catch (Exception ex)
             {
@@ -77,7 +77,7 @@ namespace PTCalc
             try
             {
                 double.Parse(Conversions.ToString(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null)));
-                this.tbRPM.Text = Conversions.ToString(Math.Round(Convert.ToDouble(RuntimeHelpers.GetObjectValue(NewLateBinding.LateGet(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null), null, "Replace", new object[2] { ",", "." }, null, null, null)), this.numFormat) * 3.14159 * Convert.ToDouble(this.tbSDriveRM.Text.Replace(",", "."), this.numFormat) / 30000d, 2));
+                this.tbRPM.Text = Conversions.ToString(Math.Round(Convert.ToDouble(RuntimeHelpers.GetObjectValue(NewLateBinding.LateGet(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null), null, "Replace", new object[2] { ",", "." }, null, null, null)), this.numFormat) * 3.14159 * Convert.ToDouble(this.tbSDriveRM.Text.Replace(",", "."), this.numFormat) / (My.MySettingsProperty.Settings.Inch ? 16500d : 30000d), 2));
             }
             catch (Exception ex)
             {
