@@ -1,6 +1,7 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using Xunit;
 using static PTCalc.Tests.TestSupport;
@@ -92,6 +93,19 @@ namespace PTCalc.Tests
             Call("cbMotorPower_Click", C("cbMotorPower"));
             Type("tbT", "60");
             Assert.Equal("9.11", C("tbRP").Text);
+
+            // With the belt's slip (0.985 for A) the driven pulley is smaller for the same driven speed.
+            PropertyInfo slip = Settings.GetType().GetProperty("SlipCoefficient");
+            slip.SetValue(Settings, true);
+            try
+            {
+                Type("cmbDriver", "100");
+                Assert.Equal("197", C("cmbDriven").Text);
+            }
+            finally
+            {
+                slip.SetValue(Settings, false);
+            }
         }
 
         [Fact]
@@ -128,6 +142,8 @@ namespace PTCalc.Tests
         [Fact]
         public void Job2_BatchList_UpdateSortDeleteAndColumns()
         {
+            var headerClick = new DataGridViewCellMouseEventArgs(4, -1, 0, 0, new MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0));
+            Call("dgvListOfDrives_CellMouseDown", List, headerClick);   // an empty list: nothing selected to keep
             TypeDrive("M-1");
             Call("btnAddToList_Click", C("btnAddToList"));
             Type("tbRP", "11");
@@ -144,7 +160,7 @@ namespace PTCalc.Tests
             List.ClearSelection();
             List.Rows[0].Selected = true;
             object id = List.Rows[0].Cells["id"].Value;
-            Call("dgvListOfDrives_CellMouseDown", List, new DataGridViewCellMouseEventArgs(4, -1, 0, 0, new MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)));
+            Call("dgvListOfDrives_CellMouseDown", List, headerClick);
             List.Sort(List.Columns["motorpower"], System.ComponentModel.ListSortDirection.Ascending);
             Assert.Equal("M-2", List.Rows[0].Cells["machinenumber"].Value);
             Assert.Equal(id, List.SelectedRows.Cast<DataGridViewRow>().Single().Cells["id"].Value);
@@ -191,6 +207,21 @@ namespace PTCalc.Tests
             DataGridViewRow row = List.Rows.Cast<DataGridViewRow>().Single(r => (string)r.Cells["machinenumber"].Value == "M-2");
             Assert.Equal(49.39, row.Cells["motortorque"].Value);
             Assert.Equal(200.0, row.Cells["drivendiameter"].Value);
+
+            // In inches the missing torque is in lb.ft, from horsepower: 7.5 HP at 1450 rpm.
+            Inch.SetValue(Settings, true);
+            try
+            {
+                book.Worksheets[0].Table.Rows[1].Cells[0].Data.Text = "M-3";
+                book.Save(edited);
+                Answering(f => ChooseFile(f, edited, "Open"), () => Call("pbImportFromExcelInput_Click", C("pbImportFromExcelInput")));
+                row = List.Rows.Cast<DataGridViewRow>().Single(r => (string)r.Cells["machinenumber"].Value == "M-3");
+                Assert.Equal(27.17, row.Cells["motortorque"].Value);
+            }
+            finally
+            {
+                Inch.SetValue(Settings, false);
+            }
             File.Delete(edited);
         }
 

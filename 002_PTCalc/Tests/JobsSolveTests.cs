@@ -57,6 +57,13 @@ namespace PTCalc.Tests
             return pdf;
         }
 
+        /// <summary>The value beside a label of the solution's details.</summary>
+        private string Detail(string label)
+        {
+            var details = C<TableLayoutPanel>("TableLayoutPanelDetails2").Controls.Cast<Control>().ToList();
+            return details[details.FindIndex(c => c.Text == label) + 1].Text;
+        }
+
         private const string M1 = "'M1', 7, 'SPA1320', 3, 7.5, 1.2, 1450, 725, 112, 224, 400, 1320";
         private const string M2 = "'M2', 36, '1200-8M-30', 30, 5.5, 1.4, 1450, 725, 30, 60, 400, 1200";
         private const string M3 = "'M3', 2, 'A50', 2, 4, 1.2, 1450, 725, 100, 200, 400, 1304";
@@ -172,6 +179,11 @@ namespace PTCalc.Tests
             Click("btnListPDF_Click");
             Pdf("itextsharpList.pdf");
 
+            // A solution after the first row: its own number of belts gives the overall width.
+            g.Rows.Cast<DataGridViewRow>().First(r => (double)r.Cells["NB2"].Value == 3).Selected = true;
+            Click("tlpDetails2_Click");
+            Assert.Equal("50", Detail("Overall width [mm]"));
+            g.ClearSelection();
             g.Rows[0].Selected = true;
             Click("tlpDetails2_Click");
             Assert.Equal(5, Tab);
@@ -247,6 +259,8 @@ namespace PTCalc.Tests
                 DataGridViewRow same = C<DataGridView>("dgvResults2").Rows.Cast<DataGridViewRow>().First(r => (double)r.Cells["DriveR"].Value == 4.409);
                 Assert.Equal(new object[] { 3.0, 8.819, 15.443, 725.0 }, new[] { "NB2", "DriveN", "CD", "DrivenS" }.Select(c => same.Cells[c].Value));
                 Assert.Equal(1673.9, (double)same.Cells["BeltSpeed"].Value, 1);  // ft/min
+                // A taper-lock bush names its shaft in inches and a fraction; a whole-inch shaft has none.
+                Assert.Equal(new[] { "2-3/8", "1" }, new[] { _main.GetFraction(2.375), _main.GetFraction(1) });
             }
             finally
             {
