@@ -16,68 +16,68 @@ namespace PTCalc
             // makes the text parse the same under numformat on any locale. Example: 2 becomes 2 ×
             // 25.4 = 50.8 mm. On .NET Framework, double.ToString() gives about 15 significant
             // digits, so the value is rounded to that precision before it is multiplied.
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(25.4.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 25.4;
         }
 
         public static double ConvertMMToInch(double value)
         {
             // This is the inverse of ConvertInchToMM and divides by the same 25.4. Example: 50.8 /
             // 25.4 = 2.
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) / Convert.ToDouble(25.4.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) / 25.4;
         }
 
         public static double ConvertHPToKW(double value)
         {
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(0.7459999999980754.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 0.745999999998075;
         }
 
         public static double ConvertKWToHP(double value)
         {
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(1.3404825737299997.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 1.34048257373;
         }
 
         public static double ConvertMdivideSToFootdevideSec(double value)
         {
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(3.280840.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 3.28084;
         }
 
         public static double ConvertMdivideSToFootdevideMin(double value)
         {
             // This factor is 60 times the feet-per-second factor: 3.28084 × 60 ≈ 196.85. Example:
             // 1 m/s becomes about 196.85 ft/min.
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(196.8503940.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 196.850394;
         }
 
         public static double ConvertFootdevideMinToMdivideS(double value)
         {
             // 0.00508 is close to 1 / 196.85, so this reverses ConvertMdivideSToFootdevideMin.
             // Example: 196.85 ft/min becomes about 1 m/s.
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(0.0050800.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 0.00508;
         }
 
         public static double ConvertLBToN(double value)
         {
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(4.448221628254617.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 4.44822162825462;
         }
 
         public static double ConvertNToLB(double value)
         {
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(0.224808942443.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 0.224808942443;
         }
 
         public static double ConvertNmToLBFT(double value)
         {
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(0.737562149277.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 0.737562149277;
         }
 
         public static double ConvertLBFTToNm(double value)
         {
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(1.355817948331888200.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 1.35581794833189;
         }
 
         public static double ConvertKgToLbs(double value)
         {
-            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * Convert.ToDouble(2.204623.ToString().Replace(",", "."), numformat);
+            return Convert.ToDouble(value.ToString().Replace(",", "."), numformat) * 2.204623;
         }
     }
 
