@@ -43,56 +43,55 @@ namespace PTCalc
             m = new Label();
             p = new PictureBox();
             {
-                var withBlock = VDet2;
-                int loopTo = withBlock.Count - 1;
+                int loopTo = VDet2.Count - 1;
                 for (i = 0; i <= loopTo; i++)
                 {
                     // Image rows in the full view add nothing; with less set, every row goes to
                     // the name/value branch below.
-                    if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(withBlock[i]["img"])) & !less)
+                    if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(VDet2[i]["img"])) & !less)
                     {
                     }
-                    else if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(withBlock[i]["txt"])) & !less)
+                    else if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(VDet2[i]["txt"])) & !less)
                     {
-                        fontStyle = (FontStyle)Conversions.ToInteger(withBlock[i]["FontStyle"]);
+                        fontStyle = (FontStyle)Conversions.ToInteger(VDet2[i]["FontStyle"]);
                         m = new Label();
                         // Stored text marks line breaks as "<br>"; they become real line breaks in
                         // the label.
-                        m.Text = Strings.Replace(Conversions.ToString(withBlock[i]["txt"]), "<br>", "\r\n", 1, -1, CompareMethod.Binary);
+                        m.Text = Strings.Replace(Conversions.ToString(VDet2[i]["txt"]), "<br>", "\r\n", 1, -1, CompareMethod.Binary);
                         // Each row of the view goes into the panel row with the same index, so
                         // rows stay in view order.
                         p2.Controls.Add(m, 0, i);
-                        p2.SetColumnSpan(m, Conversions.ToInteger(withBlock[i]["Span"]));
+                        p2.SetColumnSpan(m, Conversions.ToInteger(VDet2[i]["Span"]));
                         m.Anchor = AnchorStyles.Right;
-                        m.Font = new Font("Verdana", Conversions.ToSingle(withBlock[i]["FontSize"]), fontStyle);
+                        m.Font = new Font("Verdana", Conversions.ToSingle(VDet2[i]["FontSize"]), fontStyle);
                         m.ForeColor = Color.Red;
                         m.AutoSize = true;
                     }
 
                     else
                     {
-                        fontStyle = (FontStyle)Conversions.ToInteger(withBlock[i]["FontStyle"]);
+                        fontStyle = (FontStyle)Conversions.ToInteger(VDet2[i]["FontStyle"]);
                         m = new Label();
-                        m.Text = Strings.Replace(Conversions.ToString(withBlock[i]["Name"]), "<br>", "\r\n", 1, -1, CompareMethod.Binary);
+                        m.Text = Strings.Replace(Conversions.ToString(VDet2[i]["Name"]), "<br>", "\r\n", 1, -1, CompareMethod.Binary);
                         p2.Controls.Add(m, 0, i);
-                        p2.SetColumnSpan(m, Conversions.ToInteger(withBlock[i]["Span"]));
+                        p2.SetColumnSpan(m, Conversions.ToInteger(VDet2[i]["Span"]));
                         m.Anchor = AnchorStyles.Left;
-                        m.Font = new Font("Verdana", Conversions.ToSingle(withBlock[i]["FontSize"]), fontStyle);
+                        m.Font = new Font("Verdana", Conversions.ToSingle(VDet2[i]["FontSize"]), fontStyle);
                         m.ForeColor = Color.FromArgb(51, 51, 51);
                         m.AutoSize = true;
                         // A second label with the left value is added in column 1 only when the
                         // name label spans a single column; wider rows have no value cell.
-                        if (Operators.ConditionalCompareObjectEqual(withBlock[i]["Span"], 1, false))
+                        if (Operators.ConditionalCompareObjectEqual(VDet2[i]["Span"], 1, false))
                         {
                             m = new Label();
                             // Named "l" plus the row index so the value label for a given row can
                             // be found by name.
                             m.Name = "l" + Conversions.ToString(i);
-                            m.Text = Strings.Replace(Conversions.ToString(withBlock[i]["valLeft"]), "<br>", "\r\n", 1, -1, CompareMethod.Binary);
+                            m.Text = Strings.Replace(Conversions.ToString(VDet2[i]["valLeft"]), "<br>", "\r\n", 1, -1, CompareMethod.Binary);
                             p2.Controls.Add(m, 1, i);
-                            p2.SetColumnSpan(m, Conversions.ToInteger(withBlock[i]["Span"]));
+                            p2.SetColumnSpan(m, Conversions.ToInteger(VDet2[i]["Span"]));
                             m.Anchor = AnchorStyles.Right;
-                            m.Font = new Font("Verdana", Conversions.ToSingle(withBlock[i]["FontSize"]), fontStyle);
+                            m.Font = new Font("Verdana", Conversions.ToSingle(VDet2[i]["FontSize"]), fontStyle);
                             m.ForeColor = Color.FromArgb(51, 51, 51);
                             m.AutoSize = true;
                         }

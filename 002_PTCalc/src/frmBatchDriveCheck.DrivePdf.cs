@@ -343,8 +343,7 @@ namespace PTCalc
             cval = "";
             c1val = "";
             {
-                var withBlock = VDet;
-                var loopTo = checked(withBlock.Count - 1 - 1);
+                var loopTo = checked(VDet.Count - 1 - 1);
                 for (i = 0; i <= loopTo; i++)
                 {
                     // skip summary tab images

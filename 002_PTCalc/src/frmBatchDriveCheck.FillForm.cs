@@ -166,7 +166,7 @@ namespace PTCalc
                     arrP = new ArrayList();
                     vPulleys.RowFilter = "status <> 0";
                     var loopTo = vPulleys.Count - 1;
-                    for (int i = 0, tempLoopVar = loopTo; i <= tempLoopVar; i++)
+                    for (int i = 0; i <= loopTo; i++)
                         arrP.Add(vPulleys[i]["diam"]);
                     vPulleys.RowFilter = "";
                 }
@@ -192,7 +192,7 @@ namespace PTCalc
                     arrP = new ArrayList();
                     vPulleys.RowFilter = "status <> 0";
                     var loopTo1 = vPulleys.Count - 1;
-                    for (int i = 0, tempLoopVar1 = loopTo1; i <= tempLoopVar1; i++)
+                    for (int i = 0; i <= loopTo1; i++)
                         arrP.Add(vPulleys[i]["diam"]);
                     vPulleys.RowFilter = "";
                 }
@@ -229,7 +229,7 @@ namespace PTCalc
                     vLengths = ds.Tables[0].DefaultView;
                     arrL = new ArrayList();
                     var loopTo = vLengths.Count - 1;
-                    for (int i = 0, tempLoopVar = loopTo; i <= tempLoopVar; i++)
+                    for (int i = 0; i <= loopTo; i++)
                         arrL.Add((double)Conversion.Val(vLengths[i]["BeltLength"]));
                     SetDefaultBeltLength(blidx);
                     cmbLengthIn.Visible = false;
@@ -251,7 +251,7 @@ namespace PTCalc
 
                     arrL = new ArrayList();
                     var loopTo1 = ds.Tables[0].Rows.Count - 1;
-                    for (int i = 0, tempLoopVar1 = loopTo1; i <= tempLoopVar1; i++)
+                    for (int i = 0; i <= loopTo1; i++)
                         arrL.Add(Conversion.Val(ds.Tables[0].Rows[i]["length"]));
                     SetDefaultBeltLength(blidx);
                 }
@@ -388,7 +388,7 @@ namespace PTCalc
                 var listRslt = new List<_pulleysMMconversion>();
                 var obj = new _pulleysMMconversion();
                 var loopTo = dt.Rows.Count - 1;
-                for (int i = 0, tempLoopVar = loopTo; i <= tempLoopVar; i++)
+                for (int i = 0; i <= loopTo; i++)
                 {
                     obj = new _pulleysMMconversion();
                     obj.Id = Conversions.ToInteger(dt.Rows[i][0]);
@@ -421,7 +421,7 @@ namespace PTCalc
                 var listRslt = new List<_beltsMMconversion>();
                 var obj = new _beltsMMconversion(); ;
                 var loopTo = dt.Rows.Count - 1;
-                for (int i = 0, tempLoopVar = loopTo; i <= tempLoopVar; i++)
+                for (int i = 0; i <= loopTo; i++)
                 {
                     obj = new _beltsMMconversion();
                     obj.Id = Conversions.ToInteger(dt.Rows[i][0]);
@@ -504,24 +504,24 @@ namespace PTCalc
 
                 g = Strings.Split(ng, ",");
                 var loopTo = g.Length - 1;
-                for (int i = 0, tempLoopVar = loopTo; i <= tempLoopVar; i++)
+                for (int i = 0; i <= loopTo; i++)
                     arrGrooves.Add(Math.Round(Convert.ToDouble(g[i].Replace(",", "."), numFormat), 3));
                 conn.Close();
                 if (My.MySettingsProperty.Settings.Inch == true && isSynchBelt == true)
                 {
                     var gr = new ArrayList();
                     var loopTo1 = g.Length - 1;
-                    for (int i = 0, tempLoopVar1 = loopTo1; i <= tempLoopVar1; i++)
+                    for (int i = 0; i <= loopTo1; i++)
                         gr.Add(Math.Round(Convert.ToDouble(g[i].Replace(",", "."), numFormat) / 25.4, 3)); // to Inch
                     var loopTo2 = gr.Count - 1;
-                    for (int i = 0, tempLoopVar2 = loopTo2; i <= tempLoopVar2; i++)
+                    for (int i = 0; i <= loopTo2; i++)
                         cmbNG.Items.Add(gr[i]);
                     cmbNG.SelectedIndex = 0;
                 }
                 else
                 {
                     var loopTo3 = arrGrooves.Count - 1;
-                    for (int i = 0, tempLoopVar3 = loopTo3; i <= tempLoopVar3; i++)
+                    for (int i = 0; i <= loopTo3; i++)
                         cmbNG.Items.Add(arrGrooves[i]);
                     cmbNG.SelectedIndex = 0;
                 }

@@ -104,13 +104,12 @@ namespace PTCalc
                         RR = 1 / RR;
                     }
 
-                    var _with1 = drv;
                     // Here corr is added to the known diameter before dividing and taken off
                     // afterwards. Example with corr 0: driven diameter 200 and RR 2 give a driver
                     // diameter of 100.
-                    double Profile = (Convert.ToDouble(_with1[Microsoft.VisualBasic.Interaction.IIf(PTCalc.My.MySettings.Default.Inch, "DriveNDiameter_in", "DriveNDiameter_mm").ToString()].ToString().Replace(" #", "").Replace(",", "."), numFormat) + corr) / RR - corr;
+                    double Profile = (Convert.ToDouble(drv[Microsoft.VisualBasic.Interaction.IIf(PTCalc.My.MySettings.Default.Inch, "DriveNDiameter_in", "DriveNDiameter_mm").ToString()].ToString().Replace(" #", "").Replace(",", "."), numFormat) + corr) / RR - corr;
                     // Synchronous belts round to a whole number. Other belts keep two decimals.
-                    _with1[Microsoft.VisualBasic.Interaction.IIf(PTCalc.My.MySettings.Default.Inch, "DriveRDiameter_in", "DriveRDiameter_mm").ToString()] = Microsoft.VisualBasic.Interaction.IIf(isSynchBelt, Math.Round(Profile, 0), Math.Round(Profile, 2));
+                    drv[Microsoft.VisualBasic.Interaction.IIf(PTCalc.My.MySettings.Default.Inch, "DriveRDiameter_in", "DriveRDiameter_mm").ToString()] = Microsoft.VisualBasic.Interaction.IIf(isSynchBelt, Math.Round(Profile, 0), Math.Round(Profile, 2));
                 }
                 if (!dndCheck & (drsCheck & dnsCheck))
                 {
@@ -126,8 +125,7 @@ namespace PTCalc
                     // diameter 100 and RR 2 give a driven diameter of 200.
                     double Diameter = RR * (Convert.ToDouble(drv[Microsoft.VisualBasic.Interaction.IIf(PTCalc.My.MySettings.Default.Inch, "DriveRDiameter_in", "DriveRDiameter_mm").ToString()].ToString().Replace(" #", "").Replace(",", "."), numFormat) + corr) - corr;
 
-                    var _with2 = drv;
-                    _with2[Microsoft.VisualBasic.Interaction.IIf(PTCalc.My.MySettings.Default.Inch, "DriveNDiameter_in", "DriveNDiameter_mm").ToString()] = Microsoft.VisualBasic.Interaction.IIf(isSynchBelt, Math.Round(Diameter, 0), Math.Round(Diameter, 2));
+                    drv[Microsoft.VisualBasic.Interaction.IIf(PTCalc.My.MySettings.Default.Inch, "DriveNDiameter_in", "DriveNDiameter_mm").ToString()] = Microsoft.VisualBasic.Interaction.IIf(isSynchBelt, Math.Round(Diameter, 0), Math.Round(Diameter, 2));
                 }
 
                 if (!drsCheck & (drdCheck & dndCheck))

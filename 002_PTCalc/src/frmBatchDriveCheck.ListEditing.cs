@@ -175,7 +175,6 @@ namespace PTCalc
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception ex2 = ex;
                         vMessages.RowFilter = "id=7";
                         errp.SetError(c, Conversions.ToString(vMessages[0]["txt"]));
                         errp.Tag = 1;
@@ -279,7 +278,6 @@ namespace PTCalc
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception ex2 = ex;
                         errp.SetError(c, "Wrong input!");
                         errp.Tag = 1;
                         ProjectData.ClearProjectError();
@@ -338,7 +336,6 @@ namespace PTCalc
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
                     vMessages.RowFilter = "id=7";
                     errp.SetError((Control)sender, Conversions.ToString(vMessages[0]["txt"]));
                     errp.Tag = 1;
@@ -544,8 +541,7 @@ namespace PTCalc
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MessageBox.Show(ex2.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error);
                 ProjectData.ClearProjectError();
             }
 

@@ -319,8 +319,8 @@ namespace PTCalc
                 return true;
             try
             {
-                double.Parse(Conversions.ToString(Convert.ToDouble(c.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat)));
-                if (Convert.ToDouble(c.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) <= 0.0)
+                double.Parse(Conversions.ToString(Convert.ToDouble(c.Text.Replace(" #", "").Replace(",", "."), this.numFormat)));
+                if (Convert.ToDouble(c.Text.Replace(" #", "").Replace(",", "."), this.numFormat) <= 0.0)
                 {
                     this.errp.Tag = (object)0;
                     this.vMessages.RowFilter = "id=7";
@@ -356,34 +356,34 @@ namespace PTCalc
 
         private void SetNewRatingPower()
         {
-            if (!this.DoubleErrorProvider((Control)this.tbT) | Operators.CompareString(this.tbT.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0))
+            if (!this.DoubleErrorProvider(this.tbT) | Operators.CompareString(this.tbT.Text, "", false) == 0 || (!this.DoubleErrorProvider(this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0))
                 return;
             if (My.MySettingsProperty.Settings.Inch)
-                this.tbRP.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbT.Text.Replace(",", "."), (IFormatProvider)this.numFormat) * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), (IFormatProvider)this.numFormat) / 5252.0, 2));
+                this.tbRP.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbT.Text.Replace(",", "."), this.numFormat) * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), this.numFormat) / 5252.0, 2));
             else
-                this.tbRP.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbT.Text.Replace(",", "."), (IFormatProvider)this.numFormat) * 3.14159 * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), (IFormatProvider)this.numFormat) / 30000.0, 2));
+                this.tbRP.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbT.Text.Replace(",", "."), this.numFormat) * 3.14159 * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), this.numFormat) / 30000.0, 2));
             this.errp.Tag = (object)1;
-            this.errp.SetError((Control)this.tbRP, "");
+            this.errp.SetError(this.tbRP, "");
         }
 
         private void SetNewTorque()
         {
-            if (!this.DoubleErrorProvider((Control)this.tbRP) | Operators.CompareString(this.tbRP.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0))
+            if (!this.DoubleErrorProvider(this.tbRP) | Operators.CompareString(this.tbRP.Text, "", false) == 0 || (!this.DoubleErrorProvider(this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0))
                 return;
             if (My.MySettingsProperty.Settings.Inch)
-                this.tbT.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbRP.Text.Replace(",", "."), (IFormatProvider)this.numFormat) * 5252.0 / Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), (IFormatProvider)this.numFormat), 2));
+                this.tbT.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbRP.Text.Replace(",", "."), this.numFormat) * 5252.0 / Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), this.numFormat), 2));
             else
-                this.tbT.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbRP.Text.Replace(",", "."), (IFormatProvider)this.numFormat) * 30000.0 / (3.14159 * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), (IFormatProvider)this.numFormat)), 2));
+                this.tbT.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbRP.Text.Replace(",", "."), this.numFormat) * 30000.0 / (3.14159 * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), this.numFormat)), 2));
         }
 
         private void SetRecomendedCenterDistance()
         {
-            if (!this.DoubleErrorProvider((Control)this.cmbDriver) | Operators.CompareString(this.cmbDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.cmbDriven) | Operators.CompareString(this.cmbDriven.Text.Replace(" #", ""), "", false) == 0))
+            if (!this.DoubleErrorProvider(this.cmbDriver) | Operators.CompareString(this.cmbDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider(this.cmbDriven) | Operators.CompareString(this.cmbDriven.Text.Replace(" #", ""), "", false) == 0))
                 return;
             if (this.isSynchBelt)
             {
-                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
-                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
                 if (Operators.CompareString(this.tbCD.Text, "", false) == 0)
                     this.tbCD.Text = Conversions.ToString(Math.Round(this.SynchDriver + this.SynchDriven, 2));
                 if (Operators.CompareString(this.tbCD.Text, "", false) != 0 && Conversions.ToDouble(this.tbCD.Text) <= this.SynchDriver / 2.0 + this.SynchDriven / 2.0)
@@ -394,27 +394,27 @@ namespace PTCalc
             else
             {
                 if (Operators.CompareString(this.tbCD.Text, "", false) == 0)
-                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
-                if (Operators.CompareString(this.tbCD.Text, "", false) != 0 && Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) <= Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) / 2.0 + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) / 2.0)
-                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+                if (Operators.CompareString(this.tbCD.Text, "", false) != 0 && Convert.ToDouble(this.tbCD.Text.Replace(",", "."), this.numFormat) <= Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) / 2.0 + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat) / 2.0)
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
                 if (Operators.CompareString(this.tbCD.Text, "NaN", false) == 0)
-                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
             }
             this.errp.Tag = (object)0;
-            this.errp.SetError((Control)this.tbCD, "");
+            this.errp.SetError(this.tbCD, "");
         }
 
         private void CheckCenterDistance()
         {
-            if (!this.DoubleErrorProvider((Control)this.cmbDriver) | Operators.CompareString(this.cmbDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.cmbDriven) | Operators.CompareString(this.cmbDriven.Text, "", false) == 0) || Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectEqual(this.cbLength.Tag, 1, false), Operators.CompareObjectEqual(this.cbCD.Tag, 0, false))))
+            if (!this.DoubleErrorProvider(this.cmbDriver) | Operators.CompareString(this.cmbDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider(this.cmbDriven) | Operators.CompareString(this.cmbDriven.Text, "", false) == 0) || Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectEqual(this.cbLength.Tag, 1, false), Operators.CompareObjectEqual(this.cbCD.Tag, 0, false))))
                 return;
             if (this.isSynchBelt)
             {
-                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
-                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
-                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) <= 0.7 * (this.SynchDriver + this.SynchDriven))
+                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), this.numFormat) <= 0.7 * (this.SynchDriver + this.SynchDriven))
                     this.SetRecomendedCenterDistance();
-                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) >= 2.0 * (this.SynchDriver + this.SynchDriven))
+                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), this.numFormat) >= 2.0 * (this.SynchDriver + this.SynchDriven))
                     this.SetRecomendedCenterDistance();
             }
             else
@@ -425,16 +425,16 @@ namespace PTCalc
                     this.SetBeltLengthByCenterDistance();
                     this.SetInchBeltLength();
                 }
-                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) <= 0.7 * (Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat)))
+                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), this.numFormat) <= 0.7 * (Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat)))
                     this.SetRecomendedCenterDistance();
-                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), (IFormatProvider)this.numFormat) >= 2.0 * (Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), (IFormatProvider)this.numFormat)))
+                if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), this.numFormat) >= 2.0 * (Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat)))
                     this.SetRecomendedCenterDistance();
             }
         }
 
         private void SetDrivenPulleyBySpeeds()
         {
-            if (!this.DoubleErrorProvider((Control)this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider((Control)this.tbSDriven) | Operators.CompareString(this.tbSDriven.Text, "", false) == 0))
+            if (!this.DoubleErrorProvider(this.tbSDriver) | Operators.CompareString(this.tbSDriver.Text, "", false) == 0 || (!this.DoubleErrorProvider(this.tbSDriven) | Operators.CompareString(this.tbSDriven.Text, "", false) == 0))
                 return;
             if (Operators.ConditionalCompareObjectEqual(this.cbDrivenPulley.Tag, 0, false))
                 this.SetDrivenPulleyByRatio();

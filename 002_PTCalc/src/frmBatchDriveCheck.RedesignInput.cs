@@ -59,7 +59,6 @@ namespace PTCalc
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exception = ex;
                 ProjectData.ClearProjectError();
             }
             if (!(Operators.CompareString(this.tbSFV.Text, "", false) == 0) & !(Operators.CompareString(this.tbSFS.Text, "", false) == 0))
@@ -82,7 +81,6 @@ namespace PTCalc
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exception = ex;
                 ProjectData.ClearProjectError();
             }
         }
@@ -139,7 +137,6 @@ namespace PTCalc
             catch (Exception ex1)
             {
                 ProjectData.SetProjectError(ex1);
-                Exception exception = ex1;
                 this.errp.Tag = (object)0;
                 this.errp.SetError((global::System.Windows.Forms.Control)tb, errorText);
                 flag = false;
@@ -161,7 +158,7 @@ namespace PTCalc
                 this.dr.Read();
                 if (Information.IsDBNull(RuntimeHelpers.GetObjectValue(this.dr["diagram"])))
                 {
-                    int num1 = (int)global::System.Windows.Forms.MessageBox.Show("There is no diagram in the database for this type of belt!", this.Text, global::System.Windows.Forms.MessageBoxButtons.OK, global::System.Windows.Forms.MessageBoxIcon.Asterisk);
+                    global::System.Windows.Forms.MessageBox.Show("There is no diagram in the database for this type of belt!", this.Text, global::System.Windows.Forms.MessageBoxButtons.OK, global::System.Windows.Forms.MessageBoxIcon.Asterisk);
                     this.conn.Close();
                     return true;
                 }
@@ -364,7 +361,6 @@ namespace PTCalc
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception exception = ex;
                         ProjectData.ClearProjectError();
                     }
                 }

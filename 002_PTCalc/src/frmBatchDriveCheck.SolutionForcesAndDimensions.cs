@@ -37,11 +37,7 @@ namespace PTCalc
             maxdiam = Math.Max(Beta2, Beta1);
             mindiam = Math.Min(Beta2, Beta1);
             beta = Conversions.ToDouble(Operators.DivideObject(maxdiam - mindiam, vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["CD"]));
-            var argtbl2b = "0.0;1.070;0.1;1.080;0.2;1.090;0.3;1.095;0.4;1.100;0.5;1.115;0.6;1.130;0.7;1.145;0.8;1.160;0.9;1.180;1.0;1.200;1.1;1.220;1.2;1.250;1.3;1.290;1.4;1.340;1.5;1.400";
-            var argcheck2b = beta;
-            var argnormalize3b = false;
-            double tbl2b = CAprox(argtbl2b, argcheck2b, argnormalize3b);
-            C3 = tbl2b;
+            C3 = CAprox("0.0;1.070;0.1;1.080;0.2;1.090;0.3;1.095;0.4;1.100;0.5;1.115;0.6;1.130;0.7;1.145;0.8;1.160;0.9;1.180;1.0;1.200;1.1;1.220;1.2;1.250;1.3;1.290;1.4;1.340;1.5;1.400", beta, false);
             T1M = TpuM * C3 + TcM;
             T2M = TpuM * (C3 - 1.0d) + TcM;
             TusedM = 0.50d * (T1M + T2M);
