@@ -65,16 +65,17 @@ Public Class Galvador
         ' reader at a time. data stays open while the menu, column and cell readers run, and
         ' FindLink runs while data or dataCel is open.
         Dim connProj As New SqlClient.SqlConnection(Session("ConnStrCMS"))
-        connProj.Open()
         Dim conn As New SqlClient.SqlConnection(Session("ConnStrCMS"))
-        conn.Open()
         Dim connNav As New SqlClient.SqlConnection(Session("ConnStrCMS"))
-        connNav.Open()
         Dim connKolona As New SqlClient.SqlConnection(Session("ConnStrCMS"))
-        connKolona.Open()
         Dim connCelija As New SqlClient.SqlConnection(Session("ConnStrCMS"))
-        connCelija.Open()
         connLink = New SqlClient.SqlConnection(Session("ConnStrCMS"))
+        Try
+        connProj.Open()
+        conn.Open()
+        connNav.Open()
+        connKolona.Open()
+        connCelija.Open()
         connLink.Open()
         Dim _SQLUPIT As String = "SELECT * FROM projekat WHERE OznakaProj = @OznakaProj"
         Dim dbProj As New SqlClient.SqlCommand(_SQLUPIT, connProj)
@@ -275,12 +276,14 @@ Public Class Galvador
             dataCel.Close()
         End If
 
+        Finally
         connCelija.Close()
         connKolona.Close()
         connNav.Close()
         conn.Close()
         connProj.Close()
         connLink.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Builds the breadcrumb by walking up NadredjenaStrana one level per call. The walk ends at a
