@@ -48,6 +48,7 @@ Public Class WebForm2
 
         Dim wb As New Workbook
 
+        Try
         connGroup = New SqlClient.SqlConnection(Session("ConnStr"))
         connGroup.Open()
 
@@ -131,9 +132,11 @@ Public Class WebForm2
 
         dtrGroup.Close()
 
-        connGroup.Close()
-        connSubgroup.Close()
-        connProduct.Close()
+        Finally
+        If Not connGroup Is Nothing Then connGroup.Close()
+        If Not connSubgroup Is Nothing Then connSubgroup.Close()
+        If Not connProduct Is Nothing Then connProduct.Close()
+        End Try
     End Sub
     Function GetVal(ByVal o As Object) As String
         If IsDBNull(o) Then
