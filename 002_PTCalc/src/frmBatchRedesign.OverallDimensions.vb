@@ -34,6 +34,7 @@ Partial Public Class frmBatchRedesign
     ''' </summary>
     Private Function GetOverallWidth(n As Double, id As Integer) As Double
         conn.Open()
+        Try
 
         ' OLE DB parameters are positional, so the AddWithValue calls must follow the order of the
         ' ? marks.
@@ -130,7 +131,7 @@ Partial Public Class frmBatchRedesign
                     Return Convert.ToDouble(PulleyWidths(PulleyWidthIndex).Replace(",", "."), numFormat)
                 Else
                     conn.Close()
-                    Return Convert.ToDouble(CStr(2 * EdgeOfPulley + (n - 1.0) * CentreToCentreOfGrooves), numFormat)
+                    Return Convert.ToDouble(CStr(2 * EdgeOfPulley + (n - 1.0) * CentreToCentreOfGrooves).Replace(",", "."), numFormat)
                 End If
             End If
         Else
@@ -139,9 +140,12 @@ Partial Public Class frmBatchRedesign
                 Return Convert.ToDouble(PulleyWidths(PulleyWidthIndex).Replace(",", "."), numFormat)
             Else
                 conn.Close()
-                Return Convert.ToDouble(CStr(2 * EdgeOfPulley + (n - 1.0) * CentreToCentreOfGrooves), numFormat)
+                Return Convert.ToDouble(CStr(2 * EdgeOfPulley + (n - 1.0) * CentreToCentreOfGrooves).Replace(",", "."), numFormat)
             End If
         End If
+        Finally
+            conn.Close()
+        End Try
     End Function
 
     Private Sub GetOverallDimensionsSynch(n As Double, id As Integer)
@@ -203,6 +207,7 @@ Partial Public Class frmBatchRedesign
 
     Private Sub FillCmbLengths(belttype As Integer)
         conn.Open()
+        Try
         Dim defaultLengthIndex As Integer = 0
 
         str = "select DefaultBeltLengthIndex from Belts where id = " & belttype
@@ -242,6 +247,9 @@ Partial Public Class frmBatchRedesign
                 arrL.Add(Convert.ToDouble(ds.Tables(0).Rows(i)("length")))
             Next
         End If
+        Finally
+            conn.Close()
+        End Try
     End Sub
 End Class
 End Namespace
