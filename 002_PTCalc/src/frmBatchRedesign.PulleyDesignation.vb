@@ -99,7 +99,8 @@ Partial Public Class frmBatchRedesign
                                 ' Converts nb to hundredths of an inch and pads it to three
                                 ' digits. For example, 15 gives 15 / 25.4 * 100 = 59.06, which
                                 ' becomes "059". 30 gives "118".
-                                strNumber = IIf(Math.Round(nb / 25.4 * 100, 0) < 100, "0" & Math.Round(nb / 25.4 * 100, 0), Math.Round(nb / 25.4 * 100, 0))
+                                Dim nbInch As Double = IIf(My.Settings.Inch, nb, nb / 25.4)
+                                strNumber = IIf(Math.Round(nbInch * 100, 0) < 100, "0" & Math.Round(nbInch * 100, 0), Math.Round(nbInch * 100, 0))
                         End Select
                         ' "#" takes the diameter exactly as entered, not the converted value used
                         ' for the lookup.
@@ -226,7 +227,7 @@ Partial Public Class frmBatchRedesign
                                         Exit For
                                     End If
                                 Else
-                                    strWidth = arrNumberOfGroovesL(arrNumberOfGroovesL.Count - 1)
+                                    strWidth = TaperLockBushFit(arrNumberOfGroovesL.Count - 1)
                                     Exit For
                                 End If
                             Next
@@ -249,7 +250,7 @@ Partial Public Class frmBatchRedesign
                                         Exit For
                                     End If
                                 Else
-                                    strWidth = arrNumberOfGroovesL(arrNumberOfGroovesL.Count - 1)
+                                    strWidth = TaperLockBushFit(arrNumberOfGroovesL.Count - 1)
                                     Exit For
                                 End If
                             Next
