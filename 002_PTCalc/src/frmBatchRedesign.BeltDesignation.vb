@@ -92,6 +92,8 @@ Partial Public Class frmBatchRedesign
                 End Select
                 conn.Close()
                 Return dsgn
+            Else
+                dr.Close()
             End If
         End If
 
