@@ -47,6 +47,7 @@ Partial Public Class frmBatchRedesign
         drow = dt.NewRow()
 
         conn.Open()
+        Try
         str = "select tab_id_w from tabdata_m where dsgn=?"
         comm = New OleDbCommand(str, conn)
         comm.Parameters.AddWithValue("@dsgn", If(dsgn, ""))
@@ -101,7 +102,10 @@ Partial Public Class frmBatchRedesign
         End If
         dr.Close()
 
-        conn.Close()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            conn.Close()
+        End Try
 
         Return dt
     End Function
