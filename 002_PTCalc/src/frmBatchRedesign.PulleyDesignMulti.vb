@@ -182,8 +182,8 @@ Partial Public Class frmBatchRedesign
         End If
         ' DatumDiam values ending in '#' have their last two characters dropped before the numeric
         ' comparison.
-        str = "select dsgn, nogrooves, TaperlockBushFit from PulleysDiameters where belt_id=" & GetDifferentPulleysId(vResults(0)("beltid")) & _
-        "and val(iif(right(DatumDiam,1)='#', left(DatumDiam,len(DatumDiam) - 2), DatumDiam))=?"
+        str = "select dsgn, nogrooves, TaperlockBushFit from PulleysDiameters where belt_id=" & GetDifferentPulleysId(vRes("beltid")) & _
+        " and val(iif(right(DatumDiam,1)='#', left(DatumDiam,len(DatumDiam) - 2), DatumDiam))=?"
         comm = New OleDbCommand(str, conn)
         comm.Parameters.AddWithValue("?", Val(diam))
         dr = comm.ExecuteReader()
