@@ -213,9 +213,9 @@ Partial Public Class frmBatchRedesign
 
                 tlp1.BackgroundImage = My.Resources.stepnav_leftcorner_0
                 tlpBelt.BackgroundImage = My.Resources.stepnav_bg0
-                tlp3.BackgroundImage = My.Resources.stepnav_arrow_10
+                tlp3.BackgroundImage = My.Resources.stepnav_arrow_01
                 tlpDetails.BackgroundImage = My.Resources.stepnav_bg1
-                tlp5.BackgroundImage = My.Resources.stepnav_arrow_00
+                tlp5.BackgroundImage = My.Resources.stepnav_arrow_10
                 tlpExceptions.BackgroundImage = My.Resources.stepnav_bg0
                 tlp9.BackgroundImage = My.Resources.stepnav_lrightcorner_0_
             Case 3
