@@ -212,8 +212,9 @@ Partial Public Class frmBatchRedesign
 
             Else
                 ' A record that fails the SF check gets neither a solution row nor a message.
-                ' Clearing tResults also empties vResults, and msg stays empty.
+                ' Clearing tResults and viewing it through vResults leaves vResults empty, and msg stays empty.
                 tResults.Rows.Clear()
+                vResults = tResults.DefaultView
             End If
 
 
