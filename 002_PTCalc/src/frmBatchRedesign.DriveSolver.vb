@@ -44,6 +44,7 @@ Partial Public Class frmBatchRedesign
         ' Result ids run from 1 across all belts of this machine.
         Dim j As Integer = 1
         For k = 0 To vSelectedBeltsData.Count - 1
+            maxspeed = Math.Max(tbSDriveRM, tbSDriveNM)
             ' Design power is power times service factor, for example 5.5 kW × 1.4 = 7.7 kW.
             designpower = p * tbSFM
             ' Missing correction values default to 0 for the diameter correction and 1 for the
@@ -109,9 +110,9 @@ Partial Public Class frmBatchRedesign
                             Continue For
                         Else
                             ' maxspeed now becomes the faster of the driver rpm and the
-                            ' recalculated driven speed. It is not reset between belts, so the
-                            ' appropriateness check for the next belt receives this value instead
-                            ' of the value set before the loop.
+                            ' recalculated driven speed. It is reset at the start of each belt, so
+                            ' the appropriateness check for the next belt receives the machine
+                            ' speed rather than this value.
                             maxspeed = Math.Max(tbSDriveRM, Math.Round(newspeed, 2))
                             ' Rim speed in m/s is π·n/30000·d/2 with d in mm, taken on the smaller
                             ' corrected pulley. For example, 3.14159 × (1450/30000) × (200/2) ≈
