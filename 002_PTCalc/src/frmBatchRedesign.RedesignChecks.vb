@@ -145,7 +145,7 @@ Partial Public Class frmBatchRedesign
         Dim CheckShaft As Boolean = False
         Dim flt As String = vSelectedPulleysDiameters.RowFilter
 
-        vSelectedPulleysDiameters.RowFilter = "belt_id = " & beltid & " and dd = " & diam
+        vSelectedPulleysDiameters.RowFilter = "belt_id = " & beltid & " and dd = " & CStr(diam).Replace(",", ".")
         If vSelectedPulleysDiameters.Count = 0 Then
             vSelectedPulleysDiameters.RowFilter = flt
             Return False
@@ -258,7 +258,7 @@ Partial Public Class frmBatchRedesign
     Private Function CheckNewCenterDistance(ByVal cdist As Double) As Boolean
         If cbCDTolMinus.Checked Then
             If tbCDTolMinusM = "0" Then
-                Return True
+                ' No lower bound applies.
             Else
                 ' cdist is in mm, so an inch centre distance is converted first. For example, 500
                 ' with 5% gives a floor of 475.
@@ -268,7 +268,7 @@ Partial Public Class frmBatchRedesign
                 End If
             End If
         Else
-            Return True
+            ' No lower bound applies.
         End If
 
         If cbCDTolPlus.Checked Then
