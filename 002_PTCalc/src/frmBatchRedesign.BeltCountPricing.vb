@@ -401,10 +401,10 @@ Partial Public Class frmBatchRedesign
     End Function
 
     Private Function GetBeltPrice(ByVal beltid As Integer, ByVal value As Double, ByVal nogr As Double) As Double
+        Dim currentFilter As String = vSelectedBeltsLengths.RowFilter
         Try
             ' calc firft if belt fits
 
-            Dim currentFilter As String = vSelectedBeltsLengths.RowFilter
             ' RowFilter literals need a decimal point whatever the current culture uses.
             vSelectedBeltsLengths.RowFilter = "belt_id = " & beltid & " and BeltLength = " & CStr(value).Replace(",", ".")
             Dim num As Integer = 0
@@ -434,6 +434,7 @@ Partial Public Class frmBatchRedesign
         Catch ex As Exception
 
             value = 0
+            vSelectedBeltsLengths.RowFilter = currentFilter
             Return value
 
         End Try
@@ -444,7 +445,7 @@ Partial Public Class frmBatchRedesign
         Dim currentFilter As String = vSelectedPulleysDiameters.RowFilter
         Try
             ' calc firft if pulley fits
-            vSelectedPulleysDiameters.RowFilter = "belt_id = " & GetDifferentPulleysId(beltid) & " and dd = " & value
+            vSelectedPulleysDiameters.RowFilter = "belt_id = " & GetDifferentPulleysId(beltid) & " and dd = " & CStr(value).Replace(",", ".")
             ' find index in ng array and search for same index in price array  
             Dim l As ArrayList = vSelectedPulleysDiameters(0)("ng")
             Dim num As Integer = l.IndexOf(nogr)
