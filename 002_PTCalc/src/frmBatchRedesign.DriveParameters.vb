@@ -62,7 +62,7 @@ Partial Public Class frmBatchRedesign
         Kn = IIf(IsDBNull(vBelts.Item(0).Item("normModulusFactor")), 0, vBelts.Item(0).Item("normModulusFactor"))
 
         'For a synchronous belt, work out Dmin and Dmax from the pitch
-        If isSynchBelt = True Then
+        If isSynchBelt = True AndAlso Not (IsDBNull(vBatchCheck.Item(id).Item("driverdiameter")) OrElse IsDBNull(vBatchCheck.Item(id).Item("drivendiameter"))) Then
             ' For a synchronous belt, the diameter columns are multiplied by the pitch and divided
             ' by pi, e.g. 20 × 8 / 3.14159 ≈ 50.93. isSynchBelt must already match this belt type.
             ' tmin and Tmax keep the raw values.
