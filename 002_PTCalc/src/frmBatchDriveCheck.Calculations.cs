@@ -471,13 +471,11 @@ namespace PTCalc
 
         /// <summary>
         /// The recalculated centre distance must stay within −cdtolminus % / +cdtolplus % of the
-        /// entered one (cdist, in mm). A zero tolerance ends the check there.
+        /// entered one (cdist, in mm). A zero tolerance leaves that side unchecked.
         /// </summary>
         private bool CheckNewCenterDistance(double newcdist)
         {
-            if (cdtolminus == 0)
-                return true;
-            if (newcdist < cdist * (1 - (cdtolminus / 100)))
+            if (cdtolminus != 0 && newcdist < cdist * (1 - (cdtolminus / 100)))
                 return false;
 
             if (cdtolplus == 0)
