@@ -84,6 +84,7 @@ namespace PTCalc
 
             for (int m = 0; m <= limit; m = checked(m + 1))
             {
+                maxspeed = Math.Max(driverspeed2, drivenspeed2);
                 servicefactor2 = GetServiceFactor(Conversions.ToInteger(vSelectedBeltsData[m]["id"]));
                 designpower = p * servicefactor2;
                 diamcorr = Conversions.ToDouble(Interaction.IIf(Information.IsDBNull(vSelectedBeltsData[m]["diamcorrection"]), 0, vSelectedBeltsData[m]["diamcorrection"]));
