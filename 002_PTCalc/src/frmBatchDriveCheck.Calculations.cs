@@ -938,9 +938,9 @@ namespace PTCalc
         /// </summary>
         private double GetBeltPrice(int beltid, double value, double nogr)
         {
+            string currentFilter = vSelectedBeltsLengths.RowFilter;
             try
             {
-                string currentFilter = vSelectedBeltsLengths.RowFilter;
                 vSelectedBeltsLengths.RowFilter = "belt_id = " + Conversions.ToString(beltid) + " and BeltLength = " + Conversions.ToString(value).Replace(",", ".");
                 int num;
                 string[] tempStr;
@@ -974,6 +974,7 @@ namespace PTCalc
             catch (Exception)
             {
                 value = 0;
+                vSelectedBeltsLengths.RowFilter = currentFilter;
                 return value;
             }
         }
