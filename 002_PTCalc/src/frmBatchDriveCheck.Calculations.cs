@@ -342,7 +342,7 @@ namespace PTCalc
             bool CheckShaft;
             string flt = vSelectedPulleysDiameters.RowFilter;
 
-            vSelectedPulleysDiameters.RowFilter = "belt_id = " + Conversions.ToString(beltid) + " and dd = " + Conversions.ToString(diam);
+            vSelectedPulleysDiameters.RowFilter = "belt_id = " + Conversions.ToString(beltid) + " and dd = " + Conversions.ToString(diam).Replace(",", ".");
             if (vSelectedPulleysDiameters.Count == 0)
             {
                 vSelectedPulleysDiameters.RowFilter = flt;
@@ -989,7 +989,7 @@ namespace PTCalc
             string currentFilter = vSelectedPulleysDiameters.RowFilter;
             try
             {
-                vSelectedPulleysDiameters.RowFilter = "belt_id = " + Conversions.ToString(GetDifferentPulleysId(beltid)) + " and dd = " + Conversions.ToString(value);
+                vSelectedPulleysDiameters.RowFilter = "belt_id = " + Conversions.ToString(GetDifferentPulleysId(beltid)) + " and dd = " + Conversions.ToString(value).Replace(",", ".");
                 ArrayList l = (ArrayList)vSelectedPulleysDiameters[0]["ng"];
                 int num = l.IndexOf(nogr);
                 if (num < 0)

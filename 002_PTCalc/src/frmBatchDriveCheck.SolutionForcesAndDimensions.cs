@@ -113,7 +113,7 @@ namespace PTCalc
             }
 
             string oldFilter = vSelectedPulleysDiameters.RowFilter;
-            vSelectedPulleysDiameters.RowFilter = Conversions.ToString(Operators.ConcatenateObject("belt_id = " + Conversions.ToString(GetDifferentPulleysId(beltid)), Operators.ConcatenateObject(" and dd = ", vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["DriveR"])));
+            vSelectedPulleysDiameters.RowFilter = Conversions.ToString(Operators.ConcatenateObject("belt_id = " + Conversions.ToString(GetDifferentPulleysId(beltid)), Operators.ConcatenateObject(" and dd = ", Conversions.ToString(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["DriveR"]).Replace(",", "."))));
             var widthlist = (ArrayList)vSelectedPulleysDiameters[0]["ng"];
             vSelectedPulleysDiameters.RowFilter = oldFilter;
             i = widthlist.IndexOf(n);

@@ -51,7 +51,7 @@ Partial Public Class frmBatchRedesign
         ' Save the shared view's filter and restore it after the lookup, so callers keep their own
         ' filter.
         RowF = vSelectedPulleysDiameters.RowFilter 'added 20080114
-        vSelectedPulleysDiameters.RowFilter = "belt_id = " & GetDifferentPulleysId(beltid) & " and dd = " & vRes("DriveR")
+        vSelectedPulleysDiameters.RowFilter = "belt_id = " & GetDifferentPulleysId(beltid) & " and dd = " & CStr(vRes("DriveR")).Replace(",", ".")
         ' Assumes at least one diameter row matches this belt and driver pulley diameter.
         getNb = vSelectedPulleysDiameters(0)("ng")
         vSelectedPulleysDiameters.RowFilter = RowF 'added 20080114
