@@ -174,6 +174,8 @@ namespace PTCalc
         private double GetOverallWidth(double n, int id)
         {
             conn.Open();
+            try
+            {
             object belttype;
             // For synchronous belts in inch mode, n is a width in inches and is converted to mm to
             // match the catalogue. Types 30 to 34 keep three decimals, and the others are rounded
@@ -300,7 +302,12 @@ namespace PTCalc
                 return System.Convert.ToDouble(arr[count].Replace(",", "."), numFormat);
             }
             conn.Close();
-            return System.Convert.ToDouble(Conversions.ToString(2 * EdgeOfPulley + (n - 1) * CentreToCentreOfGrooves), numFormat);
+            return System.Convert.ToDouble(Conversions.ToString(2 * EdgeOfPulley + (n - 1) * CentreToCentreOfGrooves).Replace(",", "."), numFormat);
+            }
+            finally
+            {
+                conn.Close();
+            }
         }
 
         /// <summary>

@@ -201,6 +201,8 @@ namespace PTCalc
             private void FillCmbLengths()
             {
                 conn.Open();
+                try
+                {
                 int blidx = 0;
                 str = "select DefaultBeltLengthIndex from Belts where id = " + cmbBeltType.SelectedValue;
                 comm = new OleDbCommand(str, conn);
@@ -254,6 +256,11 @@ namespace PTCalc
                     for (int i = 0; i <= loopTo1; i++)
                         arrL.Add(Conversion.Val(ds.Tables[0].Rows[i]["length"]));
                     SetDefaultBeltLength(blidx);
+                }
+                }
+                finally
+                {
+                    conn.Close();
                 }
             }
 

@@ -25,9 +25,10 @@ namespace PTCalc
             dtData.Columns.Add("right", typeof(string));
             DataRow drNewRow = dtData.NewRow();
             int tab_id = 0;
-            // The connection must be closed on entry, or Open throws. It is closed again only on
-            // the normal path; an exception leaves it open.
+            // The connection must be closed on entry, or Open throws.
             conn.Open();
+            try
+            {
             // Get the Selected Record
             str = "select tab_id_w from tabdata_m where dsgn=?";
             comm = new OleDbCommand(str, conn);
@@ -87,7 +88,11 @@ namespace PTCalc
                 }
             }
             dr.Close();
-            conn.Close();
+            }
+            finally
+            {
+                conn.Close();
+            }
             return dtData;
         }
 
