@@ -630,7 +630,7 @@ namespace PTCalc
                                 // Widths of 9.52 mm and below share the code "037" here.
                                 double width = MySettingsProperty.Settings.Inch ? _unitConverter.ConvertInchToMM(nb) : nb;
                                 string text = Conversions.ToString(width);
-                                string code = text == "6.35" || text == "6,35" || text == "7.94" || text == "7,94" ? "037" : WidthCode(text, nb);
+                                string code = text == "6.35" || text == "6,35" || text == "7.94" || text == "7,94" ? "037" : WidthCode(text, width);
                                 strDiameters = strDiameters.Replace("#", Conversions.ToString(entered)).Replace("@", code);
                                 break;
                             }
