@@ -142,6 +142,17 @@ Public Class BatchRedesignTests
         Assert.True(IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "images/drivelayout.png"))
         Assert.False(IO.File.Exists(IO.Path.Combine(Folder, "Proposal machine M-200.pdf")))
         Assert.Equal("M-200: No matching pulley, belt length or number of belts;", Exceptions(frm))
+        ' Again, with only a plus tolerance of the centre distance: SPA1600 (420 mm) lies above 404 mm.
+        Click(C(Of Label)(frm, "lblBatchRedesign"))
+        C(Of CheckBox)(frm, "cbCDTolMinus").Checked = False
+        C(Of TextBox)(frm, "tbCDTolPlus").Text = "1"
+        WithDialogs(Sub(f) f.Close(), Sub() C(Of Button)(frm, "btnRedesign").PerformClick())
+        Assert.InRange(CDbl(CType(grid.DataSource, DataTable).Rows(0)("CD")), 0, 404)
+        ' Again, with a service factor range that both machines miss: no machine keeps a result.
+        Click(C(Of Label)(frm, "lblBatchRedesign"))
+        C(Of TextBox)(frm, "tbSFmax").Text = "1.5"
+        WithDialogs(Sub(f) f.Close(), Sub() C(Of Button)(frm, "btnRedesign").PerformClick())
+        Assert.Equal(0, grid.RowCount)
         frm.Close()
     End Sub
 

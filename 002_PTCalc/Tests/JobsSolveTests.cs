@@ -199,6 +199,14 @@ namespace PTCalc.Tests
             File.Delete(Dir + "itextsharp.pdf");
             Click("btnPdf2_Click");
             Pdf("itextsharp.pdf");
+
+            // Only a plus tolerance of the centre distance: no solution lies above 400 mm + 1 %.
+            C<TextBox>("tbCDTolMinus").Text = "0";
+            C<TextBox>("tbCDTolPlus").Text = "1";
+            Click("btnNext4_Click");
+            Click("btnSolveMulti_Click");
+            Assert.NotEmpty(g.Rows);
+            Assert.All(g.Rows.Cast<DataGridViewRow>(), r => Assert.InRange((double)r.Cells["CD"].Value, 0, 404));
         }
 
         [Fact]
