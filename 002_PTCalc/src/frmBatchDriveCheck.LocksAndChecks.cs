@@ -2,7 +2,6 @@ using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Drawing;
-using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 
 namespace PTCalc
@@ -12,20 +11,20 @@ namespace PTCalc
         private void cbDrivenPulley_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbDrivenPulley.Tag, 1, false))
-                this.cbDrivenPulley.Tag = (object)0;
+                this.cbDrivenPulley.Tag = 0;
             else
-                this.cbDrivenPulley.Tag = (object)1;
+                this.cbDrivenPulley.Tag = 1;
             if (!Operators.ConditionalCompareObjectEqual(this.cbDrivenPulley.Tag, 0, false))
                 return;
-            this.cbDrivenPulley.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbDrivenPulley.Image = My.Resources.Resources.item_inactive;
             this.cbDrivenPulley.Enabled = false;
             this.cmbDriven.Enabled = false;
-            this.cbDriverSpeed.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDrivenSpeed.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDriverPulley.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDriverSpeed.Tag = (object)1;
-            this.cbDrivenSpeed.Tag = (object)1;
-            this.cbDriverPulley.Tag = (object)1;
+            this.cbDriverSpeed.Image = My.Resources.Resources.item_active;
+            this.cbDrivenSpeed.Image = My.Resources.Resources.item_active;
+            this.cbDriverPulley.Image = My.Resources.Resources.item_active;
+            this.cbDriverSpeed.Tag = 1;
+            this.cbDrivenSpeed.Tag = 1;
+            this.cbDriverPulley.Tag = 1;
             this.cbDriverSpeed.Enabled = true;
             this.cbDrivenSpeed.Enabled = true;
             this.cbDriverPulley.Enabled = true;
@@ -37,20 +36,20 @@ namespace PTCalc
         private void cbDriverPulley_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbDriverPulley.Tag, 1, false))
-                this.cbDriverPulley.Tag = (object)0;
+                this.cbDriverPulley.Tag = 0;
             else
-                this.cbDriverPulley.Tag = (object)1;
+                this.cbDriverPulley.Tag = 1;
             if (!Operators.ConditionalCompareObjectEqual(this.cbDriverPulley.Tag, 0, false))
                 return;
-            this.cbDriverPulley.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbDriverPulley.Image = My.Resources.Resources.item_inactive;
             this.cbDriverPulley.Enabled = false;
             this.cmbDriver.Enabled = false;
-            this.cbDriverSpeed.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDrivenSpeed.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDrivenPulley.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDriverSpeed.Tag = (object)1;
-            this.cbDrivenSpeed.Tag = (object)1;
-            this.cbDrivenPulley.Tag = (object)1;
+            this.cbDriverSpeed.Image = My.Resources.Resources.item_active;
+            this.cbDrivenSpeed.Image = My.Resources.Resources.item_active;
+            this.cbDrivenPulley.Image = My.Resources.Resources.item_active;
+            this.cbDriverSpeed.Tag = 1;
+            this.cbDrivenSpeed.Tag = 1;
+            this.cbDrivenPulley.Tag = 1;
             this.cbDriverSpeed.Enabled = true;
             this.cbDrivenSpeed.Enabled = true;
             this.cbDrivenPulley.Enabled = true;
@@ -62,20 +61,20 @@ namespace PTCalc
         private void cbDriverSpeed_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbDriverSpeed.Tag, 1, false))
-                this.cbDriverSpeed.Tag = (object)0;
+                this.cbDriverSpeed.Tag = 0;
             else
-                this.cbDriverSpeed.Tag = (object)1;
+                this.cbDriverSpeed.Tag = 1;
             if (!Operators.ConditionalCompareObjectEqual(this.cbDriverSpeed.Tag, 0, false))
                 return;
-            this.cbDriverSpeed.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbDriverSpeed.Image = My.Resources.Resources.item_inactive;
             this.cbDriverSpeed.Enabled = false;
             this.tbSDriver.Enabled = false;
-            this.cbDrivenSpeed.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDriverPulley.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDrivenPulley.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDrivenSpeed.Tag = (object)1;
-            this.cbDriverPulley.Tag = (object)1;
-            this.cbDrivenPulley.Tag = (object)1;
+            this.cbDrivenSpeed.Image = My.Resources.Resources.item_active;
+            this.cbDriverPulley.Image = My.Resources.Resources.item_active;
+            this.cbDrivenPulley.Image = My.Resources.Resources.item_active;
+            this.cbDrivenSpeed.Tag = 1;
+            this.cbDriverPulley.Tag = 1;
+            this.cbDrivenPulley.Tag = 1;
             this.cbDrivenSpeed.Enabled = true;
             this.cbDriverPulley.Enabled = true;
             this.cbDrivenPulley.Enabled = true;
@@ -87,20 +86,20 @@ namespace PTCalc
         private void cbDrivenSpeed_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbDrivenSpeed.Tag, 1, false))
-                this.cbDrivenSpeed.Tag = (object)0;
+                this.cbDrivenSpeed.Tag = 0;
             else
-                this.cbDrivenSpeed.Tag = (object)1;
+                this.cbDrivenSpeed.Tag = 1;
             if (!Operators.ConditionalCompareObjectEqual(this.cbDrivenSpeed.Tag, 0, false))
                 return;
-            this.cbDrivenSpeed.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbDrivenSpeed.Image = My.Resources.Resources.item_inactive;
             this.cbDrivenSpeed.Enabled = false;
             this.tbSDriven.Enabled = false;
-            this.cbDriverSpeed.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDriverPulley.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDrivenPulley.Image = (Image)My.Resources.Resources.item_active;
-            this.cbDriverSpeed.Tag = (object)1;
-            this.cbDriverPulley.Tag = (object)1;
-            this.cbDrivenPulley.Tag = (object)1;
+            this.cbDriverSpeed.Image = My.Resources.Resources.item_active;
+            this.cbDriverPulley.Image = My.Resources.Resources.item_active;
+            this.cbDrivenPulley.Image = My.Resources.Resources.item_active;
+            this.cbDriverSpeed.Tag = 1;
+            this.cbDriverPulley.Tag = 1;
+            this.cbDrivenPulley.Tag = 1;
             this.cbDriverSpeed.Enabled = true;
             this.cbDriverPulley.Enabled = true;
             this.cbDrivenPulley.Enabled = true;
@@ -112,16 +111,16 @@ namespace PTCalc
         private void cbCD_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbCD.Tag, 1, false))
-                this.cbCD.Tag = (object)0;
+                this.cbCD.Tag = 0;
             else
-                this.cbCD.Tag = (object)1;
+                this.cbCD.Tag = 1;
             if (!Operators.ConditionalCompareObjectEqual(this.cbCD.Tag, 0, false))
                 return;
-            this.cbCD.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbCD.Image = My.Resources.Resources.item_inactive;
             this.cbCD.Enabled = false;
             this.tbCD.Enabled = false;
-            this.cbLength.Image = (Image)My.Resources.Resources.item_active;
-            this.cbLength.Tag = (object)1;
+            this.cbLength.Image = My.Resources.Resources.item_active;
+            this.cbLength.Tag = 1;
             this.cbLength.Enabled = true;
             this.cmbLength.Enabled = true;
             this.cmbLengthIn.Enabled = false;
@@ -135,17 +134,17 @@ namespace PTCalc
         private void cbLength_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbLength.Tag, 1, false))
-                this.cbLength.Tag = (object)0;
+                this.cbLength.Tag = 0;
             else
-                this.cbLength.Tag = (object)1;
+                this.cbLength.Tag = 1;
             if (!Operators.ConditionalCompareObjectEqual(this.cbLength.Tag, 0, false))
                 return;
-            this.cbLength.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbLength.Image = My.Resources.Resources.item_inactive;
             this.cbLength.Enabled = false;
             this.cmbLength.Enabled = false;
             this.cmbLengthIn.Enabled = false;
-            this.cbCD.Image = (Image)My.Resources.Resources.item_active;
-            this.cbCD.Tag = (object)1;
+            this.cbCD.Image = My.Resources.Resources.item_active;
+            this.cbCD.Tag = 1;
             this.cbCD.Enabled = true;
             this.tbCD.Enabled = true;
             this.lblBL.ForeColor = Color.FromArgb(51, 51, 51);
@@ -209,16 +208,16 @@ namespace PTCalc
         private void cbMotorPower_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbMotorPower.Tag, 1, false))
-                this.cbMotorPower.Tag = (object)0;
+                this.cbMotorPower.Tag = 0;
             else
-                this.cbMotorPower.Tag = (object)1;
+                this.cbMotorPower.Tag = 1;
             if (!Operators.ConditionalCompareObjectEqual(this.cbMotorPower.Tag, 0, false))
                 return;
-            this.cbMotorPower.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbMotorPower.Image = My.Resources.Resources.item_inactive;
             this.cbMotorPower.Enabled = false;
             this.tbRP.Enabled = false;
-            this.cbMotorTorque.Image = (Image)My.Resources.Resources.item_active;
-            this.cbMotorTorque.Tag = (object)1;
+            this.cbMotorTorque.Image = My.Resources.Resources.item_active;
+            this.cbMotorTorque.Tag = 1;
             this.cbMotorTorque.Enabled = true;
             this.tbT.Enabled = true;
         }
@@ -226,16 +225,16 @@ namespace PTCalc
         private void cbMotorTorque_Click(object sender, EventArgs e)
         {
             if (Operators.ConditionalCompareObjectEqual(this.cbMotorTorque.Tag, 1, false))
-                this.cbMotorTorque.Tag = (object)0;
+                this.cbMotorTorque.Tag = 0;
             else
-                this.cbMotorTorque.Tag = (object)1;
+                this.cbMotorTorque.Tag = 1;
             if (!Operators.ConditionalCompareObjectEqual(this.cbMotorTorque.Tag, 0, false))
                 return;
-            this.cbMotorTorque.Image = (Image)My.Resources.Resources.item_inactive;
+            this.cbMotorTorque.Image = My.Resources.Resources.item_inactive;
             this.cbMotorTorque.Enabled = false;
             this.tbT.Enabled = false;
-            this.cbMotorPower.Image = (Image)My.Resources.Resources.item_active;
-            this.cbMotorPower.Tag = (object)1;
+            this.cbMotorPower.Image = My.Resources.Resources.item_active;
+            this.cbMotorPower.Tag = 1;
             this.cbMotorPower.Enabled = true;
             this.tbRP.Enabled = true;
         }
@@ -245,13 +244,13 @@ namespace PTCalc
             PictureBox pictureBox = (PictureBox)sender;
             if (Operators.ConditionalCompareObjectEqual(pictureBox.Tag, 1, false))
             {
-                pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
-                pictureBox.Tag = (object)0;
+                pictureBox.Image = My.Resources.Resources.item_inactive;
+                pictureBox.Tag = 0;
             }
             else
             {
-                pictureBox.Image = (Image)My.Resources.Resources.item_active;
-                pictureBox.Tag = (object)1;
+                pictureBox.Image = My.Resources.Resources.item_active;
+                pictureBox.Tag = 1;
             }
         }
 
@@ -262,24 +261,24 @@ namespace PTCalc
             {
                 if (Operators.ConditionalCompareObjectEqual(this.cbPB.Tag, 0, false))
                 {
-                    pictureBox.Image = (Image)My.Resources.Resources.item_active;
-                    pictureBox.Tag = (object)1;
+                    pictureBox.Image = My.Resources.Resources.item_active;
+                    pictureBox.Tag = 1;
                 }
                 else
                 {
-                    pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
-                    pictureBox.Tag = (object)0;
+                    pictureBox.Image = My.Resources.Resources.item_inactive;
+                    pictureBox.Tag = 0;
                 }
             }
             else if (Operators.ConditionalCompareObjectEqual(this.cbPB.Tag, 1, false))
             {
-                pictureBox.Image = (Image)My.Resources.Resources.item_active;
-                pictureBox.Tag = (object)1;
+                pictureBox.Image = My.Resources.Resources.item_active;
+                pictureBox.Tag = 1;
             }
             else
             {
-                pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
-                pictureBox.Tag = (object)0;
+                pictureBox.Image = My.Resources.Resources.item_inactive;
+                pictureBox.Tag = 0;
             }
         }
 
@@ -290,24 +289,24 @@ namespace PTCalc
             {
                 if (Operators.ConditionalCompareObjectEqual(this.cbTB.Tag, 0, false))
                 {
-                    pictureBox.Image = (Image)My.Resources.Resources.item_active;
-                    pictureBox.Tag = (object)1;
+                    pictureBox.Image = My.Resources.Resources.item_active;
+                    pictureBox.Tag = 1;
                 }
                 else
                 {
-                    pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
-                    pictureBox.Tag = (object)0;
+                    pictureBox.Image = My.Resources.Resources.item_inactive;
+                    pictureBox.Tag = 0;
                 }
             }
             else if (Operators.ConditionalCompareObjectEqual(this.cbTB.Tag, 1, false))
             {
-                pictureBox.Image = (Image)My.Resources.Resources.item_active;
-                pictureBox.Tag = (object)1;
+                pictureBox.Image = My.Resources.Resources.item_active;
+                pictureBox.Tag = 1;
             }
             else
             {
-                pictureBox.Image = (Image)My.Resources.Resources.item_inactive;
-                pictureBox.Tag = (object)0;
+                pictureBox.Image = My.Resources.Resources.item_inactive;
+                pictureBox.Tag = 0;
             }
         }
 
@@ -322,7 +321,7 @@ namespace PTCalc
                 double.Parse(Conversions.ToString(Convert.ToDouble(c.Text.Replace(" #", "").Replace(",", "."), this.numFormat)));
                 if (Convert.ToDouble(c.Text.Replace(" #", "").Replace(",", "."), this.numFormat) <= 0.0)
                 {
-                    this.errp.Tag = (object)0;
+                    this.errp.Tag = 0;
                     this.vMessages.RowFilter = "id=7";
                     this.errp.SetError(c, Conversions.ToString(this.vMessages[0]["txt"]));
                     return false;
@@ -362,7 +361,7 @@ namespace PTCalc
                 this.tbRP.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbT.Text.Replace(",", "."), this.numFormat) * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), this.numFormat) / 5252.0, 2));
             else
                 this.tbRP.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.tbT.Text.Replace(",", "."), this.numFormat) * 3.14159 * Convert.ToDouble(this.tbSDriver.Text.Replace(",", "."), this.numFormat) / 30000.0, 2));
-            this.errp.Tag = (object)1;
+            this.errp.Tag = 1;
             this.errp.SetError(this.tbRP, "");
         }
 
@@ -382,8 +381,8 @@ namespace PTCalc
                 return;
             if (this.isSynchBelt)
             {
-                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
-                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Interaction.IIf(My.MySettingsProperty.Settings.Inch, _unitConverter.ConvertMMToInch(this.synchpitch), this.synchpitch)), 3.14159));
+                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject(Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Interaction.IIf(My.MySettingsProperty.Settings.Inch, _unitConverter.ConvertMMToInch(this.synchpitch), this.synchpitch)), 3.14159));
                 if (Operators.CompareString(this.tbCD.Text, "", false) == 0)
                     this.tbCD.Text = Conversions.ToString(Math.Round(this.SynchDriver + this.SynchDriven, 2));
                 if (Operators.CompareString(this.tbCD.Text, "", false) != 0 && Conversions.ToDouble(this.tbCD.Text) <= this.SynchDriver / 2.0 + this.SynchDriven / 2.0)
@@ -394,13 +393,13 @@ namespace PTCalc
             else
             {
                 if (Operators.CompareString(this.tbCD.Text, "", false) == 0)
-                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(Interaction.IIf(My.MySettingsProperty.Settings.Inch, 3, 2))));
                 if (Operators.CompareString(this.tbCD.Text, "", false) != 0 && Convert.ToDouble(this.tbCD.Text.Replace(",", "."), this.numFormat) <= Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) / 2.0 + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat) / 2.0)
-                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(Interaction.IIf(My.MySettingsProperty.Settings.Inch, 3, 2))));
                 if (Operators.CompareString(this.tbCD.Text, "NaN", false) == 0)
-                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)3, (object)2)))));
+                    this.tbCD.Text = Conversions.ToString(Math.Round(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat) + Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Conversions.ToInteger(Interaction.IIf(My.MySettingsProperty.Settings.Inch, 3, 2))));
             }
-            this.errp.Tag = (object)0;
+            this.errp.Tag = 0;
             this.errp.SetError(this.tbCD, "");
         }
 
@@ -410,8 +409,8 @@ namespace PTCalc
                 return;
             if (this.isSynchBelt)
             {
-                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
-                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject((object)Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), RuntimeHelpers.GetObjectValue(Interaction.IIf(My.MySettingsProperty.Settings.Inch, (object)_unitConverter.ConvertMMToInch(this.synchpitch), (object)this.synchpitch))), (object)3.14159));
+                this.SynchDriver = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject(Convert.ToDouble(this.cmbDriver.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Interaction.IIf(My.MySettingsProperty.Settings.Inch, _unitConverter.ConvertMMToInch(this.synchpitch), this.synchpitch)), 3.14159));
+                this.SynchDriven = Conversions.ToDouble(Operators.DivideObject(Operators.MultiplyObject(Convert.ToDouble(this.cmbDriven.Text.Replace(" #", "").Replace(",", "."), this.numFormat), Interaction.IIf(My.MySettingsProperty.Settings.Inch, _unitConverter.ConvertMMToInch(this.synchpitch), this.synchpitch)), 3.14159));
                 if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), this.numFormat) <= 0.7 * (this.SynchDriver + this.SynchDriven))
                     this.SetRecomendedCenterDistance();
                 if (Convert.ToDouble(this.tbCD.Text.Replace(",", "."), this.numFormat) >= 2.0 * (this.SynchDriver + this.SynchDriven))

@@ -1,5 +1,4 @@
 using System;
-using System.Runtime.CompilerServices;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 
@@ -15,17 +14,17 @@ namespace PTCalc
             tbSDriveRM.Text = Conversions.ToString(vBatchCheck[0]["driverspeed"]);
             tbSDriveNM.Text = Conversions.ToString(vBatchCheck[0]["drivenspeed"]);
             tbSDriveNTol.Text = "10";
-            if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(vBatchCheck[0]["drivershaftdiameter"])))
+            if (!Information.IsDBNull(vBatchCheck[0]["drivershaftdiameter"]))
                 tbShaftDriveRM.Text = Conversions.ToString(vBatchCheck[0]["drivershaftdiameter"]);
-            if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(vBatchCheck[0]["drivenshaftdiameter"])))
+            if (!Information.IsDBNull(vBatchCheck[0]["drivenshaftdiameter"]))
                 tbShaftDriveNM.Text = Conversions.ToString(vBatchCheck[0]["drivenshaftdiameter"]);
             tbCDM.Text = Conversions.ToString(vBatchCheck[0]["centerdistance"]);
             tbCDTolPlus.Text = "5";
             tbCDTolMinus.Text = "5";
-            if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(vBatchCheck[0]["servicefactor"])))
+            if (!Information.IsDBNull(vBatchCheck[0]["servicefactor"]))
             {
                 beltType = vBatchCheck[0]["belttype"];
-                if (Conversions.ToBoolean(Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 30, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 31, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 32, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 33, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 34, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 35, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 36, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 37, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 38, false)) ? (object)true : (object)false))
+                if (Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 30, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 31, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 32, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 33, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 34, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 35, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 36, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 37, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltType, 38, false)))
                 {
                     tbSFS.Text = Conversions.ToString(vBatchCheck[0]["servicefactor"]);
                     tbSFV.Text = "";
@@ -36,9 +35,9 @@ namespace PTCalc
                     tbSFS.Text = "";
                 }
             }
-            if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(vBatchCheck[0]["drivershaftdiameter"])))
+            if (!Information.IsDBNull(vBatchCheck[0]["drivershaftdiameter"]))
                 tbShaftDriveRM.Text = Conversions.ToString(vBatchCheck[0]["drivershaftdiameter"]);
-            if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(vBatchCheck[0]["drivenshaftdiameter"])))
+            if (!Information.IsDBNull(vBatchCheck[0]["drivenshaftdiameter"]))
                 tbShaftDriveNM.Text = Conversions.ToString(vBatchCheck[0]["drivenshaftdiameter"]);
 
             if (My.MySettingsProperty.Settings.Inch)
@@ -54,7 +53,7 @@ namespace PTCalc
             try
             {
                 double.Parse(Conversions.ToString(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null)));
-                this.tbTM.Text = Conversions.ToString(Math.Round(Convert.ToDouble(RuntimeHelpers.GetObjectValue(NewLateBinding.LateGet(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null), null, "Replace", new object[2] { ",", "." }, null, null, null)), this.numFormat) * (My.MySettingsProperty.Settings.Inch ? 16500d : 30000d) / (3.14159 * Convert.ToDouble(this.tbSDriveRM.Text.Replace(",", "."), this.numFormat)), 2));
+                this.tbTM.Text = Conversions.ToString(Math.Round(Convert.ToDouble(NewLateBinding.LateGet(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null), null, "Replace", new object[2] { ",", "." }, null, null, null), this.numFormat) * (My.MySettingsProperty.Settings.Inch ? 16500d : 30000d) / (3.14159 * Convert.ToDouble(this.tbSDriveRM.Text.Replace(",", "."), this.numFormat)), 2));
             }
             catch (Exception ex)
             {
@@ -76,7 +75,7 @@ namespace PTCalc
             try
             {
                 double.Parse(Conversions.ToString(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null)));
-                this.tbRPM.Text = Conversions.ToString(Math.Round(Convert.ToDouble(RuntimeHelpers.GetObjectValue(NewLateBinding.LateGet(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null), null, "Replace", new object[2] { ",", "." }, null, null, null)), this.numFormat) * 3.14159 * Convert.ToDouble(this.tbSDriveRM.Text.Replace(",", "."), this.numFormat) / (My.MySettingsProperty.Settings.Inch ? 16500d : 30000d), 2));
+                this.tbRPM.Text = Conversions.ToString(Math.Round(Convert.ToDouble(NewLateBinding.LateGet(NewLateBinding.LateGet(sender, null, "Text", new object[0], null, null, null), null, "Replace", new object[2] { ",", "." }, null, null, null), this.numFormat) * 3.14159 * Convert.ToDouble(this.tbSDriveRM.Text.Replace(",", "."), this.numFormat) / (My.MySettingsProperty.Settings.Inch ? 16500d : 30000d), 2));
             }
             catch (Exception ex)
             {
@@ -89,8 +88,8 @@ namespace PTCalc
         {
             if (Operators.ConditionalCompareObjectEqual(this.errp.Tag, 0, false))
                 return;
-            this.errp.Tag = (object)1;
-            global::System.Windows.Forms.Control control = (global::System.Windows.Forms.Control)null;
+            this.errp.Tag = 1;
+            global::System.Windows.Forms.Control control = null;
             bool flag = true;
             int index1 = 0;
             int num = this.MandatoryFlds.Length - 1;
@@ -104,7 +103,7 @@ namespace PTCalc
             }
             if (flag)
                 return;
-            this.errp.Tag = (object)0;
+            this.errp.Tag = 0;
         }
 
         private bool MandatoryFields(global::System.Windows.Forms.TextBox tb)
@@ -113,32 +112,32 @@ namespace PTCalc
             this.vMessages.RowFilter = "id=7";
             string errorText = Conversions.ToString(this.vMessages[0]["txt"]);
             this.vMessages.RowFilter = "";
-            this.errp.Tag = (object)1;
+            this.errp.Tag = 1;
             if (Operators.CompareString(tb.Text, "", false) == 0)
             {
-                this.errp.SetError((global::System.Windows.Forms.Control)tb, errorText);
-                this.errp.Tag = (object)0;
+                this.errp.SetError(tb, errorText);
+                this.errp.Tag = 0;
                 return false;
             }
             try
             {
                 if (Convert.ToDouble(tb.Text.Replace(",", "."), this.numFormat) <= 0.0)
                 {
-                    this.errp.SetError((global::System.Windows.Forms.Control)tb, errorText);
-                    this.errp.Tag = (object)0;
+                    this.errp.SetError(tb, errorText);
+                    this.errp.Tag = 0;
                     flag = false;
                 }
                 else
                 {
-                    this.errp.SetError((global::System.Windows.Forms.Control)tb, "");
+                    this.errp.SetError(tb, "");
                     flag = true;
                 }
             }
             catch (Exception ex1)
             {
                 ProjectData.SetProjectError(ex1);
-                this.errp.Tag = (object)0;
-                this.errp.SetError((global::System.Windows.Forms.Control)tb, errorText);
+                this.errp.Tag = 0;
+                this.errp.SetError(tb, errorText);
                 flag = false;
                 ProjectData.ClearProjectError();
             }
@@ -156,7 +155,7 @@ namespace PTCalc
             if (this.dr.HasRows)
             {
                 this.dr.Read();
-                if (Information.IsDBNull(RuntimeHelpers.GetObjectValue(this.dr["diagram"])))
+                if (Information.IsDBNull(this.dr["diagram"]))
                 {
                     global::System.Windows.Forms.MessageBox.Show("There is no diagram in the database for this type of belt!", this.Text, global::System.Windows.Forms.MessageBoxButtons.OK, global::System.Windows.Forms.MessageBoxIcon.Asterisk);
                     this.conn.Close();
@@ -166,8 +165,8 @@ namespace PTCalc
             }
             this.dr.Close();
             this.conn.Close();
-            double[] numArray1 = (double[])Array.CreateInstance(typeof(double), 12);
-            double[] numArray2 = (double[])Array.CreateInstance(typeof(double), 12);
+            double[] numArray1 = new double[12];
+            double[] numArray2 = new double[12];
             string[] array = Strings.Split(s, ";", -1, CompareMethod.Binary);
             int index1 = 0;
             int index2 = 0;
@@ -286,12 +285,12 @@ namespace PTCalc
             int num1 = numArray1.Length - 1;
             int index2;
             for (index2 = index1; index2 <= num1; ++index2)
-                this.WidthsClassical.Add((object)numArray1[index2]);
+                this.WidthsClassical.Add(numArray1[index2]);
             int index3 = 0;
             int num2 = numArray2.Length - 1;
             int index4;
             for (index4 = index3; index4 <= num2; ++index4)
-                this.WidthsMetric.Add((object)numArray2[index4]);
+                this.WidthsMetric.Add(numArray2[index4]);
         }
 
         private void btnSolveMulti_Click(object sender, System.EventArgs e)
@@ -306,7 +305,7 @@ namespace PTCalc
             int num1 = this.arrBelts.Count - 1;
             int index2;
             for (index2 = index1; index2 <= num1; ++index2)
-                this.arrBeltsOld.Add(RuntimeHelpers.GetObjectValue(this.arrBelts[index2]));
+                this.arrBeltsOld.Add(this.arrBelts[index2]);
             this.StartSolve();
             this.tResults = this.GetPriceIndex(this.tResults);
             if (this.tResults.Rows.Count > 0)
@@ -323,7 +322,7 @@ namespace PTCalc
                 string str = Conversions.ToString(this.vMessages[0]["txt"]);
                 this.lblDetailWarnings.Text = this.str + " " + Conversions.ToString(this.tResults.Rows.Count) + "; " + str + " " + this.lblDetailWarnings.Text;
             }
-            if (!Information.IsNothing((object)this.vResults))
+            if (!Information.IsNothing(this.vResults))
                 this.vResults.RowFilter = "";
             this.vResults = this.tResults.DefaultView;
             this.vResults.Sort = "Price asc";
@@ -334,29 +333,29 @@ namespace PTCalc
             int num2 = this.tResults.Rows.Count - 1;
             int index4;
             for (index4 = index3; index4 <= num2; ++index4)
-                this.tResults.Rows[index4]["sortno"] = (object)checked(index4 + 1);
+                this.tResults.Rows[index4]["sortno"] = checked(index4 + 1);
             this.vMessages.RowFilter = "id=112";
-            this.str = Strings.Len(RuntimeHelpers.GetObjectValue(this.vMessages[0]["txt"])) <= 10 ? Conversions.ToString(this.vMessages[0]["txt"]) : Strings.Left(Conversions.ToString(this.vMessages[0]["txt"]), 9) + ".";
+            this.str = Strings.Len(this.vMessages[0]["txt"]) <= 10 ? Conversions.ToString(this.vMessages[0]["txt"]) : Strings.Left(Conversions.ToString(this.vMessages[0]["txt"]), 9) + ".";
             int index5 = 0;
             int num3 = this.tResults.Rows.Count - 1;
             int index6;
             for (index6 = index5; index6 <= num3; ++index6)
             {
-                if (Information.IsDBNull(RuntimeHelpers.GetObjectValue(this.tResults.Rows[index6]["PriceIndex"])))
+                if (Information.IsDBNull(this.tResults.Rows[index6]["PriceIndex"]))
                 {
-                    this.tResults.Rows[index6]["sortno"] = (object)1000000;
-                    this.tResults.Rows[index6]["PriceIndex"] = (object)this.str;
+                    this.tResults.Rows[index6]["sortno"] = 1000000;
+                    this.tResults.Rows[index6]["PriceIndex"] = this.str;
                 }
-                else if (Operators.ConditionalCompareObjectEqual(this.tResults.Rows[index6]["PriceIndex"], (object)Conversions.ToString(1000000), false))
+                else if (Operators.ConditionalCompareObjectEqual(this.tResults.Rows[index6]["PriceIndex"], Conversions.ToString(1000000), false))
                 {
-                    this.tResults.Rows[index6]["sortno"] = (object)1000000;
-                    this.tResults.Rows[index6]["PriceIndex"] = (object)this.str;
+                    this.tResults.Rows[index6]["sortno"] = 1000000;
+                    this.tResults.Rows[index6]["PriceIndex"] = this.str;
                 }
                 else
                 {
                     try
                     {
-                        this.tResults.Rows[index6]["PriceIndex"] = (object)Strings.Format((object)Conversions.ToDouble(this.tResults.Rows[index6]["PriceIndex"]), "##0.000");
+                        this.tResults.Rows[index6]["PriceIndex"] = Strings.Format(Conversions.ToDouble(this.tResults.Rows[index6]["PriceIndex"]), "##0.000");
                     }
                     catch (Exception ex)
                     {
@@ -379,23 +378,23 @@ namespace PTCalc
                 for (index8 = index7; index8 <= num4; ++index8)
                 {
                     object beltId = dataTable.Rows[index8]["beltid"];
-                    if (Conversions.ToBoolean(Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 30, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 31, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 32, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 33, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 34, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 35, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 36, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 37, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 38, false)) ? (object)true : (object)false))
+                    if (Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 30, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 31, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 32, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 33, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 34, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 35, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 36, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 37, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 38, false)))
                     {
-                        dataTable.Rows[index8]["NoBelts"] = (object)Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["NoBelts"])), 3);
+                        dataTable.Rows[index8]["NoBelts"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["NoBelts"])), 3);
                     }
                     else
                     {
-                        dataTable.Rows[index8]["DriveR"] = (object)Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveR"])), 3);
-                        dataTable.Rows[index8]["DriveN"] = (object)Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveN"])), 3);
+                        dataTable.Rows[index8]["DriveR"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveR"])), 3);
+                        dataTable.Rows[index8]["DriveN"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveN"])), 3);
                     }
-                    dataTable.Rows[index8]["CD"] = (object)Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["CD"])), 3);
-                    dataTable.Rows[index8]["BeltSpeed"] = (object)Math.Round(_unitConverter.ConvertMdivideSToFootdevideMin(Conversions.ToDouble(dataTable.Rows[index8]["BeltSpeed"])), 3);
+                    dataTable.Rows[index8]["CD"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["CD"])), 3);
+                    dataTable.Rows[index8]["BeltSpeed"] = Math.Round(_unitConverter.ConvertMdivideSToFootdevideMin(Conversions.ToDouble(dataTable.Rows[index8]["BeltSpeed"])), 3);
                 }
             }
             var dataView = dataTable.DefaultView;
             dataView.Sort = "sortno";
             this.vResults.Sort = "sortno";
-            this.dgvResults2.DataSource = (object)dataView;
+            this.dgvResults2.DataSource = dataView;
             this.dgvResults2.Columns[0].Visible = false;
             this.dgvResults2.Columns[1].Visible = false;
             this.dgvResults2.Columns[9].Visible = false;
@@ -418,7 +417,7 @@ namespace PTCalc
             int index2;
             for (index2 = index1; index2 <= num1; ++index2)
             {
-                if (Operators.ConditionalCompareObjectGreater(tableData[index2]["Price"], (object)0, false))
+                if (Operators.ConditionalCompareObjectGreater(tableData[index2]["Price"], 0, false))
                 {
                     lowestPrice = Conversions.ToDouble(tableData[index2]["Price"]);
                     break;
@@ -430,17 +429,17 @@ namespace PTCalc
             for (index4 = index3; index4 <= num2; ++index4)
             {
                 object obj = tbl.Rows[index4]["Price"];
-                if (Operators.ConditionalCompareObjectEqual(obj, (object)0, false))
+                if (Operators.ConditionalCompareObjectEqual(obj, 0, false))
                 {
-                    tbl.Rows[index4]["PriceIndex"] = (object)1000000;
+                    tbl.Rows[index4]["PriceIndex"] = 1000000;
                 }
                 else
                 {
-                    tbl.Rows[index4]["PriceIndex"] = RuntimeHelpers.GetObjectValue(NewLateBinding.LateGet((object)null, typeof(Math), "Round", new object[2]
+                    tbl.Rows[index4]["PriceIndex"] = NewLateBinding.LateGet(null, typeof(Math), "Round", new object[2]
                     {
-            Operators.MultiplyObject(Operators.DivideObject(tbl.Rows[index4]["Price"], (object) lowestPrice), (object) 100),
-            (object) 3
-                    }, null, null, null));
+            Operators.MultiplyObject(Operators.DivideObject(tbl.Rows[index4]["Price"], lowestPrice), 100),
+            3
+                    }, null, null, null);
                 }
             }
             return tbl;
@@ -665,7 +664,7 @@ namespace PTCalc
             int num = strArray.Length - 1;
             int index2;
             for (index2 = index1; index2 <= num; ++index2)
-                arrayList.Add((object)Convert.ToDouble(strArray[index2].Replace(",", "."), this.numFormat));
+                arrayList.Add(Convert.ToDouble(strArray[index2].Replace(",", "."), this.numFormat));
             return arrayList;
         }
 
@@ -677,7 +676,7 @@ namespace PTCalc
             int num = strArray.Length - 1;
             int index2;
             for (index2 = index1; index2 <= num; ++index2)
-                arrayList.Add((object)strArray[index2]);
+                arrayList.Add(strArray[index2]);
             return arrayList;
         }
     }
