@@ -91,12 +91,9 @@ namespace PTCalc
             this.errp.Tag = 1;
             global::System.Windows.Forms.Control control = null;
             bool flag = true;
-            int index1 = 0;
-            int num = this.MandatoryFlds.Length - 1;
-            int index2;
-            for (index2 = index1; index2 <= num; ++index2)
+            for (int i = 0; i <= this.MandatoryFlds.Length - 1; ++i)
             {
-                control = this.TableLayoutPanelInput.Controls.Find(this.MandatoryFlds[index2], true)[0];
+                control = this.TableLayoutPanelInput.Controls.Find(this.MandatoryFlds[i], true)[0];
                 this.MandatoryFields((global::System.Windows.Forms.TextBox)control);
                 if (Operators.CompareString(this.errp.GetError(control), "", false) != 0)
                     flag = false;
@@ -165,60 +162,52 @@ namespace PTCalc
             }
             this.dr.Close();
             this.conn.Close();
-            double[] numArray1 = new double[12];
-            double[] numArray2 = new double[12];
-            string[] array = Strings.Split(s, ";", -1, CompareMethod.Binary);
-            int index1 = 0;
-            int index2 = 0;
+            double[] powers = new double[12];
+            double[] speeds = new double[12];
+            string[] diagramValues = Strings.Split(s, ";", -1, CompareMethod.Binary);
+            int pointsRead = 0;
+            int point = 0;
             do
             {
-                numArray1[index2] = Convert.ToDouble(array[index2 + 1 + index1 - 1].Replace(",", "."), this.numFormat);
-                numArray2[index2] = Convert.ToDouble(array[index2 + 1 + index1 + 1 - 1].Replace(",", "."), this.numFormat);
-                ++index1;
-                ++index2;
+                powers[point] = Convert.ToDouble(diagramValues[point + 1 + pointsRead - 1].Replace(",", "."), this.numFormat);
+                speeds[point] = Convert.ToDouble(diagramValues[point + 1 + pointsRead + 1 - 1].Replace(",", "."), this.numFormat);
+                ++pointsRead;
+                ++point;
             }
-            while (index2 <= 11);
-            int num2 = 0;
-            int index3 = 0;
+            while (point <= 11);
+            int edgeCount = 0;
+            int corner = 0;
             do
             {
-                if (index3 < 11)
+                if (corner < 11)
                 {
-                    if (!(numArray1[index3 + 1] == numArray1[index3] & numArray2[index3 + 1] == numArray2[index3]))
-                        ++num2;
+                    if (!(powers[corner + 1] == powers[corner] & speeds[corner + 1] == speeds[corner]))
+                        ++edgeCount;
                 }
-                ++index3;
+                ++corner;
             }
-            while (index3 <= 11);
-            bool flag1 = false;
-            int index4 = 0;
-            int num3 = num2 - 1;
-            int index5;
-            for (index5 = 0; index5 <= num3; ++index5)
+            while (corner <= 11);
+            bool inside = false;
+            int next = 0;
+            for (int i = 0; i <= edgeCount - 1; ++i)
             {
-                ++index4;
-                if (index4 == index1 - 1)
-                    index4 = 0;
-                if (numArray2[index5] < this.Smax & numArray2[index4] >= this.Smax | numArray2[index4] < this.Smax & numArray2[index5] >= this.Smax && numArray1[index5] + (this.Smax - numArray2[index5]) / (numArray2[index4] - numArray2[index5]) * (numArray1[index4] - numArray1[index5]) < pd)
-                    flag1 = !flag1;
+                ++next;
+                if (next == pointsRead - 1)
+                    next = 0;
+                if (speeds[i] < this.Smax & speeds[next] >= this.Smax | speeds[next] < this.Smax & speeds[i] >= this.Smax && powers[i] + (this.Smax - speeds[i]) / (speeds[next] - speeds[i]) * (powers[next] - powers[i]) < pd)
+                    inside = !inside;
             }
-            return flag1;
+            return inside;
         }
 
         private void MakeInputTable()
         {
             this.tblInput = new System.Data.DataTable();
-            int index1 = 0;
-            int num1 = this.Input.Length - 1;
-            int index2;
-            for (index2 = index1; index2 <= num1; ++index2)
-                this.tblInput.Columns.Add(this.Input[index2]);
+            for (int i = 0; i <= this.Input.Length - 1; ++i)
+                this.tblInput.Columns.Add(this.Input[i]);
             this.tblInputOld = new System.Data.DataTable();
-            int index3 = 0;
-            int num2 = this.Input.Length - 1;
-            int index4;
-            for (index4 = index3; index4 <= num2; ++index4)
-                this.tblInputOld.Columns.Add(this.Input[index4]);
+            for (int i = 0; i <= this.Input.Length - 1; ++i)
+                this.tblInputOld.Columns.Add(this.Input[i]);
         }
 
         private void MakeResultsTable()
@@ -251,7 +240,7 @@ namespace PTCalc
         {
             this.WidthsClassical = new global::System.Collections.ArrayList();
             this.WidthsMetric = new global::System.Collections.ArrayList();
-            double[] numArray1 = new double[10]
+            double[] classicalWidths = new double[10]
             {
         6.35,
         9.525,
@@ -264,7 +253,7 @@ namespace PTCalc
         101.6,
         127.0
             };
-            double[] numArray2 = new double[14]
+            double[] metricWidths = new double[14]
             {
         9.0,
         15.0,
@@ -281,16 +270,10 @@ namespace PTCalc
         290.0,
         340.0
             };
-            int index1 = 0;
-            int num1 = numArray1.Length - 1;
-            int index2;
-            for (index2 = index1; index2 <= num1; ++index2)
-                this.WidthsClassical.Add(numArray1[index2]);
-            int index3 = 0;
-            int num2 = numArray2.Length - 1;
-            int index4;
-            for (index4 = index3; index4 <= num2; ++index4)
-                this.WidthsMetric.Add(numArray2[index4]);
+            for (int i = 0; i <= classicalWidths.Length - 1; ++i)
+                this.WidthsClassical.Add(classicalWidths[i]);
+            for (int i = 0; i <= metricWidths.Length - 1; ++i)
+                this.WidthsMetric.Add(metricWidths[i]);
         }
 
         private void btnSolveMulti_Click(object sender, System.EventArgs e)
@@ -301,11 +284,8 @@ namespace PTCalc
             this.lblDetailWarnings.Text = "";
             this.lblInputChanged.Text = "";
             this.arrBeltsOld = new global::System.Collections.ArrayList();
-            int index1 = 0;
-            int num1 = this.arrBelts.Count - 1;
-            int index2;
-            for (index2 = index1; index2 <= num1; ++index2)
-                this.arrBeltsOld.Add(this.arrBelts[index2]);
+            for (int i = 0; i <= this.arrBelts.Count - 1; ++i)
+                this.arrBeltsOld.Add(this.arrBelts[i]);
             this.StartSolve();
             this.tResults = this.GetPriceIndex(this.tResults);
             if (this.tResults.Rows.Count > 0)
@@ -329,33 +309,27 @@ namespace PTCalc
             this.tResults = this.vResults.ToTable();
             if (!this.tResults.Columns.Contains("sortno"))
                 this.tResults.Columns.Add("sortno", typeof(int));
-            int index3 = 0;
-            int num2 = this.tResults.Rows.Count - 1;
-            int index4;
-            for (index4 = index3; index4 <= num2; ++index4)
-                this.tResults.Rows[index4]["sortno"] = checked(index4 + 1);
+            for (int i = 0; i <= this.tResults.Rows.Count - 1; ++i)
+                this.tResults.Rows[i]["sortno"] = checked(i + 1);
             this.vMessages.RowFilter = "id=112";
             this.str = Strings.Len(this.vMessages[0]["txt"]) <= 10 ? Conversions.ToString(this.vMessages[0]["txt"]) : Strings.Left(Conversions.ToString(this.vMessages[0]["txt"]), 9) + ".";
-            int index5 = 0;
-            int num3 = this.tResults.Rows.Count - 1;
-            int index6;
-            for (index6 = index5; index6 <= num3; ++index6)
+            for (int i = 0; i <= this.tResults.Rows.Count - 1; ++i)
             {
-                if (Information.IsDBNull(this.tResults.Rows[index6]["PriceIndex"]))
+                if (Information.IsDBNull(this.tResults.Rows[i]["PriceIndex"]))
                 {
-                    this.tResults.Rows[index6]["sortno"] = 1000000;
-                    this.tResults.Rows[index6]["PriceIndex"] = this.str;
+                    this.tResults.Rows[i]["sortno"] = 1000000;
+                    this.tResults.Rows[i]["PriceIndex"] = this.str;
                 }
-                else if (Operators.ConditionalCompareObjectEqual(this.tResults.Rows[index6]["PriceIndex"], Conversions.ToString(1000000), false))
+                else if (Operators.ConditionalCompareObjectEqual(this.tResults.Rows[i]["PriceIndex"], Conversions.ToString(1000000), false))
                 {
-                    this.tResults.Rows[index6]["sortno"] = 1000000;
-                    this.tResults.Rows[index6]["PriceIndex"] = this.str;
+                    this.tResults.Rows[i]["sortno"] = 1000000;
+                    this.tResults.Rows[i]["PriceIndex"] = this.str;
                 }
                 else
                 {
                     try
                     {
-                        this.tResults.Rows[index6]["PriceIndex"] = Strings.Format(Conversions.ToDouble(this.tResults.Rows[index6]["PriceIndex"]), "##0.000");
+                        this.tResults.Rows[i]["PriceIndex"] = Strings.Format(Conversions.ToDouble(this.tResults.Rows[i]["PriceIndex"]), "##0.000");
                     }
                     catch (Exception ex)
                     {
@@ -372,23 +346,20 @@ namespace PTCalc
                 cellStyle.Format = "N3";
                 cellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter;
                 this.dgvResults2.Columns["CD"].DefaultCellStyle = cellStyle;
-                int index7 = 0;
-                int num4 = dataTable.Rows.Count - 1;
-                int index8;
-                for (index8 = index7; index8 <= num4; ++index8)
+                for (int i = 0; i <= dataTable.Rows.Count - 1; ++i)
                 {
-                    object beltId = dataTable.Rows[index8]["beltid"];
+                    object beltId = dataTable.Rows[i]["beltid"];
                     if (Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 30, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 31, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 32, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 33, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 34, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 35, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 36, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 37, false)) || Conversions.ToBoolean(Operators.CompareObjectEqual(beltId, 38, false)))
                     {
-                        dataTable.Rows[index8]["NoBelts"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["NoBelts"])), 3);
+                        dataTable.Rows[i]["NoBelts"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[i]["NoBelts"])), 3);
                     }
                     else
                     {
-                        dataTable.Rows[index8]["DriveR"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveR"])), 3);
-                        dataTable.Rows[index8]["DriveN"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["DriveN"])), 3);
+                        dataTable.Rows[i]["DriveR"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[i]["DriveR"])), 3);
+                        dataTable.Rows[i]["DriveN"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[i]["DriveN"])), 3);
                     }
-                    dataTable.Rows[index8]["CD"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[index8]["CD"])), 3);
-                    dataTable.Rows[index8]["BeltSpeed"] = Math.Round(_unitConverter.ConvertMdivideSToFootdevideMin(Conversions.ToDouble(dataTable.Rows[index8]["BeltSpeed"])), 3);
+                    dataTable.Rows[i]["CD"] = Math.Round(_unitConverter.ConvertMMToInch(Conversions.ToDouble(dataTable.Rows[i]["CD"])), 3);
+                    dataTable.Rows[i]["BeltSpeed"] = Math.Round(_unitConverter.ConvertMdivideSToFootdevideMin(Conversions.ToDouble(dataTable.Rows[i]["BeltSpeed"])), 3);
                 }
             }
             var dataView = dataTable.DefaultView;
@@ -412,32 +383,26 @@ namespace PTCalc
                 return tbl;
             tableData.Sort = "price asc";
             double lowestPrice = 0.0;
-            int index1 = 0;
-            int num1 = tableData.Count - 1;
-            int index2;
-            for (index2 = index1; index2 <= num1; ++index2)
+            for (int i = 0; i <= tableData.Count - 1; ++i)
             {
-                if (Operators.ConditionalCompareObjectGreater(tableData[index2]["Price"], 0, false))
+                if (Operators.ConditionalCompareObjectGreater(tableData[i]["Price"], 0, false))
                 {
-                    lowestPrice = Conversions.ToDouble(tableData[index2]["Price"]);
+                    lowestPrice = Conversions.ToDouble(tableData[i]["Price"]);
                     break;
                 }
             }
-            int index3 = 0;
-            int num2 = tbl.Rows.Count - 1;
-            int index4;
-            for (index4 = index3; index4 <= num2; ++index4)
+            for (int i = 0; i <= tbl.Rows.Count - 1; ++i)
             {
-                object obj = tbl.Rows[index4]["Price"];
+                object obj = tbl.Rows[i]["Price"];
                 if (Operators.ConditionalCompareObjectEqual(obj, 0, false))
                 {
-                    tbl.Rows[index4]["PriceIndex"] = 1000000;
+                    tbl.Rows[i]["PriceIndex"] = 1000000;
                 }
                 else
                 {
-                    tbl.Rows[index4]["PriceIndex"] = NewLateBinding.LateGet(null, typeof(Math), "Round", new object[2]
+                    tbl.Rows[i]["PriceIndex"] = NewLateBinding.LateGet(null, typeof(Math), "Round", new object[2]
                     {
-            Operators.MultiplyObject(Operators.DivideObject(tbl.Rows[index4]["Price"], lowestPrice), 100),
+            Operators.MultiplyObject(Operators.DivideObject(tbl.Rows[i]["Price"], lowestPrice), 100),
             3
                     }, null, null, null);
                 }
@@ -660,11 +625,8 @@ namespace PTCalc
         {
             global::System.Collections.ArrayList arrayList = new global::System.Collections.ArrayList();
             string[] strArray = Strings.Split(ng, ",", -1, CompareMethod.Binary);
-            int index1 = 0;
-            int num = strArray.Length - 1;
-            int index2;
-            for (index2 = index1; index2 <= num; ++index2)
-                arrayList.Add(Convert.ToDouble(strArray[index2].Replace(",", "."), this.numFormat));
+            for (int i = 0; i <= strArray.Length - 1; ++i)
+                arrayList.Add(Convert.ToDouble(strArray[i].Replace(",", "."), this.numFormat));
             return arrayList;
         }
 
@@ -672,11 +634,8 @@ namespace PTCalc
         {
             global::System.Collections.ArrayList arrayList = new global::System.Collections.ArrayList();
             string[] strArray = Strings.Split(tl, ",", -1, CompareMethod.Binary);
-            int index1 = 0;
-            int num = strArray.Length - 1;
-            int index2;
-            for (index2 = index1; index2 <= num; ++index2)
-                arrayList.Add(strArray[index2]);
+            for (int i = 0; i <= strArray.Length - 1; ++i)
+                arrayList.Add(strArray[i]);
             return arrayList;
         }
     }
