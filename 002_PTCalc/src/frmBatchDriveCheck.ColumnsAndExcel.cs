@@ -28,8 +28,7 @@ namespace PTCalc
             }
 
             j = 0;
-            var loopTo = VDet2.Count - 1 - 1;
-            for (int i = 0, loopTo1 = loopTo; i <= loopTo1; i++)
+            for (int i = 0; i <= VDet2.Count - 1 - 1; i++)
             {
                 if (Information.IsDBNull(VDet2[i]["img"]))
                 {
@@ -144,19 +143,15 @@ namespace PTCalc
                     }
             }
 
-            var loopTo = nx;
-            for (j = 1; j <= loopTo; j++)
+            for (j = 1; j <= nx; j++)
                 y[j - 1] = Conversions.ToSingle(vBeltLengthCorrection[0]["c" + Conversions.ToString(j)]);
-            var loopTo1 = checked(ny - 1);
-            for (j = 1; j <= loopTo1; j++)
+            for (j = 1; j <= ny - 1; j++)
             {
-                var loopTo2 = nx;
-                for (i = 1; i <= loopTo2; i++)
+                for (i = 1; i <= nx; i++)
                     x[j, i - 1] = Conversions.ToSingle(vBeltLengthCorrection[j]["c" + Conversions.ToString(i)]);
             }
 
-            var loopTo3 = checked(nx - 1);
-            for (i = 0; i <= loopTo3; i++)
+            for (i = 0; i <= nx - 1; i++)
                 pz[i] = x[Yptr, i];
             if (Operators.CompareString(Strings.Mid(AproxType, 1, 2), "LI", false) == 0)
             {
@@ -196,27 +191,23 @@ namespace PTCalc
             dr = comm.ExecuteReader();
             if (dr.Read())
             {
-                var loopTo = nx;
-                for (j = 1; j <= loopTo; j++)
+                for (j = 1; j <= nx; j++)
                     y[j - 1] = Conversions.ToSingle(dr["c" + Conversions.ToString(j)]);
             }
 
             dr.Close();
             dr = comm.ExecuteReader();
             dr.Read();
-            var loopTo1 = ny;
-            for (j = 2; j <= loopTo1; j++)
+            for (j = 2; j <= ny; j++)
             {
                 if (dr.Read())
                 {
-                    var loopTo2 = nx;
-                    for (i = 1; i <= loopTo2; i++)
+                    for (i = 1; i <= nx; i++)
                         x[j, i - 1] = Conversions.ToSingle(dr["c" + Conversions.ToString(i)]);
                 }
             }
 
-            var loopTo3 = checked(nx - 1);
-            for (i = 0; i <= loopTo3; i++)
+            for (i = 0; i <= nx - 1; i++)
                 pz[i] = x[Yptr, i];
             if (Operators.CompareString(Strings.Mid(AproxType, 1, 2), "LI", false) == 0)
             {
@@ -255,11 +246,9 @@ namespace PTCalc
         private void SetColumnsVisibility(System.Collections.ArrayList arr)
         {
             int j, i;
-            var loopTo = checked(dgvListOfDrives.ColumnCount - 1);
-            for (j = 3; j <= loopTo; j++)
+            for (j = 3; j <= dgvListOfDrives.ColumnCount - 1; j++)
                 dgvListOfDrives.Columns[j].Visible = false;
-            var loopTo1 = checked(arr.Count - 1);
-            for (i = 0; i <= loopTo1; i++)
+            for (i = 0; i <= arr.Count - 1; i++)
                 dgvListOfDrives.Columns[arr[i].ToString().Replace("cb_", "")].Visible = true;
             dgvListOfDrives.Columns["del"].Visible = true;
         }
@@ -282,8 +271,7 @@ namespace PTCalc
         private void SetColumnsVisibilitySingle(System.Collections.ArrayList arr)
         {
             int j, i;
-            var loopTo = checked(dgvResults.ColumnCount - 1);
-            for (j = 3; j <= loopTo; j++)
+            for (j = 3; j <= dgvResults.ColumnCount - 1; j++)
             {
                 if (Operators.CompareString(dgvResults.Columns[j].Name, "WarningTxt", false) != 0)
                 {
@@ -291,8 +279,7 @@ namespace PTCalc
                 }
             }
 
-            var loopTo1 = checked(arr.Count - 1);
-            for (i = 0; i <= loopTo1; i++)
+            for (i = 0; i <= arr.Count - 1; i++)
                 dgvResults.Columns[arr[i].ToString().Replace("cb_", "")].Visible = true;
             dgvResults.Columns["WarningTxt"].Visible = true;
         }
@@ -347,8 +334,7 @@ namespace PTCalc
             // Columns
             colcount = 1;
             CarlosAg.ExcelXmlWriter.WorksheetRow headerRow = sheet.Table.Rows.Add();
-            var loopTo = checked(grid.ColumnCount - 1);
-            for (i = 0; i <= loopTo; i++)
+            for (i = 0; i <= grid.ColumnCount - 1; i++)
             {
                 if (grid.Columns[i].Visible)
                 {
@@ -358,12 +344,10 @@ namespace PTCalc
             }
 
             // Data 
-            var loopTo1 = checked(grid.RowCount - 1);
-            for (j = 0; j <= loopTo1; j++)
+            for (j = 0; j <= grid.RowCount - 1; j++)
             {
                 CarlosAg.ExcelXmlWriter.WorksheetRow row = sheet.Table.Rows.Add();
-                var loopTo2 = checked(grid.ColumnCount - 1);
-                for (i = 0; i <= loopTo2; i++)
+                for (i = 0; i <= grid.ColumnCount - 1; i++)
                 {
                     if (grid.Columns[i].Visible)
                     {
@@ -379,8 +363,7 @@ namespace PTCalc
                 }
             }
 
-            var loopTo3 = colcount;
-            for (i = 1; i <= loopTo3; i++)
+            for (i = 1; i <= colcount; i++)
             {
                 var c = new CarlosAg.ExcelXmlWriter.WorksheetColumn();
                 c.Index = i;
@@ -447,16 +430,14 @@ namespace PTCalc
             // Columns
             colcount = 1;
             row = sheet.Table.Rows.Add();
-            var loopTo = checked(tblColumns.Length - 1);
-            for (k = 0; k <= loopTo; k++)
+            for (k = 0; k <= tblColumns.Length - 1; k++)
             {
                 row.Cells.Add(new CarlosAg.ExcelXmlWriter.WorksheetCell(Conversions.ToString(Interaction.IIf(My.MySettingsProperty.Settings.Inch, tblColumnsInch[k], tblColumns[k])), eStr, "sHead"));
                 colcount += 1;
             }
 
             // Data 
-            var loopTo1 = checked(dgvListOfDrives.RowCount - 1);
-            for (j = 0; j <= loopTo1; j++)
+            for (j = 0; j <= dgvListOfDrives.RowCount - 1; j++)
             {
                 row = sheet.Table.Rows.Add();
                 var loopTo2 = checked(dgvListOfDrives.ColumnCount - 2);
@@ -480,8 +461,7 @@ namespace PTCalc
                 }
             }
 
-            var loopTo3 = colcount;
-            for (i = 1; i <= loopTo3; i++)
+            for (i = 1; i <= colcount; i++)
             {
                 c = new CarlosAg.ExcelXmlWriter.WorksheetColumn();
                 c.Index = i;

@@ -222,8 +222,7 @@ namespace PTCalc
             {
                 // Without catalogue groove counts, the entries of the groove combo box stand in,
                 // in their displayed order.
-                var loopTo = (cmbNG.Items.Count - 1);
-                for (int i = 0; i <= loopTo; i++)
+                for (int i = 0; i <= (cmbNG.Items.Count - 1); i++)
                     numberOfGroovesAsList.Add(cmbNG.Items[i]);
             }
 

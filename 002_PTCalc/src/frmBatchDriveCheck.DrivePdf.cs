@@ -343,8 +343,7 @@ namespace PTCalc
             cval = "";
             c1val = "";
             {
-                var loopTo = checked(VDet.Count - 1 - 1);
-                for (i = 0; i <= loopTo; i++)
+                for (i = 0; i <= VDet.Count - 1 - 1; i++)
                 {
                     // skip summary tab images
                     if (!Information.IsDBNull(VDet[i]["img"]))
@@ -552,8 +551,7 @@ namespace PTCalc
             vMessages.RowFilter = "id=22";
             str = Conversions.ToString(Operators.ConcatenateObject(str, vMessages[0]["txt"]));
             var str1 = Strings.Split(str, "<br>");
-            var loopTo2 = checked(str1.Length - 1);
-            for (i1 = 0; i1 <= loopTo2; i1++)
+            for (i1 = 0; i1 <= str1.Length - 1; i1++)
             {
                 o.SetTextMatrix(110, checked(59 - i1 * 8));
                 o.SetFontAndSize(bf, 7);
@@ -664,8 +662,7 @@ namespace PTCalc
                 cell2.Phrase = phrase;
                 iTbL1.AddCell(cell2);
                 dt1 = GetDataTable(Conversions.ToString(GetBeltDsgnDetails(Conversions.ToInteger(vBatchCheck[0]["belttype"]), false)));
-                var loopTo3 = checked(dt1.Rows.Count - 1);
-                for (i1 = 0; i1 <= loopTo3; i1++)
+                for (i1 = 0; i1 <= dt1.Rows.Count - 1; i1++)
                 {
                     cell2 = new iTextSharp.text.pdf.PdfPCell();
                     cell2.PaddingBottom = Convert.ToSingle(1);
@@ -753,8 +750,7 @@ namespace PTCalc
             o.SetTextMatrix(110, 82);
             o.SetFontAndSize(bf, 7);
             o.ShowText("© CALNORA " + DateTime.Now.Year);
-            var loopTo4 = checked(str1.Length - 1);
-            for (i1 = 0; i1 <= loopTo4; i1++)
+            for (i1 = 0; i1 <= str1.Length - 1; i1++)
             {
                 o.SetTextMatrix(110, checked(74 - i1 * 8));
                 o.SetFontAndSize(bf, 7);

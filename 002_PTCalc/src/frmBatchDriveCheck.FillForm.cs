@@ -165,8 +165,7 @@ namespace PTCalc
                     vPulleys = ds.Tables[0].DefaultView;
                     arrP = new ArrayList();
                     vPulleys.RowFilter = "status <> 0";
-                    var loopTo = vPulleys.Count - 1;
-                    for (int i = 0; i <= loopTo; i++)
+                    for (int i = 0; i <= vPulleys.Count - 1; i++)
                         arrP.Add(vPulleys[i]["diam"]);
                     vPulleys.RowFilter = "";
                 }
@@ -191,8 +190,7 @@ namespace PTCalc
                     vPulleys = ds.Tables[0].DefaultView;
                     arrP = new ArrayList();
                     vPulleys.RowFilter = "status <> 0";
-                    var loopTo1 = vPulleys.Count - 1;
-                    for (int i = 0; i <= loopTo1; i++)
+                    for (int i = 0; i <= vPulleys.Count - 1; i++)
                         arrP.Add(vPulleys[i]["diam"]);
                     vPulleys.RowFilter = "";
                 }
@@ -230,8 +228,7 @@ namespace PTCalc
 
                     vLengths = ds.Tables[0].DefaultView;
                     arrL = new ArrayList();
-                    var loopTo = vLengths.Count - 1;
-                    for (int i = 0; i <= loopTo; i++)
+                    for (int i = 0; i <= vLengths.Count - 1; i++)
                         arrL.Add((double)Conversion.Val(vLengths[i]["BeltLength"]));
                     SetDefaultBeltLength(blidx);
                     cmbLengthIn.Visible = false;
@@ -252,8 +249,7 @@ namespace PTCalc
                     conn.Close();
 
                     arrL = new ArrayList();
-                    var loopTo1 = ds.Tables[0].Rows.Count - 1;
-                    for (int i = 0; i <= loopTo1; i++)
+                    for (int i = 0; i <= ds.Tables[0].Rows.Count - 1; i++)
                         arrL.Add(Conversion.Val(ds.Tables[0].Rows[i]["length"]));
                     SetDefaultBeltLength(blidx);
                 }
@@ -394,8 +390,7 @@ namespace PTCalc
             {
                 var listRslt = new List<_pulleysMMconversion>();
                 var obj = new _pulleysMMconversion();
-                var loopTo = dt.Rows.Count - 1;
-                for (int i = 0; i <= loopTo; i++)
+                for (int i = 0; i <= dt.Rows.Count - 1; i++)
                 {
                     obj = new _pulleysMMconversion();
                     obj.Id = Conversions.ToInteger(dt.Rows[i][0]);
@@ -427,8 +422,7 @@ namespace PTCalc
             {
                 var listRslt = new List<_beltsMMconversion>();
                 var obj = new _beltsMMconversion(); ;
-                var loopTo = dt.Rows.Count - 1;
-                for (int i = 0; i <= loopTo; i++)
+                for (int i = 0; i <= dt.Rows.Count - 1; i++)
                 {
                     obj = new _beltsMMconversion();
                     obj.Id = Conversions.ToInteger(dt.Rows[i][0]);
@@ -510,25 +504,21 @@ namespace PTCalc
                 }
 
                 g = Strings.Split(ng, ",");
-                var loopTo = g.Length - 1;
-                for (int i = 0; i <= loopTo; i++)
+                for (int i = 0; i <= g.Length - 1; i++)
                     arrGrooves.Add(Math.Round(Convert.ToDouble(g[i].Replace(",", "."), numFormat), 3));
                 conn.Close();
                 if (My.MySettingsProperty.Settings.Inch == true && isSynchBelt == true)
                 {
                     var gr = new ArrayList();
-                    var loopTo1 = g.Length - 1;
-                    for (int i = 0; i <= loopTo1; i++)
+                    for (int i = 0; i <= g.Length - 1; i++)
                         gr.Add(Math.Round(Convert.ToDouble(g[i].Replace(",", "."), numFormat) / 25.4, 3)); // to Inch
-                    var loopTo2 = gr.Count - 1;
-                    for (int i = 0; i <= loopTo2; i++)
+                    for (int i = 0; i <= gr.Count - 1; i++)
                         cmbNG.Items.Add(gr[i]);
                     cmbNG.SelectedIndex = 0;
                 }
                 else
                 {
-                    var loopTo3 = arrGrooves.Count - 1;
-                    for (int i = 0; i <= loopTo3; i++)
+                    for (int i = 0; i <= arrGrooves.Count - 1; i++)
                         cmbNG.Items.Add(arrGrooves[i]);
                     cmbNG.SelectedIndex = 0;
                 }

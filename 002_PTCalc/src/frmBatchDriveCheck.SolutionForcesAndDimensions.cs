@@ -309,8 +309,7 @@ namespace PTCalc
 
                             var ng = new ArrayList();
                             string[] b = Conversions.ToString(dr["nogrooves"]).Split(',');
-                            var loopTo = checked(b.Length - 1);
-                            for (int i1 = 0; i1 <= loopTo; i1++)
+                            for (int i1 = 0; i1 <= b.Length - 1; i1++)
                                 ng.Add(Conversions.ToDouble(b[i1]));
                             if (ng.Contains(nb))
                             {
@@ -387,8 +386,7 @@ namespace PTCalc
             integi = 0;
             boolexit = false;
             vResults.RowFilter = "";
-            var loopTo = checked(nogrs.Length - 1);
-            for (int i = 0; i <= loopTo; i++)
+            for (int i = 0; i <= nogrs.Length - 1; i++)
             {
                 if (string.CompareOrdinal(Conversions.ToString(vResults[dgvResults2.Rows.IndexOf(dgvResults2.SelectedRows[0])]["NoBelts"]), nogrs[i]) == 0)
                 {

@@ -484,8 +484,7 @@ namespace PTCalc
             "<br>"
         }, StringSplitOptions.None);
                 int i;
-                var loopTo = arr.Length - 1;
-                for (i = 0; i <= loopTo; i++)
+                for (i = 0; i <= arr.Length - 1; i++)
                 {
                     // Each "<br>"-separated part of messages 21+22 goes on its own line, 8 points
                     // lower than the previous one, starting at y=59. Example: three parts land at
@@ -575,8 +574,7 @@ namespace PTCalc
                         string[] arr1 = str.Split(new string[] {
                     "<br>"
                 }, StringSplitOptions.None);
-                        var loopTo2 = arr1.Length - 1;
-                        for (i = 0; i <= loopTo2; i++)
+                        for (i = 0; i <= arr1.Length - 1; i++)
                         {
                             cb.SetTextMatrix(110, 59 - i * 8);
                             cb.SetFontAndSize(bsFont, 7);
