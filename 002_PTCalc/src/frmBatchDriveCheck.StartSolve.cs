@@ -53,7 +53,6 @@ namespace PTCalc
             driverdiam = 0.0;
             drivendiam = 0.0;
             speedratio = driverspeed2 / drivenspeed2;
-            maxspeed = Math.Max(driverspeed2, drivenspeed2);
             pulleysratio = 0.0;
             beltrimspeed = 0.0;
             cdistance = 0.0;

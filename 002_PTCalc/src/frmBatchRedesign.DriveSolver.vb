@@ -37,7 +37,6 @@ Partial Public Class frmBatchRedesign
         ' This is the driver-to-driven rpm ratio, so 1450/725 = 2 makes the driven pulley about
         ' twice the driver. A driven speed of 0 gives Infinity rather than an exception.
         speedratio = tbSDriveRM / tbSDriveNM
-        maxspeed = Math.Max(tbSDriveRM, tbSDriveNM)
         pulleysratio = 0
         beltrimspeed = 0
         cdistance = 0
