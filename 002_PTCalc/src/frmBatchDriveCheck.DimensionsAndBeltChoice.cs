@@ -169,7 +169,7 @@ namespace PTCalc
 
         /// <summary>
         /// Returns the pulley or sprocket width for n. The connection is opened unconditionally, so
-        /// it must be closed on entry, and every return path closes it.
+        /// it must be closed on entry; the finally closes it again, also when it fails.
         /// </summary>
         private double GetOverallWidth(double n, int id)
         {
@@ -278,29 +278,24 @@ namespace PTCalc
                                 i = checked(i + 1);
                             }
                         }
-                        conn.Close();
                         return System.Convert.ToDouble(Conversions.ToString(faceWidths[index]).Replace(",", "."), numFormat);
                     }
                     else
                     {
-                        conn.Close();
                         // A synchronous belt with no face-width data gives a width of 0.
                         return 0;
                     }
                 }
                 else
                 {
-                    conn.Close();
                     return System.Convert.ToDouble(Conversions.ToString(2 * EdgeOfPulley + (n - 1) * CentreToCentreOfGrooves).Replace(",", "."), numFormat);
                 }
             }
 
             if (!Information.IsNothing(arr))
             {
-                conn.Close();
                 return System.Convert.ToDouble(arr[count].Replace(",", "."), numFormat);
             }
-            conn.Close();
             return System.Convert.ToDouble(Conversions.ToString(2 * EdgeOfPulley + (n - 1) * CentreToCentreOfGrooves).Replace(",", "."), numFormat);
             }
             finally

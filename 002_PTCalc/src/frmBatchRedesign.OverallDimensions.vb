@@ -30,7 +30,7 @@ Partial Public Class frmBatchRedesign
     End Sub
 
     ''' <summary>
-    ''' Opens conn, so conn must be closed on entry. Each return path closes it again.
+    ''' Opens conn, so conn must be closed on entry. The Finally closes it again, also when it fails.
     ''' </summary>
     Private Function GetOverallWidth(n As Double, id As Integer) As Double
         conn.Open()
@@ -115,31 +115,24 @@ Partial Public Class frmBatchRedesign
                                 Exit For
                             End If
                         Next
-                        conn.Close()
                         Return Convert.ToDouble(CStr(arrSynchSprocketFaceWidth(vivSynchSprocketFaceWidth)).Replace(",", "."), numFormat)
                     Else
-                        conn.Close()
                         Return 0
                     End If
                 Else
-                    conn.Close()
                     Return Convert.ToDouble(CStr(2 * EdgeOfPulley + (n - 1.0) * CentreToCentreOfGrooves).Replace(",", "."), numFormat)
                 End If
             Else
                 If Not IsNothing(PulleyWidths) Then
-                    conn.Close()
                     Return Convert.ToDouble(PulleyWidths(PulleyWidthIndex).Replace(",", "."), numFormat)
                 Else
-                    conn.Close()
                     Return Convert.ToDouble(CStr(2 * EdgeOfPulley + (n - 1.0) * CentreToCentreOfGrooves).Replace(",", "."), numFormat)
                 End If
             End If
         Else
             If Not IsNothing(PulleyWidths) Then
-                conn.Close()
                 Return Convert.ToDouble(PulleyWidths(PulleyWidthIndex).Replace(",", "."), numFormat)
             Else
-                conn.Close()
                 Return Convert.ToDouble(CStr(2 * EdgeOfPulley + (n - 1.0) * CentreToCentreOfGrooves).Replace(",", "."), numFormat)
             End If
         End If
