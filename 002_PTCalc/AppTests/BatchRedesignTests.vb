@@ -134,11 +134,25 @@ Public Class BatchRedesignTests
     Public Sub Redesign_CheapestDrivePerMachinePdfAndExceptions()
         IO.File.Delete(AppDomain.CurrentDomain.BaseDirectory & "images/drivelayout.png")
         Dim frm = Loaded()
+        ' The proposed pulleys and bushes are described in the catalogue, but have no drawing ("–").
+        Dim db As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & AppDomain.CurrentDomain.BaseDirectory & "PTCalc.mdb")
+        db.Open()
+        For Each dsgn In {"PHP 2SPA160TB", "PHP 2SPA315TB", "PHF TB2012X28MM", "PHF TB3020X38MM"}
+            Dim comm As New OleDb.OleDbCommand("insert into tabdata_m (dsgn, tab_id_w, drw, c1) values (?, 1, '–', 'SPA')", db)
+            comm.Parameters.AddWithValue("?", dsgn)
+            comm.ExecuteNonQuery()
+        Next
+        db.Close()
+        frm.vBatchCheck(0)("drivershaftdiameter") = 28
+        frm.vBatchCheck(0)("drivenshaftdiameter") = 38
         Redesign(frm)
         Dim grid = C(Of DataGridView)(frm, "dgvResults")
         Assert.Equal(1, grid.RowCount)
         Assert.Equal({"M-100", "VALNEMEX SPA1600", "2", "160", "315", "100.000"}, {"machnumber", "Belt", "NB", "DriveR", "DriveN", "PriceIndex"}.Select(Function(n) CStr(grid.Rows(0).Cells(n).Value)))
-        Assert.Equal(4, New iTextSharp.text.pdf.PdfReader(IO.Path.Combine(Folder, "Proposal machine M-100.pdf")).NumberOfPages)
+        Dim proposal As New iTextSharp.text.pdf.PdfReader(IO.Path.Combine(Folder, "Proposal machine M-100.pdf"))
+        Assert.Equal(4, proposal.NumberOfPages)
+        Assert.Contains("(Groove section)", Text.Encoding.ASCII.GetString(proposal.GetPageContent(4)))
+        proposal.Close()
         Assert.True(IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "images/drivelayout.png"))
         Assert.False(IO.File.Exists(IO.Path.Combine(Folder, "Proposal machine M-200.pdf")))
         Assert.Equal("M-200: No matching pulley, belt length or number of belts;", Exceptions(frm))

@@ -852,8 +852,8 @@ Partial Public Class frmBatchRedesign
             details.AddCell(typeDrwTable)
 
             image2 = GetDrw(descr)
-            image2.ScalePercent(55)
-            detailsCell = New PdfPCell(image2)
+            If Not IsNothing(image2) Then image2.ScalePercent(55)
+            detailsCell = If(IsNothing(image2), New PdfPCell, New PdfPCell(image2))
             detailsCell.BorderWidth = 0
             detailsCell.HorizontalAlignment = Element.ALIGN_CENTER
             If IsNothing(image2) Then
@@ -955,9 +955,11 @@ Partial Public Class frmBatchRedesign
             image2 = GetDrw(descr)
             ' Bush drawings are scaled to 35 percent and turned 90 degrees. Pulley drawings are
             ' scaled to 55 percent.
-            image2.ScalePercent(35)
-            image2.RotationDegrees = 90
-            detailsCell = New PdfPCell(image2)
+            If Not IsNothing(image2) Then
+                image2.ScalePercent(35)
+                image2.RotationDegrees = 90
+            End If
+            detailsCell = If(IsNothing(image2), New PdfPCell, New PdfPCell(image2))
             detailsCell.BorderWidth = 0
             detailsCell.HorizontalAlignment = Element.ALIGN_CENTER
             If IsNothing(image2) Then
@@ -1052,8 +1054,8 @@ Partial Public Class frmBatchRedesign
             details.AddCell(typeDrwTable)
 
             Dim image3 As Image = GetDrw(descr)
-            image3.ScalePercent(55)
-            detailsCell = New PdfPCell(image3)
+            If Not IsNothing(image3) Then image3.ScalePercent(55)
+            detailsCell = If(IsNothing(image3), New PdfPCell, New PdfPCell(image3))
             detailsCell.BorderWidth = 0
             detailsCell.HorizontalAlignment = Element.ALIGN_CENTER
             If IsNothing(image3) Then
@@ -1148,9 +1150,11 @@ Partial Public Class frmBatchRedesign
             details.AddCell(typeDrwTable)
 
             image2 = GetDrw(descr)
-            image2.ScalePercent(35)
-            image2.RotationDegrees = 90
-            detailsCell = New PdfPCell(image2)
+            If Not IsNothing(image2) Then
+                image2.ScalePercent(35)
+                image2.RotationDegrees = 90
+            End If
+            detailsCell = If(IsNothing(image2), New PdfPCell, New PdfPCell(image2))
             detailsCell.BorderWidth = 0
             detailsCell.HorizontalAlignment = Element.ALIGN_CENTER
             If IsNothing(image2) Then
