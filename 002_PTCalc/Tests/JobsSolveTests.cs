@@ -269,6 +269,13 @@ namespace PTCalc.Tests
                 Assert.Equal(1673.9, (double)same.Cells["BeltSpeed"].Value, 1);  // ft/min
                 // A taper-lock bush names its shaft in inches and a fraction; a whole-inch shaft has none.
                 Assert.Equal(new[] { "2-3/8", "1" }, new[] { _main.GetFraction(2.375), _main.GetFraction(1) });
+                // A timing belt's length goes to the nearer whole number of teeth: 47.2 in. is 149.86 of 8M's 0.315 in. teeth.
+                C<ComboBox>("cmbBeltType").SelectedValue = 36;
+                Call("cmbBeltType_SelectionChangeCommitted", F, EventArgs.Empty);
+                Type("cmbDriver", "30");
+                Type("cmbDriven", "60");
+                Type("cmbLength", "47.2");
+                Assert.Equal("47.24", C<Control>("cmbLength").Text);
             }
             finally
             {

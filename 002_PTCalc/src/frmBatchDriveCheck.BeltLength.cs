@@ -374,7 +374,9 @@ namespace PTCalc
                 var connections_lo = Math.Floor(connected);
                 var connections_hi = Math.Ceiling(connected);
                 if (Operators.ConditionalCompareObjectLess(
-                    connections_hi * synchpitch - Conversions.ToDouble(cmbLength.Text),
+                    Operators.SubtractObject(Operators.MultiplyObject(connections_hi,
+                        Interaction.IIf(MySettingsProperty.Settings.Inch, _unitConverter.ConvertMMToInch(synchpitch),
+                            synchpitch)), Conversions.ToDouble(cmbLength.Text)),
                     Operators.SubtractObject(Conversions.ToDouble(cmbLength.Text),
                         Operators.MultiplyObject(connections_lo,
                             Interaction.IIf(MySettingsProperty.Settings.Inch,
