@@ -325,7 +325,7 @@ namespace PTCalc
             }
             // Length is half of each sprocket plus the centre distance. For example, sprockets of
             // 80 and 160 with a centre distance of 400 give 40 + 80 + 400 = 520.
-            OverallLength = SynchDriver / 2 + SynchDriven / 2 + Convert.ToDouble(Interaction.IIf((Boolean)PTCalc.My.MySettingsProperty.Settings.Inch, _unitConverter.ConvertInchToMM(Conversions.ToDouble(vBatchCheck[0]["centerdistance"])), vBatchCheck[0]["centerdistance"]).ToString().Replace(",", "."), numFormat);
+            OverallLength = SynchDriver / 2 + SynchDriven / 2 + Convert.ToDouble(Interaction.IIf((Boolean)PTCalc.My.MySettingsProperty.Settings.Inch, _unitConverter.ConvertInchToMM(Conversions.ToDouble(vBatchCheck[id]["centerdistance"])), vBatchCheck[id]["centerdistance"]).ToString().Replace(",", "."), numFormat);
             // Height follows the larger of the two sprockets plus the outside-diameter allowance.
             if ((SynchDriver > SynchDriven))
             {
