@@ -24,13 +24,14 @@ Partial Public Class frmBatchRedesign
 
         Try
 
-            ' Any exception from these two calls is swallowed. The rows below are then still built
-            ' from whatever the fields they read hold at that moment, with no sign of the failure.
+            ' An exception from these two calls goes to the machine's messages, which the
+            ' exceptions step lists. The rows below are still built from whatever the fields they
+            ' read hold at that moment.
             ForcesSynch(loopindex)
             GetOverallDimensionsSynch(vBC("nogrooves"), loopindex)
 
         Catch ex As Exception
-
+            msg &= ex.Message & "; "
         End Try
 
         ' This is outside the Try, so vSingleSolutions must hold at least one row or the method

@@ -15,14 +15,15 @@ Partial Public Class frmBatchRedesign
         ' Clearing td first stops rows from a previous drive from piling up ahead of this one.
         td.Rows.Clear()
         Try
-            ' These three calls run in this order, and any exception from them is swallowed. After
-            ' a failure the table is still built from whatever values OverallWidth, HLSnew, Tnew,
-            ' FDnew, Fnew and the related fields hold at that moment.
+            ' These three calls run in this order, and an exception from them goes to the
+            ' machine's messages, which the exceptions step lists. After a failure the table is
+            ' still built from whatever values OverallWidth, HLSnew, Tnew, FDnew, Fnew and the
+            ' related fields hold at that moment.
             SetValues(loopindex)
             ForcesV(loopindex)
             GetOverallDimensionsV(vBC.Item("nogrooves"), loopindex)
         Catch ex As Exception
-
+            msg &= ex.Message & "; "
         End Try
         ' This is set outside the Try, so it takes the groove count even when the calculations
         ' above throw.
